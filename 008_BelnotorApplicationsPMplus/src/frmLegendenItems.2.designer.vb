@@ -1,0 +1,49 @@
+Partial Class frmLegendenItems
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents cmdSpeichern As System.Windows.Forms.Button
+    Public WithEvents cmdAbbruch As System.Windows.Forms.Button
+    Public WithEvents cmdOK As System.Windows.Forms.Button
+    Public WithEvents cmdHilfe As System.Windows.Forms.Button
+    Public WithEvents cmdAnalyzeMulti As System.Windows.Forms.Button
+    Friend WithEvents cmdOptions As System.Windows.Forms.Button
+    Friend WithEvents cmdSpecification As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents cmsDgvConMnu As Belnotor.Applications.Controls.ExtendedDataGridContextMenu
+    Friend WithEvents optGrdSym As System.Windows.Forms.RadioButton
+    Friend WithEvents optGrdLin As System.Windows.Forms.RadioButton
+    Friend WithEvents optGrdAre As System.Windows.Forms.RadioButton
+    Friend WithEvents optGrdTxt As System.Windows.Forms.RadioButton
+    Friend WithEvents optGrdCir As System.Windows.Forms.RadioButton
+    Friend WithEvents optGrdBem As System.Windows.Forms.RadioButton
+    Friend WithEvents bscItems As System.Windows.Forms.BindingSource
+    Friend WithEvents dgvItems As Belnotor.Applications.Controls.ExtendedDataGridView
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents bnvItems As System.Windows.Forms.BindingNavigator
+    Friend WithEvents BindingNavigatorCountItem As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents BindingNavigatorMoveFirstItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMovePreviousItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorPositionItem As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents BindingNavigatorSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorMoveNextItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents BindingNavigatorFilterOn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorFilter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn1 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn2 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn3 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn4 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn5 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn6 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn7 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn8 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+    Friend WithEvents ExtendedDataGridViewTextBoxColumn9 As Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn
+End Class

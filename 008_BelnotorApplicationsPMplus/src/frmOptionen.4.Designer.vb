@@ -1,0 +1,75 @@
+Partial Class frmOptionen
+    Inherits System.Windows.Forms.Form
+#Region "Vom Windows Form Designer generierter Code"
+
+ Public WithEvents cmdHilfe As System.Windows.Forms.Button
+ Public WithEvents cmdAbbruch As System.Windows.Forms.Button
+ Public WithEvents cmdOK As System.Windows.Forms.Button
+ Public WithEvents cmdSpeichern As System.Windows.Forms.Button
+ Public WithEvents Frame1 As System.Windows.Forms.GroupBox
+ Public WithEvents cmdWahl As System.Windows.Forms.Button
+ Public WithEvents tabOpt As System.Windows.Forms.TabControl
+ Public WithEvents _tabOpt_TabPage0 As System.Windows.Forms.TabPage
+ Public WithEvents lblStil As System.Windows.Forms.Label
+ Public WithEvents Label7 As System.Windows.Forms.Label
+ Public WithEvents lblFormat As System.Windows.Forms.Label
+ Public WithEvents cboPlotstil As Belnotor.Applications.Controls.ExtendedComboBox
+ Public WithEvents fraAusrichtung As System.Windows.Forms.GroupBox
+ Public WithEvents _optAusrichtung_1 As System.Windows.Forms.RadioButton
+ Public WithEvents _optAusrichtung_0 As System.Windows.Forms.RadioButton
+ Public WithEvents cboFormat As Belnotor.Applications.Controls.ExtendedComboBox
+ Public WithEvents cboPlotter As Belnotor.Applications.Controls.ExtendedComboBox
+ Public WithEvents _tabOpt_TabPage1 As System.Windows.Forms.TabPage
+ Public WithEvents Label9 As System.Windows.Forms.Label
+ Public WithEvents lblLBreite As System.Windows.Forms.Label
+ Public WithEvents lblHo As System.Windows.Forms.Label
+ Public WithEvents lblBr As System.Windows.Forms.Label
+ Public WithEvents Label6 As System.Windows.Forms.Label
+ Public WithEvents txtLBreite As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtHoehe As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtBreite As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents fraRand As System.Windows.Forms.GroupBox
+ Public WithEvents txtRandAbO As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtRandAbR As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtRandAbU As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtRandAbL As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents _tabOpt_TabPage2 As System.Windows.Forms.TabPage
+ Public WithEvents Label13 As System.Windows.Forms.Label
+ Public WithEvents txtFMarke_HorzAbstL As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtFMarke_HorzLaenge As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtFMarke_VertAbst As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtFMarke_VertLaenge As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtFMarke_Linienbreite As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents _tabOpt_TabPage3 As System.Windows.Forms.TabPage
+ Public WithEvents Label11 As System.Windows.Forms.Label
+ Public WithEvents lblPosX As System.Windows.Forms.Label
+ Public WithEvents lblPosY As System.Windows.Forms.Label
+ Public WithEvents fraPos As System.Windows.Forms.GroupBox
+ Public WithEvents fraBez As System.Windows.Forms.GroupBox
+ Public WithEvents txtPlanBez As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtPlanBezGroesse As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents Label16 As System.Windows.Forms.Label
+ Public WithEvents Label15 As System.Windows.Forms.Label
+ Public WithEvents Label17 As System.Windows.Forms.Label
+ Public WithEvents txtPlanBezPosX As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtPlanBezPosY As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents _tabOpt_TabPage4 As System.Windows.Forms.TabPage
+ Public WithEvents lblDFormat As System.Windows.Forms.Label
+ Public WithEvents Frame6 As System.Windows.Forms.GroupBox
+ Public WithEvents txtStempelEPX As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtStempelEPY As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents Label21 As System.Windows.Forms.Label
+ Public WithEvents Label23 As System.Windows.Forms.Label
+ Public WithEvents chkPM_Stempel As System.Windows.Forms.CheckBox
+ Public WithEvents _tabOpt_TabPage5 As System.Windows.Forms.TabPage
+ Public WithEvents Frame3 As System.Windows.Forms.GroupBox
+ Public WithEvents txtNordpfeilEPY As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtNordpfeilEPX As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents _tabOpt_TabPage7 As System.Windows.Forms.TabPage
+ Public WithEvents fraLegInsertPoint As System.Windows.Forms.GroupBox
+ Public WithEvents txtLegendenEPX As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents txtLegendenEPY As Belnotor.Applications.Controls.ExtendedTextBox
+ Public WithEvents Label34 As System.Windows.Forms.Label
+ Public WithEvents Label35 As System.Windows.Forms.Label
+#End Region
+End Class
