@@ -29,6 +29,13 @@ namespace Belnotor.Applications.PMplus.Data
 				ReadAttributeValues();
 		}
 
+		// The add-in's "last values" button uses this form and then reads the stored values, so
+		// they are read here.
+		public AttributeValues(string attValuesFile, List<string> outValues)
+			: this(attValuesFile, outValues, true)
+		{
+		}
+
 		public bool ReadAttributeValues()
 		{
 			bool isError = false;

@@ -1,5 +1,5 @@
 using Belnotor.Applications.PMplus.Common;
-using Belnotor.Applications.PMplus.Common.EntityProperties;
+using static Belnotor.Applications.PMplus.Common.EntityProperties;
 using System;
 using System.Windows.Forms;
 using System.IO;

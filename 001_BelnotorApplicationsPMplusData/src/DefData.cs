@@ -31,7 +31,13 @@ namespace Belnotor.Applications.PMplus.Data
             Nordpfeil = 4,
             Legende = 7,
             Sonstig = 6,
-            Koordinaten = 5
+            Koordinaten = 5,
+            // Names the add-in uses for the same block types (its "no block" texts 3202/3204/3207 and
+            // the CAD part's stamp type fit 2, 4 and 7).
+            ZeichnungsBlock = 2,
+            BA = 2,
+            SymbolBlock = 4,
+            Planbox = 7
         }
 
         public PMplusDefDs DefDs;

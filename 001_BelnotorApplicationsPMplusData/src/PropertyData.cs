@@ -31,6 +31,7 @@ namespace Belnotor.Applications.PMplus.Data
         {
             SubItems = 0,
             FigureItems = 1,
+            Connected = 2,
         }
 
         /// <summary>
@@ -1178,10 +1179,10 @@ namespace Belnotor.Applications.PMplus.Data
                                     {
                                         foreach (EntityProperties.CaptionDefItem captionItem in entPrp.CaptionDefItems)
                                         {
-                                            // StringValue parts are literal text from the caption
+                                            // Parts of type None are literal text from the caption
                                             // definition. Every other part is looked up in the
                                             // property values of the current item.
-                                            if (captionItem.EntPrpType == EntityProperties.EntityPropertyType.StringValue)
+                                            if (captionItem.EntPrpType == EntityProperties.EntityPropertyType.None)
                                             {
                                                 caption = caption + captionItem.CaptionStr;
                                             }
@@ -1197,13 +1198,13 @@ namespace Belnotor.Applications.PMplus.Data
                                                     switch (captionItem.EntPrpType)
                                                     {
                                                         case EntityProperties.EntityPropertyType.ObjectType:
-                                                            caption = caption + prpItem.Value[EntityProperties.EntityPropertyType.ObjectTypeDisplay].ToString();
+                                                            caption = caption + prpItem.Value[EntityProperties.EntityPropertyType.ObjTypeDisplay].ToString();
                                                             break;
                                                         case EntityProperties.EntityPropertyType.Angle:
                                                             caption = caption + prpItem.Value[EntityProperties.EntityPropertyType.AngleDisplay].ToString();
                                                             break;
                                                         case EntityProperties.EntityPropertyType.Lineweight:
-                                                            caption = caption + prpItem.Value[EntityProperties.EntityPropertyType.LinesWeightDisplay].ToString();
+                                                            caption = caption + prpItem.Value[EntityProperties.EntityPropertyType.LineweightDisplay].ToString();
                                                             break;
                                                         default:
                                                             caption = caption + prpItem.Value[captionItem.EntPrpType].ToString();
@@ -1229,7 +1230,7 @@ namespace Belnotor.Applications.PMplus.Data
                                             case EntityProperties.EntityPropertyType.ObjectType:
                                                 itemRow.ObjectType = prpValue.Value.ToString();
                                                 break;
-                                            case EntityProperties.EntityPropertyType.ObjectTypeDisplay:
+                                            case EntityProperties.EntityPropertyType.ObjTypeDisplay:
                                                 itemRow.ObjectTypeDisplay = prpValue.Value.ToString();
                                                 break;
                                             case EntityProperties.EntityPropertyType.Reference:
@@ -1253,7 +1254,7 @@ namespace Belnotor.Applications.PMplus.Data
                                             case EntityProperties.EntityPropertyType.Lineweight:
                                                 itemRow.LinesWeight = Convert.ToInt32(prpValue.Value);
                                                 break;
-                                            case EntityProperties.EntityPropertyType.LinesWeightDisplay:
+                                            case EntityProperties.EntityPropertyType.LineweightDisplay:
                                                 itemRow.LinesWeightDisplay = prpValue.Value.ToString();
                                                 break;
                                             case EntityProperties.EntityPropertyType.Designation:
@@ -1274,7 +1275,7 @@ namespace Belnotor.Applications.PMplus.Data
                                             case EntityProperties.EntityPropertyType.Closed:
                                                 itemRow.Closed = Convert.ToBoolean(prpValue.Value);
                                                 break;
-                                            case EntityProperties.EntityPropertyType.Text:
+                                            case EntityProperties.EntityPropertyType.Content:
                                                 itemRow.Text = prpValue.Value.ToString();
                                                 break;
                                             default:
@@ -2213,7 +2214,7 @@ namespace Belnotor.Applications.PMplus.Data
                     {
                         switch (entPrpValue.Key)
                         {
-                            case EntityProperties.EntityPropertyType.CadType:
+                            case EntityProperties.EntityPropertyType.ObjectType:
                                 optionRow.ObjectType = (string)entPrpValue.Value;
                                 break;
                             case EntityProperties.EntityPropertyType.Layer:

@@ -4,12 +4,6 @@ using System.Drawing;
 
 namespace Belnotor.Applications.Controls
 {
-    public enum ProgressBarDisplayText
-    {
-        Percentage,
-        CustomText
-    }
-
     public class ExtendedProgressBar : ProgressBar
     {
         #region Member

@@ -39,6 +39,9 @@ namespace Belnotor.Applications.Controls
 
     public void SetFileUrl(string fileUrl)
     {
+      // Mono's WebBrowser has no engine without libgluezilla (not shipped on Linux any more) and shows nothing, so
+      // refuse there: the help viewer's catch then hands the document to the desktop's viewer.
+      if (Type.GetType("Mono.Runtime") != null) { throw new PlatformNotSupportedException("WebBrowser"); }
       this.SetFileUrl(fileUrl, false);
     }
 

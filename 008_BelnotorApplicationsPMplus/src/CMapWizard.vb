@@ -23,6 +23,13 @@ Public Class CMapWizard
         polygon = 7
     End Enum
 
+    ''' <summary>
+    ''' Keys of SetActionState: the area set enables page 4.
+    ''' </summary>
+    Public Enum ObjectActionState
+        Areaset = 3
+    End Enum
+
     Private m_res As New Resource(Config.Language)
     Private m_errTag As Integer = 1002
     Private m_isError As Boolean = False

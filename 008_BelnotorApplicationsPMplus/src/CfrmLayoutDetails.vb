@@ -46,7 +46,7 @@ Public Class CfrmLayoutDetails
         m_attTabPage = mfrmLayDetails.tabDetails.TabPages(1)
         Exit Sub
 L0:
-        MsgBox(ErrorToString())
+        Interaction.MsgBox(ErrorToString())
     End Sub
     ''' <summary>
     ''' Initialisierung und Ladedaten für den Layoutdialog
@@ -141,7 +141,7 @@ L0:
             OpenForm = True
             m_activeVpRef = String.Empty
             AcadObj.Layout.ClearJigData()
-            MsgBox(ErrorToString())
+            Interaction.MsgBox(ErrorToString())
         End Try
     End Function
     Public Function CloseForm() As Boolean
@@ -1189,7 +1189,7 @@ L0:
         StartDataQuery = False
 
         Try
-            Dim m_iApp As New IApplication
+            Dim m_iApp As New Data.IApplication
             Dim m_dataConni As New DataConnection(m_iApp.GetConnectionUserPath, Config.Language)
             Dim m_res As New Resource(Config.Language)
             ' Runs only when the .adc file found by FillAttributeData exists. Otherwise nothing

@@ -12,7 +12,7 @@ Friend Module basMain
     Public CtlSetting As New ControlData
     Public ActiveLicense As Integer
     Public AcadObj As CADApplication
-    Public m_dataApp As New IApplication
+    Public m_dataApp As New Data.IApplication
     Public DefDataFile As String
 
 #Region "Init/Terminate PMplus"

@@ -3,13 +3,13 @@ Public Class frmLayoutProperties
     Private Sub frmLayoutProperties_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Lädt sämtliche Ressourcen auf dem Formular
-        PMplus.Common.basRessourcen.GetFormResStrings(Me)
+        basRessourcen.GetFormResStrings(Me)
 
     End Sub
 
     Private Sub frmLayoutProperties_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Runs on every close, including Abbrechen.
-        PMplus.Common.basRessourcen.SaveFormsettings(Me)
+        basRessourcen.SaveFormsettings(Me)
     End Sub
 
     ''' <summary>

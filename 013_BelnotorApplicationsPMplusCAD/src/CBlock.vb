@@ -493,7 +493,7 @@ Public Class CBlock
                 If Not System.IO.File.Exists(fileName) Then fileName = [String].Empty
             Else
                 fileName = m_blockname
-                If Not basCommon.VbBlockListe().Contains(Of String)(fileName, StringComparer.OrdinalIgnoreCase) Then fileName = [String].Empty
+                If Not basCommon.VbBlockListe().Contains(fileName, StringComparer.OrdinalIgnoreCase) Then fileName = [String].Empty
             End If
         Catch ex As Exception
             ' On an error, the name is returned without being checked.

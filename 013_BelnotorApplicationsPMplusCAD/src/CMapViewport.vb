@@ -19,6 +19,8 @@ Partial Public Class CLayout
     Sonstig = 6
     Koordinaten = 5
     Vorlage = 8
+    CadStempel = Stempel
+    CadNordpfeil = Nordpfeil
   End Enum
 
   Public Enum ObjectAction
@@ -29,6 +31,18 @@ Partial Public Class CLayout
     plot = 4
     position = 5
     textvalue = 6
+    'Namen der Jig-Anweisungen im Add-in
+    NoObjects = none
+    ObjAreaArea = move
+    ObjRotation = rotate
+    ObjCorners = corner
+    ObjAttributText = textvalue
+    Create = 7
+    CreateBy = 8
+    MoveInto = 9
+    Rectangle = 10
+    JigBorderCorner = 11
+    Neuberechnen = 12
   End Enum
 
   Public Enum PolylineType
@@ -38,7 +52,28 @@ Partial Public Class CLayout
     FaltmarkenUnten = 4
     PlanModell = 5
     PlanLayout = 6
+    FMarkeHorzLinks = FaltmarkenLinks
+    FMarkeHorzRechts = FaltmarkenUnten
+    'Umrandung eines Viewports im Layout
+    Rectangle = PlanLayout
+    Viewports = 7
+    Zeichnung = 8
+    Legenden = 9
+    Legenden_einzeln = 10
   End Enum
+
+  Public Enum PageViewType
+    PageView = 0
+    PageOverView = 1
+  End Enum
+
+  ''' <summary>
+  ''' The first free name for a viewport of this layout, from the name for unnamed viewports
+  ''' (UnknownName), numbered from 1 as CDrawing.GetDefaultViewportName does.
+  ''' </summary>
+  Public Function GetDefaultViewportName() As String
+    Return Parent.GetDefaultViewportName(m_unknownName, 1)
+  End Function
 
   ''' <summary>
   ''' Deletes every temporary layout built by ProcessMapLayout, together with its model-space

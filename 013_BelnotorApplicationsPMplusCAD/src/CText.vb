@@ -7,10 +7,10 @@ Public Class CText
     Private m_objId As Long
     Private m_handle As String
     Private m_eedType As CXData.EEDType = CXData.EEDType.TextModell
-    Private m_layout As Common.AcadLayout
+    Private m_layout As Autodesk.AutoCAD.Interop.Common.AcadLayout
     Private m_document As AcadDocument
-    Private m_textObj As Common.AcadText
-    Private m_mTextObj As Common.AcadMText
+    Private m_textObj As Autodesk.AutoCAD.Interop.Common.AcadText
+    Private m_mTextObj As Autodesk.AutoCAD.Interop.Common.AcadMText
     Private m_parentRef As String = String.Empty
     Private m_viewportRef As String = String.Empty
     ''' <summary>
@@ -125,20 +125,20 @@ Public Class CText
         End Set
     End Property
 
-    Property TextObj() As Common.AcadText
+    Property TextObj() As Autodesk.AutoCAD.Interop.Common.AcadText
         Get
             Return m_textObj
         End Get
-        Set(ByVal Value As Common.AcadText)
+        Set(ByVal Value As Autodesk.AutoCAD.Interop.Common.AcadText)
             m_textObj = Value
         End Set
     End Property
 
-    Property MTextObj() As Common.AcadMText
+    Property MTextObj() As Autodesk.AutoCAD.Interop.Common.AcadMText
         Get
             Return m_mTextObj
         End Get
-        Set(ByVal Value As Common.AcadMText)
+        Set(ByVal Value As Autodesk.AutoCAD.Interop.Common.AcadMText)
             m_mTextObj = Value
         End Set
     End Property
@@ -248,12 +248,12 @@ Public Class CText
         End Set
     End Property
 
-    Property Alignment As Common.AcAlignment
+    Property Alignment As Autodesk.AutoCAD.Interop.Common.AcAlignment
         Get
 
             Return m_textObj.Alignment
         End Get
-        Set(value As Common.AcAlignment)
+        Set(value As Autodesk.AutoCAD.Interop.Common.AcAlignment)
             Call SetTextAlignment(value)
         End Set
     End Property
@@ -316,7 +316,7 @@ Public Class CText
             ' The text goes into model space only when model space is active. In every other case
             ' it goes into paper space.
             Dim modelSpace As Boolean = True
-            If AcadDoc.ActiveSpace = Common.AcActiveSpace.acModelSpace Then
+            If AcadDoc.ActiveSpace = Autodesk.AutoCAD.Interop.Common.AcActiveSpace.acModelSpace Then
                 modelSpace = True
             Else
                 modelSpace = False
@@ -338,7 +338,7 @@ Public Class CText
         Try
 
             Dim modelSpace As Boolean = True
-            If AcadDoc.ActiveSpace = Common.AcActiveSpace.acModelSpace Then
+            If AcadDoc.ActiveSpace = Autodesk.AutoCAD.Interop.Common.AcActiveSpace.acModelSpace Then
                 modelSpace = True
             Else
                 modelSpace = False
@@ -374,7 +374,7 @@ Public Class CText
             ' The alignment must be set before TextAlignmentPoint is written. With middle-center
             ' alignment, that point becomes the text's centre, so the label is centred on the
             ' offset point.
-            m_textObj.Alignment = Common.AcAlignment.acAlignmentMiddleCenter
+            m_textObj.Alignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentMiddleCenter
             m_textObj.TextAlignmentPoint = insertpoint.Point
             m_textObj.Visible = Def.Optionen.PlanBezAnzeige
 
@@ -413,7 +413,7 @@ Public Class CText
     ''' The caller's layer, height, rotation and alignment are used instead of the options. No
     ''' offset is added, and visibility stays as the drawing creates it.
     ''' </summary>
-    Function AddText(ByVal txtString As String, ByVal insertPoint As CKoordinate, ByVal modelSpace As Boolean, ByVal txtLayer As String, ByVal txtHeight As Double, ByVal txtRotation As Double, ByVal txtAligment As Common.AcAlignment) As Boolean
+    Function AddText(ByVal txtString As String, ByVal insertPoint As CKoordinate, ByVal modelSpace As Boolean, ByVal txtLayer As String, ByVal txtHeight As Double, ByVal txtRotation As Double, ByVal txtAligment As Autodesk.AutoCAD.Interop.Common.AcAlignment) As Boolean
 
         AddText = False
 
@@ -446,7 +446,7 @@ Public Class CText
         AddText = False
 
         Try
-            If AcadDoc.ActiveSpace = Common.AcActiveSpace.acModelSpace Then
+            If AcadDoc.ActiveSpace = Autodesk.AutoCAD.Interop.Common.AcActiveSpace.acModelSpace Then
                 m_textObj = AcadDoc.ModelSpace.AddText(txtString, insertPoint.Point, height)
 
             Else
@@ -496,7 +496,7 @@ Public Class CText
 
     End Function
 
-    Function SetTextAlignment(textAlignment As Common.AcAlignment) As Boolean
+    Function SetTextAlignment(textAlignment As Autodesk.AutoCAD.Interop.Common.AcAlignment) As Boolean
 
         Try
 

@@ -81,6 +81,29 @@ Public Class CXData
         ''' Written as the type of records made by SetXDataToHiddenObj.
         ''' </summary>
         HiddenPoint = 999
+
+        'Namen der Layout-Objekttypen (PObjectType, Backup)
+        Seitenumrandung = Rahmen
+        Marginrand = Blattrand
+        ModelPolyline = PlanModell
+        'Standard-Rechteck einer Legendenvorlage (AddTemplateCorner)
+        Standard = LegendenVorlageBereich
+    End Enum
+
+    ''' <summary>
+    ''' Type codes of the coordinate objects, as EEDType.
+    ''' </summary>
+    Public Enum eedTypen
+        Koordinatensymbol = EEDType.Koordinatensymbol
+        Koordinatenrahmen = EEDType.Koordinatenrahmen
+        Koordinatentexte = EEDType.Koordinatentexte
+    End Enum
+
+    ''' <summary>
+    ''' Code of the viewport name pair, as EEDType.
+    ''' </summary>
+    Public Enum eedViewportNames
+        PViewportName = EEDType.AFensterName
     End Enum
 
     Private m_handle As String
@@ -261,9 +284,9 @@ Public Class CXData
     Public Sub New(ByVal txtObject As CText)
         Try
             m_handle = txtObject.Handle
-            ' When the text carries no handle, it is taken from txtObject(True).
+            ' When the text carries no handle, it is taken from the MText handle, txtObject.Handle(True).
             If m_handle = String.Empty Then
-                m_handle = txtObject(True)
+                m_handle = txtObject.Handle(True)
             End If
             m_cadObject = VbHandleToObject(m_handle)
             m_typeNr = txtObject.EEDType

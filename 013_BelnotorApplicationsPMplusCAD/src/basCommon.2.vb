@@ -759,4 +759,11 @@ Partial Module basCommon
         Return retvals
     End Function
 
+    ''' <summary>
+    ''' The drawing's layer names; with activeOnly True without the frozen layers (as CADApplication.ActiveLayerList).
+    ''' </summary>
+    Public Function VbGetLayerList(ByVal activeOnly As Boolean) As List(Of String)
+        Dim docLayers As New CLayer
+        Return docLayers.VbLayerList("", 0, False, activeOnly)
+    End Function
 End Module

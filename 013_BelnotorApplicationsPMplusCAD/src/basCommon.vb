@@ -6,7 +6,7 @@ Imports Belnotor.Applications.PMplus.Common.EntityProperties
 Imports System.IO
 Imports System.Windows.Forms
 
-Module basCommon
+Partial Module basCommon
 
 #Region " acad document handling "
     ''' <summary>

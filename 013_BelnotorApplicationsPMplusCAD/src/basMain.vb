@@ -1,6 +1,6 @@
 Module basMain
     Public AcadApp As Autodesk.AutoCAD.Interop.AcadApplication
-    Public LayoutObj As classes.CLayout
+    Public LayoutObj As CLayout
     Public DocObj As CDrawing
     Public AcadDocName As String = String.Empty
     Public Def As Data.DefData = Nothing
@@ -42,7 +42,7 @@ Module basMain
                 If AcadApp.Preferences.Display.LayoutCreateViewport Then
                     AcadApp.Preferences.Display.LayoutCreateViewport = False
                 End If
-                LayoutObj = New classes.CLayout()
+                LayoutObj = New CLayout()
             Catch ex As Exception
                 Err = True
                 ex.Message.ToString()
@@ -109,7 +109,7 @@ Module basMain
             If VbGetAcadDocFullname() <> AcadDocName And AcadDocName <> String.Empty Then
                 AcadDocName = VbGetAcadDocFullname()
                 VbValidateMeasurement()
-                LayoutObj = New classes.CLayout()
+                LayoutObj = New CLayout()
             End If
 
             If AcadDocName = String.Empty Then

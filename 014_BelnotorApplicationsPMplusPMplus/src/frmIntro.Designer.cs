@@ -90,7 +90,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
       this.mnuImport.ColorOn = System.Drawing.Color.FromArgb(((int)(((byte)(0)))), ((int)(((byte)(0)))), ((int)(((byte)(64)))));
       this.mnuImport.Cursor = System.Windows.Forms.Cursors.Hand;
       this.mnuImport.File = "";
-      this.mnuImport.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.NONE;
+      this.mnuImport.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.None;
       this.mnuImport.FileErrorInfo = "";
       this.mnuImport.FileErrorTitle = "";
       this.mnuImport.Font = new System.Drawing.Font("Arial", 11.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
@@ -239,7 +239,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
       this.mnuLicense.ColorOn = System.Drawing.Color.FromArgb(((int)(((byte)(0)))), ((int)(((byte)(0)))), ((int)(((byte)(64)))));
       this.mnuLicense.Cursor = System.Windows.Forms.Cursors.Hand;
       this.mnuLicense.File = "";
-      this.mnuLicense.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.NONE;
+      this.mnuLicense.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.None;
       this.mnuLicense.FileErrorInfo = "";
       this.mnuLicense.FileErrorTitle = "";
       this.mnuLicense.Font = new System.Drawing.Font("Arial", 11.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
@@ -265,7 +265,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
       this.mnuDoc.ColorOn = System.Drawing.Color.FromArgb(((int)(((byte)(0)))), ((int)(((byte)(0)))), ((int)(((byte)(64)))));
       this.mnuDoc.Cursor = System.Windows.Forms.Cursors.Hand;
       this.mnuDoc.File = "";
-      this.mnuDoc.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.NONE;
+      this.mnuDoc.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.None;
       this.mnuDoc.FileErrorInfo = "";
       this.mnuDoc.FileErrorTitle = "";
       this.mnuDoc.Font = new System.Drawing.Font("Arial", 11.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
@@ -303,7 +303,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
       this.mnuConfig.ColorOn = System.Drawing.Color.FromArgb(((int)(((byte)(0)))), ((int)(((byte)(0)))), ((int)(((byte)(64)))));
       this.mnuConfig.Cursor = System.Windows.Forms.Cursors.Hand;
       this.mnuConfig.File = "";
-      this.mnuConfig.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.NONE;
+      this.mnuConfig.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.None;
       this.mnuConfig.FileErrorInfo = "";
       this.mnuConfig.FileErrorTitle = "";
       this.mnuConfig.Font = new System.Drawing.Font("Arial", 11.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
@@ -328,7 +328,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
       this.mnuSetup.ColorOn = System.Drawing.Color.FromArgb(((int)(((byte)(0)))), ((int)(((byte)(0)))), ((int)(((byte)(64)))));
       this.mnuSetup.Cursor = System.Windows.Forms.Cursors.Hand;
       this.mnuSetup.File = "";
-      this.mnuSetup.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.NONE;
+      this.mnuSetup.FileError = Belnotor.Applications.Controls.ExtendedLabelMenuItem.ErrorType.None;
       this.mnuSetup.FileErrorInfo = "";
       this.mnuSetup.FileErrorTitle = "";
       this.mnuSetup.Font = new System.Drawing.Font("Arial", 11.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));

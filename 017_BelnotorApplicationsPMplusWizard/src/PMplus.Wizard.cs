@@ -1019,7 +1019,7 @@ public class WizardBase
 
                     if (control is ExtendedNavigatorControl)
                     {
-                        (control as ExtendedNavigatorControl).ActivateLinkLabelItems(activate: true, m_currentPageNr);
+                        (control as ExtendedNavigatorControl).ActivateLinkLabelItems(active: true, m_currentPageNr);
                     }
                 }
 
@@ -1123,7 +1123,7 @@ public class WizardBase
                         if (WizardDialog != null)
                         {
                             WizardDialog.ButtonAValue = false;
-                            WizardDialog.ShowDialogForm(ExtendedDialog.DialogType.Question, ExtendedDialog.ButtonsType.YesNo, useMsgTags: true, Res.StrResManager);
+                            WizardDialog.ShowDialogForm(ExtendedDialog.DialogType.Question, ExtendedDialog.ButtonsType.YesNo, showHelpButton: true, Res.StrResManager);
                             if (WizardDialog.ButtonAValue)
                             {
                                 CloseResult = PageCloseMode.Close;

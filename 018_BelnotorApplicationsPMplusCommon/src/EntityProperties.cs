@@ -132,7 +132,13 @@ namespace Belnotor.Applications.PMplus.Common
             BemAligned = 26,  // PMalignedDimension
             BemLineAngular = 27,  // PMPointAngularDimension
             BemArcAngular = 28,  // PMArcAngularDimension
-            GroupBem = 29  // PMgroupBem
+            GroupBem = 29,  // PMgroupBem
+            ColorLegend = 30,
+            Frame = 31,
+            Map = 32,
+            StaticEntities = 33,
+            Symbol = 34,
+            TimeLine = 35
         }
 
         /* ***********************
@@ -147,6 +153,18 @@ namespace Belnotor.Applications.PMplus.Common
             Text = 3,  // Text, Textfeld, Gruppentext
             Circle = 4,  // Punkt, Kreis, Ellipse, GruppeKreis, Bogen, GruppeBogen
             Bem = 5,  // Maßzahltext, Bemaßung, Gruppenbemaßung
+            Data = 6,
+            DataOnRequest = 7,
+            ThematicPolluter = 8,
+            ExtractData = 9,
+            DataBranch = 10,
+            Immission = 11,
+            FigureSymbol = 12,
+            FigureHatchBorder = 13,
+            FigureRec = 14,
+            FigureName = 15,
+            FigurePicture = 16,
+            FigureTable = 17,
         }
 
         public CadObjectGroup GetCadObjectGroupByPropertyType()
@@ -274,7 +292,17 @@ namespace Belnotor.Applications.PMplus.Common
             Layout = 30,
             Position = 31,
             InsertPointX = 32,
-            InsertPointY = 33
+            InsertPointY = 33,
+            Reference = 34,
+            FigureReference = 35,
+            IsMultiLine = 36,
+            ObjectCaption = 37,
+            InsertionPoint = 38,
+            Block = 39,
+            DwgFile = 40,
+            HatchMultiple = 41,
+            PmKlasse = 42,
+            XRefEntityHandle = 43
         }
 
         public EntityPropertyType EntityPropertyTypeByString(string defItm)

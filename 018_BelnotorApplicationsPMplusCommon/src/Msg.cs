@@ -53,7 +53,15 @@ namespace Belnotor.Applications.PMplus.Common
             /// <summary>
             /// Cancel, Fragezeichen
             /// </summary>
-            Cancel
+            Cancel,
+
+            /// <summary>
+            /// Namen der Aufrufer: Information = Info, Exclamation = Warning, YesNo = Question, Critical = Error
+            /// </summary>
+            Information = Info,
+            Exclamation = Warning,
+            YesNo = Question,
+            Critical = Error
         }
 
         #region public Funktionen zum Ausgeben der Meldungen

@@ -290,6 +290,14 @@ namespace Belnotor.Applications.PMplus.Common
         /// <summary>
         /// Fügt über tag einen neuen Wert im aktuellen String ein, kann auch als Absatz eingefügt werden.
         /// </summary>
+        public bool AddResTextValue(int resValue, bool addLine)
+        {
+            return this.AddResTextValue(resValue, addLine, false);
+        }
+
+        /// <summary>
+        /// Fügt über tag einen neuen Wert im aktuellen String ein, kann auch als Absatz eingefügt werden.
+        /// </summary>
         public bool AddResTextValue(int resValue, bool addLine, bool blank)
         {
             bool blnErr = false;
@@ -388,6 +396,11 @@ namespace Belnotor.Applications.PMplus.Common
             {
             }
             return blnErr;
+        }
+
+        public bool AddFormatedTextLine(string textValue, bool addLine)
+        {
+            return this.AddFormatedTextLine(textValue, addLine, false);
         }
 
         public bool AddFormatedTextLine(string textValue, bool addLine, bool scrollToEnd)

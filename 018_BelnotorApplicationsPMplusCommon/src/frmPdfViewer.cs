@@ -13,7 +13,7 @@ namespace Belnotor.Applications.PMplus.Common
 	/// <summary>
 	/// Stellt ein Formular mit Web-Control anzeigen
 	/// </summary>
-    public class frmPdfViewer: ExtendedForm
+    public partial class frmPdfViewer: ExtendedForm
     {
         /// <summary>
         /// The page lookup keys on each member's hash code, which for this int-based enum is its
@@ -63,7 +63,54 @@ namespace Belnotor.Applications.PMplus.Common
             wizblockimport,
             license,
             manufacturerinfo,
-            licenseinfo
+            licenseinfo,
+            wizlayoutproperties,
+            wizlayoutpropertiesproto,
+            wiztoolsactions,
+            wiztoolslayout,
+            wiztoolslayoutselection,
+            wiztoolsmoveobjs,
+            // Names used by the dialogs of the add-in; each has the value of its dialog's page
+            fsSecurity = attribdb,
+            Einstellungen = settings,
+            KonfigListeCloseSolid = configlist,
+            LAY = layoutdetails,
+            CHM_Optionen = options,
+            Abschlussprotokoll = wizaddlayoutproto,
+            SVASymbols = attribfields,
+            Bibliothek = library,
+            Blockverwaltung = blockselect,
+            DataSetting = dataconnection,
+            DialogeCfrmAttributeDatabase = datatest,
+            Kartenbezeichnung = mapnames,
+            CoordinateMasterModelHelpID = coordinatesmodel,
+            AddMapLaps = maplaps,
+            Drucken = plotten,
+            ZuschnitteoptimierungEinfuehrung = wizaddlayout,
+            PMplusROBAW = wizareapage,
+            RefWizBlockFiles = wizblockfiles,
+            WizardBlockImport = wizblockimport,
+            ParameterKartenerstellung = wizcreatemaps,
+            hgsV = wizfiledialog,
+            Wizard = wizlayoutblock,
+            Undefined = wizlayoutend,
+            Hilfe = wizlayoutobj,
+            Managerhandbuch = wizlayoutopt,
+            Menu_Layoutobjekte_erstellen = wizlayoutpview,
+            UserHelf = layoutwiz,
+            CAD = wizlayoutproperties,
+            Installation = wizlayoutpropertiesproto,
+            Layouts = wizmanagemaps,
+            Wizard_Parameter = wizparam,
+            Wizard_Protokoll = wizproto,
+            Wizard_Ergebnis = wizresult,
+            Wizard_StartseiteWillkommen = wizstartpage,
+            Wiz_Startpage = wizstartpageks,
+            Vorlage_2_auswaehlen = wiztemplate,
+            ExportMenu = wiztoolsactions,
+            DocEnglish = wiztoolslayout,
+            ToolsAndCAMSetting = wiztoolslayoutselection,
+            ToolsMoveObjs = wiztoolsmoveobjs
         }
 
         /// <summary>

@@ -20,7 +20,14 @@ namespace Belnotor.Applications.PMplus.Common
         {
             cancel = 0,
             save = 1,
-            nosave = 2
+            nosave = 2,
+            // Names used by the add-in's callers
+            Abbruch = cancel,
+            Ja = save,
+            yes = save,
+            SaveChanges = save,
+            Nein = nosave,
+            SaveNoChange = nosave
         }
         private SaveAction m_returnValue;
 
