@@ -5,11 +5,16 @@ cd "$(dirname "$0")"
 need=()
 command -v mono >/dev/null || need+=(mono-complete)
 command -v xvfb-run >/dev/null || need+=(xvfb xauth)
+command -v gcc >/dev/null || need+=(gcc)
 if [ ${#need[@]} -gt 0 ]; then
   export DEBIAN_FRONTEND=noninteractive
   apt-get update -qq
   apt-get install -y -qq "${need[@]}" >/dev/null
 fi
 export MONO_IOMAP=all
+# Native licence stand-ins (stubs/ESGO, stubs/HLVDD): Mono finds DllImport("X") as libX.so beside the assembly.
+mkdir -p out
+gcc -shared -fPIC -o out/libESGO.dll.so stubs/ESGO/esgo.c
+gcc -shared -fPIC -o out/libHLVDD.DLL.so stubs/HLVDD/hlvdd.c
 dotnet build PMplus.sln -nologo -v:q -clp:ErrorsOnly
 xvfb-run -a dotnet test PMplus.sln --no-build -nologo

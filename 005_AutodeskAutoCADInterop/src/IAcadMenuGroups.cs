@@ -9,7 +9,6 @@ namespace Autodesk.AutoCAD.Interop
 {
     [ComImport]
     [Guid("77293000-2927-4C86-90BC-C9F3C6B7834C")]
-    [TypeIdentifier]
     [DefaultMember("Item")]
     public interface IAcadMenuGroups : IEnumerable
     {

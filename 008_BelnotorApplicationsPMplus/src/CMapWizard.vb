@@ -238,8 +238,8 @@ Public Class CMapWizard
 
             ' Starting beyond page 2 clears the template selection.
             If (initPage > 2) Then
-                m_fTemplate.cbxTemplates.SelectedIndex = -1
-                m_fTemplate.cbxTemplates.Text = ""
+                m_fTemplate.cboLayout.SelectedIndex = -1
+                m_fTemplate.cboLayout.Text = ""
             End If
 
             Do

@@ -37,11 +37,21 @@ Public Enum MapActions
 End Enum
 
 ''' <summary>
-''' WizardpageControl.ButtonValue: 1 after Weiter, 0 after Abbrechen.
+''' WizardpageControl.ButtonValue: 1 after Weiter (Fertigstellen), 0 after Abbrechen, -1 after Zurück.
 ''' </summary>
 Public Enum PageButtons
+    Zurueck = -1
     Abbrechen = 0
     Weiter = 1
+End Enum
+
+''' <summary>
+''' Pages of the layout wizard before its end page (CLayoutWizard.InitWizardObjects): block, blocks, attributes.
+''' </summary>
+Public Enum LayoutWizardPage
+    Block = 6
+    Bloecke = 7
+    Attribute = 8
 End Enum
 
 ''' <summary>
@@ -49,4 +59,14 @@ End Enum
 ''' </summary>
 Public Enum FormButtons
     SaveButton = 1
+End Enum
+
+''' <summary>
+''' Navigator items of the layout wizard (page numbers, see CLayoutWizard.InitWizardObjects): the
+''' title-block attribute page, and the range from the layout objects to the end page that needs a layout.
+''' </summary>
+Public Enum eCADEditorType
+    InsertLayout = 3
+    InsertStempel = 8
+    DeleteLayout = 9
 End Enum

@@ -173,7 +173,7 @@ Public Class CfrmLegendenLayout
         Dim ret As New List(Of String)
         Try
             'Aktuelles Verzeichniss ermitteln LayoutTemplates
-            Dim dirName As String = basMain.Def.GetTypenDictionary.Item(Data.TypenDictionary.eRowType.LayoutTemplate).Item(Data.TypenDictionary.eColumnType.Description)
+            Dim dirName As String = basMain.Def.GetTypenDictionary.Item(8)(1)
             ' If the configured description is an absolute path, Path.Combine ignores the data
             ' folder.
             dirName = IO.Path.Combine(basMain.Config.Daten, dirName)
@@ -284,7 +284,7 @@ Public Class CfrmLegendenLayout
     Public Function EditTemplateFile() As Boolean
         Dim ret As Boolean = False
         Try
-            Dim fileName As String = basMain.Def.GetTypenDictionary.Item(Data.TypenDictionary.eRowType.LayoutTemplate).Item(Data.TypenDictionary.eColumnType.Description)
+            Dim fileName As String = basMain.Def.GetTypenDictionary.Item(8)(1)
             fileName = IO.Path.Combine(basMain.Config.Daten, fileName)
             ' The path names the template folder, so the shell opens it rather than a single file.
             System.Diagnostics.Process.Start(fileName)

@@ -31,7 +31,7 @@ Public Class frmWizLayoutAttribPage
         Wizard.WizardBase.CloseQuestionTextTag = "1501"
 
         ' Seite zurück
-        If WizardControl.ButtonValue = Wizard.WizardpageControl.ButtonValueEnum.BackButtonValue Then
+        If WizardControl.ButtonValue = PageButtons.Zurueck Then
             Wizard.WizardBase.CurrentPage = 8
 
             ' Back goes to page 8, or to page 7 when navigator item 7 is not enabled.
@@ -41,7 +41,7 @@ Public Class frmWizLayoutAttribPage
         End If
 
         ' Seite weiter
-        If WizardControl.ButtonValue = Wizard.WizardpageControl.ButtonValueEnum.NextButtonValue Then
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
 
             ' Any error while saving is swallowed, so closing the page never stops on it.
             Try

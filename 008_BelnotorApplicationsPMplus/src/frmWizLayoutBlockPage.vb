@@ -69,13 +69,13 @@ Public Class frmWizLayoutBlockPage
 
         ' Cancel asks for confirmation, except when a position button set Forced to close the page
         ' for placement.
-        If WizardControl.ButtonValue = ExtendedMessageBox.MessageButtons.Cancel And WizardBase.CloseMode <> WizardBase.PageCloseMode.Forced Then
+        If WizardControl.ButtonValue = PageButtons.Abbrechen And WizardBase.CloseMode <> WizardBase.PageCloseMode.Forced Then
             WizardBase.CloseMode = WizardBase.PageCloseMode.AskBeforeClose
             WizardBase.CloseQuestionTextTag = "1501" 'wirklich abbrechen
         End If
 
         'Daten nur übernehmen wenn auch OK gewählt wurde
-        If WizardControl.ButtonValue = ExtendedMessageBox.MessageButtons.OK Then
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
 
             Dim msgBox As ExtendedMessageBox = New ExtendedMessageBox(WizardBase.Res.StrResManager)
             Dim xTmp As Integer

@@ -45,18 +45,18 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) _
 Handles Me.FormClosing
 
         basRessourcen.SaveFormsettings(Me)
-        ' Back from this page goes to the nearest enabled earlier page: Psaulen first, then
-        ' Nischen, then Farbe_Bemass. Navigator items are checked at PageNr - 1.
-        If WizardControl.ButtonValue = Wizard.WizardpageControl.Button.Back Then
-            Wizard.WizardBase.CurrentPage() = Wizard.WizardBase.PageNr.MSeminar_Psaulen
-            If Not m_navctl.IsItemEnabled(Wizard.WizardBase.PageNr.MSeminar_Psaulen - 1) Then
-                Wizard.WizardBase.CurrentPage() = Wizard.WizardBase.PageNr.MSeminar_Nischen
-                If Not m_navctl.IsItemEnabled(Wizard.WizardBase.PageNr.MSeminar_Nischen - 1) Then
-                    Wizard.WizardBase.CurrentPage() = Wizard.WizardBase.PageNr.MSeminar_Farbe_Bemass
+        ' Back from this page goes to the nearest enabled earlier page: attributes first, then
+        ' blocks, then block. Navigator items are checked at PageNr - 1.
+        If WizardControl.ButtonValue = PageButtons.Zurueck Then
+            Wizard.WizardBase.CurrentPage() = LayoutWizardPage.Attribute
+            If Not m_navctl.IsItemEnabled(LayoutWizardPage.Attribute - 1) Then
+                Wizard.WizardBase.CurrentPage() = LayoutWizardPage.Bloecke
+                If Not m_navctl.IsItemEnabled(LayoutWizardPage.Bloecke - 1) Then
+                    Wizard.WizardBase.CurrentPage() = LayoutWizardPage.Block
                 End If
             End If
         End If
-        If WizardControl.ButtonValue = Wizard.WizardpageControl.Button.Save Then
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
             ' The layout is regenerated before Viewports.Count is read, so AutoEditDetails is
             ' decided on the regenerated state.
             basWizard.CadLayout.RegenLayout(True)

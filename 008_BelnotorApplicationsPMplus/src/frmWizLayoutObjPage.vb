@@ -62,12 +62,12 @@ Public Class frmWizLayoutObjPage
         SaveFormsettings(Me)
         ' A close for a corner pick uses AbbrechenEckpunkte, so the cancel question is not asked
         ' for it.
-        If WizardControl.ButtonValue = WizardBase.PageButton.Cancel And Not (WizardBase.CloseMode = WizardBase.PageCloseMode.AbbrechenEckpunkte) Then
+        If WizardControl.ButtonValue = PageButtons.Abbrechen And Not (WizardBase.CloseMode = WizardBase.PageCloseMode.AbbrechenEckpunkte) Then
             'Drückt der Benutzer den Button X (schließen), so muss die Frage vor dem Schließen des Formulars gestellt werden
             WizardBase.CloseMode = WizardBase.PageCloseMode.Abbrechen
             WizardBase.CloseQuestionTextTag = "1501"
         End If
-        If WizardControl.ButtonValue = WizardBase.PageButton.Weiter Then
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
             'Gibt es bereits einen Rahmen, Faltmarken oder Blattrand, handelt es sich um eine Aktualisierung 
             ValidateExistsObjects()
 

@@ -72,12 +72,12 @@ Public Class frmWizLayoutPViewPage
         SaveFormsettings(Me)
         ' A close started by btnEckpunkte carries JigOnly and must not be turned into a cancel
         ' with a confirmation question.
-        If (CType(WizardControl.ButtonValue, Common.resMessages.MsgBtn) = Common.resMessages.MsgBtn.Cancel And Not Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.JigOnly) Then
+        If (WizardControl.ButtonValue = PageButtons.Abbrechen And Not Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.JigOnly) Then
             Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Cancel
             Wizard.WizardBase.CloseQuestionTextTag = "1501"
         End If
         Dim allowed As Boolean = True
-        If WizardControl.ButtonValue = Common.resMessages.MsgBtn.Ok Then
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
             'Überprüfung nur, wenn sie auch gespeichert werden sollen
             If chkNoView.Checked Then
                 Dim nameExists As Boolean = False 'Name vorhanden, andere Ref!
@@ -187,7 +187,7 @@ Public Class frmWizLayoutPViewPage
                 ' Cancelling the close keeps the page open. Abort and return value 0 tell the
                 ' wizard the step did not complete.
                 e.Cancel = True
-                WizardControl.ButtonValue = Common.resMessages.MsgBtn.Cancel
+                WizardControl.ButtonValue = PageButtons.Abbrechen
                 Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Abort
                 Wizard.WizardBase.FormReturnValue = 0
             End If
@@ -398,7 +398,7 @@ Public Class frmWizLayoutPViewPage
     Private Function FillMassstab() As Boolean
         ' On Error Resume Next lets the option scale be set even if filling the list fails.
         On Error Resume Next
-        FillMStabComboBox(Me.cboMStab)
+        FillMStabComboBox(Me.cboMStab, False)
 
         CType(Me.cboMStab, ComboBox).Text = Def.Optionen.MStab
     End Function

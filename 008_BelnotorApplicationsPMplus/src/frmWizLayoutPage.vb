@@ -530,14 +530,14 @@ Public Class frmWizLayoutPage
                 ' The insert-stamp item stays disabled while the layout has no stamp or its stamp
                 ' has no attributes.
                 If Not CadLayout.StempelExists() Then
-                    m_navctl.EnabledLinkLabelItems(False, CAD.eCADEditorType.InsertStempel)
+                    m_navctl.EnabledLinkLabelItems(False, eCADEditorType.InsertStempel)
                 ElseIf Not CadLayout.Stempel.AttributesExists() Then
-                    m_navctl.EnabledLinkLabelItems(False, CAD.eCADEditorType.InsertStempel)
+                    m_navctl.EnabledLinkLabelItems(False, eCADEditorType.InsertStempel)
                 End If
             Else
                 ' Disabling affects only the insert and delete layout items; the others keep their
                 ' state.
-                m_navctl.EnabledLinkLabelItems(False, CAD.eCADEditorType.InsertLayout, CAD.eCADEditorType.DeleteLayout)
+                m_navctl.EnabledLinkLabelItems(False, eCADEditorType.InsertLayout, eCADEditorType.DeleteLayout)
             End If
 
 

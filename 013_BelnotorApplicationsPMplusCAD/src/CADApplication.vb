@@ -36,7 +36,7 @@ Public Class CADApplication
         End If
     End Function
 
-    Public Function GetAcadApp() As AcadDocument
+    Public Function GetAcadApp() As AcadApplication
         Return AcadApp
     End Function
     ''' <summary>
@@ -703,7 +703,7 @@ Public Class CADApplication
         If extension.ToLower = "pdf" Then
             Return VbPlotPdf(fileName)
         Else
-            Return VbExport(fileName, extension, selObjects)
+            Return VbExport(fileName, extension, selObjects?.SelectionSet)
         End If
 
     End Function

@@ -2064,7 +2064,7 @@ errh:
     Public Function VbCopyLayout(ByVal layoutName As String) As Boolean
         Dim errorcode As Boolean
 
-        If VbCopyLayout(LayoutObj, layoutName) Is Nothing Then
+        If VbCopyLayout(LayoutObj.Layout, layoutName) Is Nothing Then
             errorcode = True
         Else
             errorcode = False

@@ -23,7 +23,6 @@ namespace Autodesk.AutoCAD.Interop
 #endif
         internal readonly List<AcadDocumentClass> Docs = new List<AcadDocumentClass>();
         internal AcadDocumentClass Active;
-        internal readonly Dictionary<string, string> Settings = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
 
         /// <summary>The settings file of the stand-in (support path, profile, menu groups, persistent variables), shared by all programs of the user.</summary>
         public static string SettingsFile =>
@@ -33,22 +32,33 @@ namespace Autodesk.AutoCAD.Interop
         /// <summary>Starts the stand-in with one new, empty drawing.</summary>
         public AcadApplicationClass()
         {
-            if (File.Exists(SettingsFile))
-                foreach (var line in File.ReadAllLines(SettingsFile))
-                {
-                    int i = line.IndexOf('=');
-                    if (i > 0) Settings[line.Substring(0, i)] = line.Substring(i + 1);
-                }
             Active = new AcadDocumentClass(this, "Drawing1.dwg");
             Docs.Add(Active);
+        }
+
+        /// <summary>The settings as the file holds them now (another program may have changed them).</summary>
+        internal Dictionary<string, string> Settings
+        {
+            get
+            {
+                var d = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+                if (File.Exists(SettingsFile))
+                    foreach (var line in File.ReadAllLines(SettingsFile))
+                    {
+                        int i = line.IndexOf('=');
+                        if (i > 0) d[line.Substring(0, i)] = line.Substring(i + 1);
+                    }
+                return d;
+            }
         }
 
         internal string GetSetting(string key, string def) => Settings.TryGetValue(key, out var v) ? v : def;
         internal void SetSetting(string key, string value)
         {
-            if (value == null) Settings.Remove(key); else Settings[key] = value;
+            var d = Settings;
+            if (value == null) d.Remove(key); else d[key] = value;
             Directory.CreateDirectory(System.IO.Path.GetDirectoryName(SettingsFile));
-            File.WriteAllLines(SettingsFile, Settings.Select(kv => kv.Key + "=" + kv.Value));
+            File.WriteAllLines(SettingsFile, d.Select(kv => kv.Key + "=" + kv.Value));
         }
         /// <summary>Variables the CAD program keeps in the user's profile rather than in the drawing.</summary>
         internal bool IsAppVariable(string name) => name == "TRUSTEDPATHS" || name == "FILEDIA";

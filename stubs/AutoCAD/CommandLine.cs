@@ -7,7 +7,10 @@ namespace Autodesk.AutoCAD.Interop.Common
     {
         internal static void Run(AcadDocumentClass doc, string command)
         {
-            var tokens = new Queue<string>(command.Replace("\n", "\r").Split('\r'));
+            // Each return ends an answer; text after the last return is taken as one more answer.
+            var parts = command.Replace("\n", "\r").Split('\r').ToList();
+            if (parts[parts.Count - 1] == "") parts.RemoveAt(parts.Count - 1);
+            var tokens = new Queue<string>(parts);
             Func<string, string> next = prompt =>
             {
                 if (tokens.Count > 0) return tokens.Dequeue().Trim();
@@ -106,12 +109,14 @@ namespace Autodesk.AutoCAD.Interop.Common
             }
         }
 
+        /// <summary>ROTATE: objects, base point, angle in degrees; an empty answer cancels.</summary>
         static void Rotate(AcadDocumentClass doc, Func<string, string> next)
         {
             var ents = Pick(doc, next).ToList();
-            var basePoint = AcadUtilityClass.ParsePoint(next("Base point: "));
-            double angle = double.Parse(next("Rotation angle: "), CultureInfo.InvariantCulture) * Math.PI / 180;
-            foreach (var e in ents) e.Rotate(basePoint, angle);
+            string basePoint = ents.Count == 0 ? "" : next("Base point: ");
+            string angle = basePoint == "" ? "" : next("Rotation angle: ");
+            if (angle == "") return;
+            foreach (var e in ents) e.Rotate(AcadUtilityClass.ParsePoint(basePoint), double.Parse(angle, CultureInfo.InvariantCulture) * Math.PI / 180);
         }
     }
 }

@@ -40,7 +40,7 @@ namespace Autodesk.AutoCAD.Interop
             ViewportsTable.AddNamed("AcDbViewportTableRecord", "*Active");
             foreach (var kv in new Dictionary<string, object> {
                 ["CLAYER"] = "0", ["TEXTSTYLE"] = "Standard", ["TEXTSIZE"] = 2.5, ["CMLSTYLE"] = "STANDARD", ["CMLSCALE"] = 1.0,
-                ["MEASUREMENT"] = (short)1, ["LUNITS"] = (short)2, ["LUPREC"] = (short)4, ["AUNITS"] = (short)0, ["AUPREC"] = (short)0,
+                ["MEASUREMENT"] = (short)1, ["LUNITS"] = (short)2, ["LUPREC"] = (short)4, ["AUNITS"] = (short)0, ["ANGDIR"] = (short)0, ["AUPREC"] = (short)0,
                 ["SNAPMODE"] = (short)0, ["SNAPUNIT"] = new[] { 10.0, 10.0 }, ["REGENMODE"] = (short)1, ["BACKGROUNDPLOT"] = (short)2,
                 ["VIEWCTR"] = new[] { 0.0, 0.0, 0.0 }, ["VIEWSIZE"] = 297.0, ["SCREENSIZE"] = new[] { 1600.0, 900.0 }, ["TILEMODE"] = (short)1,
                 ["INSUNITS"] = (short)4, ["INSBASE"] = new[] { 0.0, 0.0, 0.0 } }) Vars[kv.Key] = kv.Value;
@@ -65,7 +65,8 @@ namespace Autodesk.AutoCAD.Interop
 
         // --- the database
         public AcadModelSpace ModelSpace => (AcadModelSpace)BlocksTable.Find("*Model_Space");
-        public AcadPaperSpace PaperSpace => (AcadPaperSpace)(activeLayout.ModelType ? lastPaperLayout : activeLayout).Block;
+        public AcadPaperSpace PaperSpace => (AcadPaperSpace)(activeLayout.ModelType ? LayoutsTable.Children.Contains(lastPaperLayout) ? lastPaperLayout
+            : LayoutsTable.Children.OfType<AcadLayoutClass>().First(l => !l.ModelType) : activeLayout).Block;
         public AcadBlocks Blocks => BlocksTable;
         public AcadLayers Layers => LayersTable;
         public AcadLayouts Layouts => LayoutsTable;
@@ -87,8 +88,7 @@ namespace Autodesk.AutoCAD.Interop
             {
                 var c = o.Clone();
                 var target = Owner as AcadObjectClass ?? o.Owner;
-                if (target is AcadDocumentClass d && d != this) { d.Register(c, target, true); }
-                else Register(c, target, true);
+                target.Doc.Register(c, target, true);
                 made.Add(c);
             }
             return made.ToArray();
@@ -114,22 +114,25 @@ namespace Autodesk.AutoCAD.Interop
                 activePViewport = null; MSpace = false;
             }
         }
+        /// <summary>Model space when the Model layout is current (TILEMODE 1), else paper space; MSpace is the model space of a paper-space viewport.</summary>
         public AcActiveSpace ActiveSpace
         {
-            get => activeLayout.ModelType || MSpace ? AcActiveSpace.acModelSpace : AcActiveSpace.acPaperSpace;
+            get => activeLayout.ModelType ? AcActiveSpace.acModelSpace : AcActiveSpace.acPaperSpace;
             set
             {
-                if (value == AcActiveSpace.acModelSpace && !activeLayout.ModelType && activePViewport != null) return;
+                if (!LayoutsTable.Children.Contains(lastPaperLayout)) lastPaperLayout = LayoutsTable.Children.OfType<AcadLayoutClass>().First(l => !l.ModelType);
                 ActiveLayout = value == AcActiveSpace.acModelSpace ? (AcadLayout)LayoutsTable.Item("Model") : lastPaperLayout;
             }
         }
         public bool MSpace { get; set; }
         public AcadPViewport ActivePViewport
         {
-            get => activePViewport ?? throw Fail("No active viewport");
+            get => activePViewport ?? (activeLayout.ModelType ? null : CurrentSpaceOfLayout.OfType<AcadPViewportClass>().FirstOrDefault()) ?? throw Fail("No active viewport");
             set => activePViewport = value;
         }
-        internal AcadPViewportClass ZoomViewport => !activeLayout.ModelType && MSpace ? activePViewport as AcadPViewportClass : null;
+        /// <summary>The paper-space viewport whose view zooming and VIEWCTR/VIEWSIZE work on (model space of a layout), or null.</summary>
+        internal AcadPViewportClass ZoomViewport => !activeLayout.ModelType && MSpace
+            ? (AcadPViewportClass)activePViewport ?? CurrentSpaceOfLayout.OfType<AcadPViewportClass>().FirstOrDefault() : null;
 
         public object GetVariable(string Name)
         {
@@ -138,10 +141,18 @@ namespace Autodesk.AutoCAD.Interop
             if (n == "VIEWCTR" && vp != null) return vp.ViewCenter;
             if (n == "VIEWSIZE" && vp != null) return vp.Height / vp.CustomScale;
             if (n == "CTAB") return activeLayout.Name;
+            if (n == "EXTMIN" || n == "EXTMAX")
+            {
+                // Extents of the current layout's space; an empty space gives the CAD program's inverted extents.
+                var pts = ((AcadBlockClass)activeLayout.Block).Children.OfType<AcadEntityClass>().SelectMany(e => e.Pts()).ToList();
+                if (pts.Count == 0) return n == "EXTMIN" ? new[] { 1e20, 1e20, 1e20 } : new[] { -1e20, -1e20, -1e20 };
+                Func<int, double> pick = k => n == "EXTMIN" ? pts.Min(p => p[k]) : pts.Max(p => p[k]);
+                return new[] { pick(0), pick(1), pick(2) };
+            }
             if (n == "DWGNAME") return name;
             if (n == "DWGPREFIX") return Path == "" ? "" : Path + System.IO.Path.DirectorySeparatorChar;
             if (n == "CVPORT") return (short)(vp != null ? 3 : activeLayout.ModelType ? 2 : 1);
-            if (App.Settings.ContainsKey("Var." + n)) return App.GetSetting("Var." + n, "");
+            if (App.IsAppVariable(n)) return n == "FILEDIA" ? (object)short.Parse(App.GetSetting("Var." + n, "1")) : App.GetSetting("Var." + n, "");
             return Vars.TryGetValue(n, out var v) ? (v is double[] d ? d.Clone() : v) : null;
         }
 
@@ -208,6 +219,6 @@ namespace Autodesk.AutoCAD.Interop
 
         /// <summary>The entities of the current space (the active layout's block).</summary>
         internal IEnumerable<AcadEntityClass> CurrentSpace =>
-            ((AcadBlockClass)(ActiveSpace == AcActiveSpace.acModelSpace ? (AcadBlock)ModelSpace : activeLayout.Block)).Children.OfType<AcadEntityClass>();
+            ((AcadBlockClass)(activeLayout.ModelType || MSpace ? (AcadBlock)ModelSpace : activeLayout.Block)).Children.OfType<AcadEntityClass>();
     }
 }

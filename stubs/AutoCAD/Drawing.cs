@@ -32,6 +32,7 @@ namespace Autodesk.AutoCAD.Interop.Common
                 case "AcDbSortentsTable": return new AcadSortentsTableClass();
                 case "AcDbLine": return new AcadLineClass();
                 case "AcDbCircle": return new AcadCircleClass();
+                case "AcDbArc": return new AcadArcClass();
                 case "AcDbPoint": return new AcadPointClass();
                 case "AcDbPolyline": return new AcadLWPolylineClass();
                 case "AcDbMline": return new AcadMLineClass();
@@ -166,8 +167,9 @@ namespace Autodesk.AutoCAD.Interop.Common
                         break;
                 }
             }
-            // Standard objects the saved drawing no longer had are removed.
-            foreach (var o in doc.All.Where(o => !seen.Contains(o) && !(o.Owner is AcadDocumentClass)).ToList()) o.Delete();
+            // Standard objects missing from a table that the file lists are removed (a hand-written file may list none).
+            var listed = new HashSet<AcadObjectClass>(seen.Select(o => o.Owner));
+            foreach (var o in doc.All.Where(o => !seen.Contains(o) && listed.Contains(o.Owner) && o.Owner.Owner is AcadDocumentClass).ToList()) o.Delete();
             if (ctab != null) doc.ActiveLayout = doc.LayoutsTable.Item(ctab);
         }
 

@@ -32,7 +32,11 @@ namespace Autodesk.AutoCAD.Interop.Common
         internal AcadEntityClass(string kind, string dxf) : base(kind) { DxfName = dxf; }
 
         public string EntityName => Kind;
-        public string Layer { get => G("Layer", "0"); set => P["Layer"] = value; }
+        public string Layer
+        {
+            get => G("Layer", "0");
+            set => P["Layer"] = ((AcadLayerClass)Doc.LayersTable.Find(value) ?? throw Fail("Layer not found: " + value)).Name;
+        }
         public string Linetype { get => G("Linetype", "ByLayer"); set => P["Linetype"] = value; }
         public double LinetypeScale { get => G("LinetypeScale", 1.0); set => P["LinetypeScale"] = value; }
         public int Lineweight { get => G("Lineweight", -1); set => P["Lineweight"] = value; }
@@ -123,6 +127,23 @@ namespace Autodesk.AutoCAD.Interop.Common
         public double Radius { get => G("Radius", 0.0); set => P["Radius"] = value; }
         internal override IEnumerable<double[]> Pts() => Geo.ArcPoints(Pt("Center"), Radius, Radius, 0, 0, 2 * Math.PI);
         internal override void Transform(Func<double[], double[]> f, double rot, double scale) { P["Center"] = f(Pt("Center")); Radius *= scale; }
+    }
+
+    /// <summary>An arc (from a drawing file; the callers add none): counter-clockwise from StartAngle to EndAngle.</summary>
+    public class AcadArcClass : AcadEntityClass, AcadArc
+    {
+        public AcadArcClass() : base("AcDbArc", "ARC") { }
+        public object Center { get => Pt("Center"); set => SetPt("Center", value); }
+        public double Radius { get => G("Radius", 0.0); set => P["Radius"] = value; }
+        public double StartAngle { get => G("StartAngle", 0.0); set => P["StartAngle"] = value; }
+        public double EndAngle { get => G("EndAngle", 0.0); set => P["EndAngle"] = value; }
+        public object StartPoint => Geo.Rotate(new[] { Pt("Center")[0] + Radius, Pt("Center")[1], Pt("Center")[2] }, Pt("Center"), StartAngle);
+        public object EndPoint => Geo.Rotate(new[] { Pt("Center")[0] + Radius, Pt("Center")[1], Pt("Center")[2] }, Pt("Center"), EndAngle);
+        internal override IEnumerable<double[]> Pts() => Geo.ArcPoints(Pt("Center"), Radius, Radius, 0, StartAngle, EndAngle);
+        internal override void Transform(Func<double[], double[]> f, double rot, double scale)
+        {
+            P["Center"] = f(Pt("Center")); Radius *= scale; StartAngle += rot; EndAngle += rot;
+        }
     }
 
     public class AcadPointClass : AcadEntityClass, AcadPoint

@@ -27,6 +27,7 @@ namespace Autodesk.AutoCAD.Interop.Common
 
         T Add<T>(T e, Action<T> set) where T : AcadEntityClass
         {
+            e.Doc = Doc;
             e.P["Layer"] = Convert.ToString(Doc.GetVariable("CLAYER"));
             set(e);
             Doc.Register(e, this, true);
@@ -178,7 +179,8 @@ namespace Autodesk.AutoCAD.Interop.Common
         public override void Delete()
         {
             if (ModelType) throw Fail("The model layout cannot be deleted");
-            ((AcadObjectClass)Block).Delete();
+            if (Doc.ActiveLayout == this) Doc.ActiveSpace = AcActiveSpace.acModelSpace;
+            (Block as AcadObjectClass)?.Delete();
             base.Delete();
         }
     }
@@ -280,6 +282,7 @@ namespace Autodesk.AutoCAD.Interop.Common
         public AcadBlocksClass() : base("Blocks") { }
         public AcadBlock Add(object InsertionPoint, string Name)
         {
+            if (Find(Name) is AcadBlock existing) return existing;
             var b = AddNamed("Block", Name);
             ((AcadBlockClass)b).Origin = InsertionPoint;
             return b;
@@ -336,7 +339,9 @@ namespace Autodesk.AutoCAD.Interop.Common
         {
             if (Find(Name) != null) throw Fail("Duplicate layout name: " + Name);
             var block = new AcadPaperSpaceClass();
-            block.P["Name"] = "*Paper_Space" + Doc.BlocksTable.Children.Count(b => b is AcadPaperSpaceClass);
+            string name = "*Paper_Space";
+            for (int n = 0; Doc.FindBlock(name) != null; n++) name = "*Paper_Space" + n;
+            block.P["Name"] = name;
             Doc.Register(block, Doc.BlocksTable, true);
             var l = AddNamed("AcDbLayout", Name);
             ((AcadLayoutClass)l).P["Block"] = block.Handle;

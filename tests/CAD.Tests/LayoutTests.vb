@@ -1,0 +1,41 @@
+Imports Autodesk.AutoCAD.Interop.Common
+
+Public Class LayoutTests
+    ''' <summary>A layout with viewport, frame and stamp, as the layout wizard builds it.</summary>
+    Private Function NewPlan(name As String) As CLayout
+        Dim lay As CLayout = Cad().Layout
+        Assert.False(lay.AddLayoutByName(name, True, True))
+        Dim pos As New CPosition("20", "180", "10", "10", "0", "0")
+        Assert.NotEqual("", lay.AddViewport("Plan", pos, "0", 500, False))
+        Assert.NotEqual("", lay.AddLayoutPolyline(CLayout.PolylineType.Rahmen, pos, "0", 0.5))
+        Assert.NotEqual("", lay.InsertBlock(CLayout.BlockType.Stempel, StempelId, 1, 0))
+        Return lay
+    End Function
+
+    <Fact>
+    Public Sub CreateLayout_WithViewportFrameAndStamp_ReadBackFromDrawing()
+        NewPlan("Plan A")
+
+        ' A fresh CLayout finds the objects again through their extended data.
+        Dim read As CLayout = Cad().LayoutByName("Plan A")
+        Assert.True(read.ViewportExists())
+        Assert.True(read.PolylineExists(CLayout.PolylineType.Rahmen))
+        Assert.NotNull(read.Stempel)
+        Assert.Equal("Plan", read.GetViewportNames().Values.Single())
+    End Sub
+
+    <Fact>
+    Public Sub CopyRenameDelete_KeepTheLayoutObjects()
+        NewPlan("Plan B")
+        Assert.False(Cad().CopyLayout("Plan B", "Plan B2"))
+        Dim copy As CLayout = Cad().LayoutByName("Plan B2")
+        Assert.NotNull(copy.Stempel)
+        Assert.True(copy.ViewportExists())
+
+        Assert.False(copy.RenameLayout("Plan C"))
+        Assert.Contains("Plan C", Cad().LayoutList())
+        Assert.False(copy.DeleteLayout())
+        Assert.DoesNotContain("Plan C", Cad().LayoutList())
+        Assert.DoesNotContain("Plan B2", Cad().LayoutList())
+    End Sub
+End Class

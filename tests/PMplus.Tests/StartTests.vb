@@ -1,0 +1,126 @@
+Imports Autodesk.AutoCAD.Interop
+Imports Autodesk.AutoCAD.Interop.Common
+Imports Xunit
+
+''' <summary>
+''' The add-in as the CAD program runs it: the CAD stand-in holds the drawing, IApplication.New runs the start
+''' sequence on a fresh home folder (HOME, XDG_CONFIG_HOME = %AppData% under Mono), and the commands are called
+''' on the IApplication. Dialogs are driven from a timer that ticks inside their modal loop.
+''' </summary>
+Public Class StartTests
+    Implements IDisposable
+
+    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_cad As New AcadApplicationClass()
+    Private ReadOnly m_shown As New List(Of String)
+    Private m_answer As Func(Of Form, Boolean)
+    Private WithEvents m_timer As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        Directory.CreateDirectory(m_home)
+        Environment.SetEnvironmentVariable("HOME", m_home)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
+        Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = m_cad
+        m_timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_timer.Stop()
+        Environment.SetEnvironmentVariable("HOME", m_oldHome)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
+        Directory.Delete(m_home, True)
+    End Sub
+
+    ''' <summary>
+    ''' Records each dialog that opens; m_answer acts on it (True when done), else it is cancelled.
+    ''' </summary>
+    Private Sub m_timer_Tick(sender As Object, e As EventArgs) Handles m_timer.Tick
+        Dim dlg As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        If dlg Is Nothing Then Return
+        If m_shown.Count = 0 OrElse m_shown.Last() <> dlg.Name Then m_shown.Add(dlg.Name)
+        If m_answer Is Nothing OrElse Not m_answer(dlg) Then dlg.DialogResult = DialogResult.Cancel : dlg.Close()
+    End Sub
+
+    Private Function StartAddin() As IApplication
+        Return New IApplication()
+    End Function
+
+    <Fact>
+    Public Sub Start_FreshHome_RunsSequenceToTheEnd_AndWritesDataFiles()
+        Dim addin As IApplication = StartAddin()
+
+        ' The licence stand-ins refuse; the start tutorial (AssistentStart "1" on a first start) was shown.
+        Assert.True(basMain.ActiveLicense < 0)
+        Assert.Contains(m_shown, Function(n) n = "frmStartTutorial" OrElse n.Contains("StartTutorial"))
+        Assert.True(File.Exists(basMain.m_dataApp.ConfigUserDataFile))
+        Assert.StartsWith(m_home, basMain.m_dataApp.ConfigUserDataFile)
+        Assert.True(File.Exists(basMain.m_dataApp.DefDataFile))
+        Assert.True(File.Exists(basMain.m_dataApp.ControlSettingsFile))
+        Assert.NotNull(basMain.AcadObj)
+        ' The option check found the standard configuration of PMplusDef.xml selected.
+        Assert.Equal(basMain.Config.AktKonfigId, basMain.Def.Optionen.OptionsId.ToString())
+
+        ' An ungated command runs: the system settings dialog opens.
+        m_shown.Clear()
+        addin.PM_System()
+        Assert.Contains("frmEinstellung", m_shown)
+    End Sub
+
+    <Fact>
+    Public Sub RefusedLicence_GatedCommandsOnlyRepeatTheLookup()
+        Dim addin As IApplication = StartAddin()
+        Dim layouts As Integer = m_cad.ActiveDocument.Layouts.Count
+        Dim objects As Integer = m_cad.ActiveDocument.ModelSpace.Count
+        m_shown.Clear()
+
+        addin.PM_LayoutWizard()
+        addin.PM_LayoutDetails()
+        addin.PM_LayoutsPlotten()
+        addin.PM_AddAttributes()
+        Assert.Null(addin.PM_AddLayouts())
+        addin.PM_LayoutTools()
+        addin.PM_MapWizard()
+        addin.PM_MapNumbers()
+        addin.PM_Coordinates()
+        addin.PM_CoordinatesModel()
+        addin.PM_DataConnection()
+        addin.PM_Bibliothek()
+        addin.PM_UpdateModelTexts()
+        Assert.Equal(CfrmLegenden.LegItemsAction.None, addin.PM_LegendItems())
+        addin.PM_LegendPosition()
+        addin.PM_LegendOptionen()
+
+        Assert.True(basMain.ActiveLicense < 0)
+        Assert.Empty(m_shown)
+        Assert.Equal(layouts, m_cad.ActiveDocument.Layouts.Count)
+        Assert.Equal(objects, m_cad.ActiveDocument.ModelSpace.Count)
+    End Sub
+
+    <Fact>
+    Public Sub LicensedStart_AddAttributes_PutsTheAttributeIntoTheDrawing()
+        Dim addin As IApplication = StartAddin()
+        ' What GetPMplusLicenses answers for a granted licence.
+        basMain.ActiveLicense = 1
+        m_answer = Function(dlg)
+                       Dim f As frmAddAttribute = TryCast(dlg, frmAddAttribute)
+                       If f Is Nothing Then Return False
+                       f.txtAttribute.Text = "Projekt"
+                       f.txtAttKey.Text = "PROJEKT"
+                       f.txtHoehe.Text = "2.5"
+                       f.cmdOK.PerformClick()
+                       Return True
+                   End Function
+        Dim oldIn As TextReader = Console.In
+        Console.SetIn(New StringReader("10,20" & vbLf))
+        Try
+            addin.PM_AddAttributes()
+        Finally
+            Console.SetIn(oldIn)
+        End Try
+
+        Dim att As AcadAttribute = m_cad.ActiveDocument.ModelSpace.Cast(Of AcadEntity)().OfType(Of AcadAttribute)().Single()
+        Assert.Equal("PROJEKT", att.TagString)
+        Assert.Equal("Projekt", att.PromptString)
+    End Sub
+End Class
