@@ -1,5 +1,4 @@
 Imports Belnotor.Applications.PMplus.Common
-Imports Belnotor.Applications.PMplus.WinForm.Controls
 Imports Belnotor.Applications.PMplus.Data
 
 ''' <summary>
@@ -801,7 +800,7 @@ ErrorHandler:
             If m_resMan Is Nothing Then
                 m_resMan = New Common.Resource(Config.Language)
             End If
-            Call New Controls.ExtendedMessageBox(m_resMan.StrResManager).MsgBox(Controls.ExtendedMessageBox.MessageType.Information, msgTag)
+            Call New Controls.ExtendedMessageBox(m_resMan.StrResManager).MsgBox(Controls.ExtendedMessageBox.MessageType.Info, msgTag)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -426,7 +426,7 @@ TrapError:
                 Dim res As New Resource(Config.Language)
 
                 Dim _extMsgBox = New ExtendedMessageBox(res.StrResManager)
-                If _extMsgBox.MsgBox(ExtendedMessageBox.MessageType.SaveCancel, 2783) = Windows.Forms.DialogResult.Yes Then
+                If _extMsgBox.MsgBox(ExtendedMessageBox.MessageType.Question, 2783) = Windows.Forms.DialogResult.Yes Then
                     'Targetpath name
                     Dim dstBackup As String = dst & ".bak"
                     'Create Directory one time

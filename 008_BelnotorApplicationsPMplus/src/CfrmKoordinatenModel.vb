@@ -363,10 +363,10 @@ ErrorHandler:
                     If intCreated_East > 0 Then
                         colReplace.Add(intCreated_East.ToString())
                         m_msgObj.ReplaceList = colReplace
-                        m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.information, 6564)
+                        m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Info, 6564)
                     Else
                         m_msgObj.ReplaceList = colReplace
-                        m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.information, 6565)
+                        m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Info, 6565)
                     End If
                     m_msgObj.ReplaceList = Nothing
                 Else
@@ -377,7 +377,7 @@ ErrorHandler:
 				mfrmKoordinatenModel.Close()
 				
 			Catch ex As Exception
-				m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.critical, 6563)
+				m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Error, 6563)
 				Return True
 			End Try
 			
@@ -542,12 +542,12 @@ ErrorHandler:
 
                         colReplace.Add(intCreated_East.ToString())
                         m_msgObj.ReplaceList = colReplace
-                        m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.information, 6558)
+                        m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Info, 6558)
 
                     Else
 
                         m_msgObj.ReplaceList = colReplace
-                        m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.information, 6559)
+                        m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Info, 6559)
 
                     End If
 
@@ -560,7 +560,7 @@ ErrorHandler:
             End If
 
         Catch ex As Exception
-            m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.critical, 6557)
+            m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Error, 6557)
         End Try
 
         '*** Angelegte Drawing-Instanz wieder löschen,

@@ -812,7 +812,7 @@ L0:
                     vpType.Add(layName)
                     msgBx.ReplaceList = vpType
 
-                    msgBx.MsgBox(MessageType.Error_, 1509)
+                    msgBx.MsgBox(MessageType.Error, 1509)
                     RenameViewport = True
                 End If
             End If
@@ -1077,7 +1077,7 @@ L0:
                                 msgBx.MsgBox(MessageType.Info, 1517)
                             Else
                                 msgBx.ReplaceList = Nothing
-                                msgBx.MsgBox(MessageType.Error_, 1518)
+                                msgBx.MsgBox(MessageType.Error, 1518)
                             End If
                         End If
                     Else
@@ -1085,14 +1085,14 @@ L0:
                         ' the selected viewport has no model polyline.
                         vpVpType.Add(mfrmLayDetails.lstViewports.SelectedItems(0).Text)
                         msgBx.ReplaceList = vpVpType
-                        msgBx.MsgBox(MessageType.Error_, 1516)
+                        msgBx.MsgBox(MessageType.Error, 1516)
                     End If
 
 
                 Else
                     vpVpType.Add(mfrmLayDetails.lstViewports.SelectedItems(0).Text)
                     msgBx.ReplaceList = vpVpType
-                    msgBx.MsgBox(MessageType.Error_, 1515)
+                    msgBx.MsgBox(MessageType.Error, 1515)
 
 
                 End If
@@ -1126,7 +1126,7 @@ L0:
                     Dim vpType As New List(Of String)
                     vpType.Add(mfrmLayDetails.lstViewports.SelectedItems(0).Text)
                     msgBx.ReplaceList = vpType
-                    msgBx.MsgBox(MessageType.Error_, 1515)
+                    msgBx.MsgBox(MessageType.Error, 1515)
                 End If
             End If
 

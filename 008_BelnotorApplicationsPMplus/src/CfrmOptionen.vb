@@ -231,10 +231,10 @@ L0:
         mfrmOptionen.txtFMarke_Linienbreite.Text = basMain.Def.Optionen.FMarke_Linienbreite
 
         'Maßstab-CBO-Pläne
-        mfrmOptionen.cboMStab.SetValue(basMain.Def.Optionen.MStab, ExtendedComboBox.ValueType.Numeric)
+        mfrmOptionen.cboMStab.SetValue(basMain.Def.Optionen.MStab, ExtendedComboBox.ValueType.Integer)
 
         'Maßstab-CBO-Übersichtsplan
-        mfrmOptionen.cboMStabUeb.SetValue(basMain.Def.Optionen.MStabUeb, ExtendedComboBox.ValueType.Numeric)
+        mfrmOptionen.cboMStabUeb.SetValue(basMain.Def.Optionen.MStabUeb, ExtendedComboBox.ValueType.Integer)
 
         Select Case basMain.Def.Optionen.Ausrichtung
             ' Values other than 0 and 1 leave both options as they were after the previous

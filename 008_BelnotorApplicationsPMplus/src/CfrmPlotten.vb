@@ -3,7 +3,6 @@ Imports Belnotor.Applications.PMplus.CAD
 Imports Belnotor.Applications.PMplus.Common
 Imports Belnotor.Applications.PMplus.Data
 Imports Belnotor.Applications.PMplus.Wizard
-Imports ExtendedControls
 Imports System.Drawing
 Imports System.Windows.Forms
 

@@ -109,7 +109,7 @@ Partial Class frmWizAddLayoutProtocol
         Me.WizardpageControlProto.NextButtonTag = "5213"
         Me.WizardpageControlProto.NextButtonText = "&Fertigstellen"
         Me.WizardpageControlProto.NextJumpPage = 0
-        Me.WizardpageControlProto.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Protocol
+        Me.WizardpageControlProto.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Report
         Me.WizardpageControlProto.ProgressBarCustomText = Nothing
         Me.WizardpageControlProto.ProgressBarHeight = 16
         Me.WizardpageControlProto.ProgressBarTextColor = System.Drawing.Color.Black

@@ -4,7 +4,6 @@ Option Explicit On
 Imports System.IO
 Imports Belnotor.Applications.PMplus.Common
 Imports Belnotor.Applications.PMplus.Common.Resource
-Imports Belnotor.Applications.PMplus.DLicense
 
 Public Class CfrmBlockSelection
 

@@ -54,7 +54,7 @@ Module basConfig
                     addTxtLst.Add(Def.Optionen.Option)
                     dlg.SetRichTextBoxResValues(m_res.StrResManager, 1399, addTxtLst, CType(2, Controls.ExtendedDialog.AddTextType))
                 End If
-                dlg.ShowDialogForm(Controls.ExtendedDialog.DialogType.Warning1, Controls.ExtendedDialog.ButtonsType.BtnA, False, Nothing)
+                dlg.ShowDialogForm(Controls.ExtendedDialog.DialogType.Warning, Controls.ExtendedDialog.ButtonsType.OK, False, Nothing)
                 dlg = Nothing
             End If
 
@@ -85,11 +85,11 @@ Module basConfig
                 dlg.PictureBoxIcon2.Visible = True
                 dlg.PictureBoxIcon2.Top = 75
                 dlg.SetFocusedButton(dlg.ButtonB)
-                dlg.ShowDialogForm(ExtendedDialog.DialogType.Warning1, ExtendedDialog.ButtonsType.BtnAB, False, m_res.StrResManager)
+                dlg.ShowDialogForm(ExtendedDialog.DialogType.Warning, ExtendedDialog.ButtonsType.OKCancel, False, m_res.StrResManager)
                 DialogInCorrectOptionId = dlg.ButtonBValue
             Else
                 dlg.SetDialogTags(1403, 1405, 1404, 1402)
-                dlg.ShowDialogForm(Controls.ExtendedDialog.DialogType.Warning1, Controls.ExtendedDialog.ButtonsType.BtnA, False, m_res.StrResManager)
+                dlg.ShowDialogForm(Controls.ExtendedDialog.DialogType.Warning, Controls.ExtendedDialog.ButtonsType.OK, False, m_res.StrResManager)
             End If
             dlg = Nothing
 

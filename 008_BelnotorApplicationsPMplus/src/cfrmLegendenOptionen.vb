@@ -2446,7 +2446,7 @@ Public Class CfrmLegendenOptionen
                     End If
                 End If
             Else
-                newMsgBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Information, 4716)
+                newMsgBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 4716)
             End If
         Catch ex As Exception
             retValue = True
@@ -2508,7 +2508,7 @@ Public Class CfrmLegendenOptionen
                     End If
                 End If
             Else
-                newMsgBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Information, 4716)
+                newMsgBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 4716)
             End If
         Catch ex As Exception
             retValue = True

@@ -1565,7 +1565,7 @@ Public Class CfrmLegendenTable
         ' Selektion sperren
         If nError Then
             Dim mbox As ExtendedMessageBox = New ExtendedMessageBox(m_resMan.StrResManager)
-            mbox.MsgBox(ExtendedMessageBox.MessageType.Information, 6065)
+            mbox.MsgBox(ExtendedMessageBox.MessageType.Info, 6065)
         End If
 
         Return False

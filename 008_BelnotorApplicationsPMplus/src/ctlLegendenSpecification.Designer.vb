@@ -214,7 +214,7 @@ Partial Class ctlLegendenSpecification
         Me.lvProperties.CorrectionY = 0
         Me.lvProperties.FullRowSelect = True
         Me.lvProperties.HideSelection = False
-        Me.lvProperties.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Start
+        Me.lvProperties.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lvProperties.LabelEdit = True
         Me.lvProperties.Location = New System.Drawing.Point(1, 21)
         Me.lvProperties.MultiSelect = False
@@ -257,7 +257,7 @@ Partial Class ctlLegendenSpecification
         Me.lvCaptdionDef.FullRowSelect = True
         Me.lvCaptdionDef.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
         Me.lvCaptdionDef.HideSelection = False
-        Me.lvCaptdionDef.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Start
+        Me.lvCaptdionDef.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lvCaptdionDef.LabelEdit = True
         Me.lvCaptdionDef.Location = New System.Drawing.Point(1, 21)
         Me.lvCaptdionDef.MultiSelect = False

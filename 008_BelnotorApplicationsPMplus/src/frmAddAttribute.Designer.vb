@@ -314,7 +314,7 @@ Partial Class frmAddAttribute
         Me.txtFind.DialogTitle = "Datei wählen"
         Me.txtFind.ErrorTag = ""
         Me.txtFind.ErrorText = "Ungültiger Wert!"
-        Me.txtFind.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.String
+        Me.txtFind.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtFind.InvalidChar = ""
         Me.txtFind.InvalidCharTag = ""
         Me.txtFind.Location = New System.Drawing.Point(98, 147)
@@ -469,7 +469,7 @@ Partial Class frmAddAttribute
         Me.txtAttKey.DialogTitle = "Datei wählen"
         Me.txtAttKey.ErrorTag = ""
         Me.txtAttKey.ErrorText = "Ungültiger Wert!"
-        Me.txtAttKey.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.String
+        Me.txtAttKey.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtAttKey.InvalidChar = ""
         Me.txtAttKey.InvalidCharTag = ""
         Me.txtAttKey.Location = New System.Drawing.Point(98, 180)
@@ -505,7 +505,7 @@ Partial Class frmAddAttribute
         Me.txtAttribute.DialogTitle = "Datei wählen"
         Me.txtAttribute.ErrorTag = ""
         Me.txtAttribute.ErrorText = "Ungültiger Wert!"
-        Me.txtAttribute.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.String
+        Me.txtAttribute.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtAttribute.InvalidChar = ""
         Me.txtAttribute.InvalidCharTag = ""
         Me.txtAttribute.Location = New System.Drawing.Point(98, 207)
@@ -540,7 +540,7 @@ Partial Class frmAddAttribute
         Me.cboAlignment.DialogTitle = "Datei wählen"
         Me.cboAlignment.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboAlignment.FormattingEnabled = True
-        Me.cboAlignment.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.String
+        Me.cboAlignment.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboAlignment.InvalidChar = ""
         Me.cboAlignment.InvalidCharTag = ""
         Me.cboAlignment.Location = New System.Drawing.Point(333, 22)
@@ -578,7 +578,7 @@ Partial Class frmAddAttribute
         Me.txtHoehe.ErrorTag = ""
         Me.txtHoehe.ErrorText = "Ungültiger Wert!"
         Me.txtHoehe.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Decimal
+        Me.txtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtHoehe.InvalidChar = ""
         Me.txtHoehe.InvalidCharTag = ""
         Me.txtHoehe.Location = New System.Drawing.Point(86, 22)
@@ -615,7 +615,7 @@ Partial Class frmAddAttribute
         Me.cboAngle.DialogTag = ""
         Me.cboAngle.DialogTitle = "Datei wählen"
         Me.cboAngle.FormattingEnabled = True
-        Me.cboAngle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Decimal
+        Me.cboAngle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Float
         Me.cboAngle.InvalidChar = ""
         Me.cboAngle.InvalidCharTag = ""
         Me.cboAngle.Items.AddRange(New Object() {"0", "90", "180", "270"})

@@ -101,7 +101,7 @@ Partial Class frmAddBasisElement
         Me.txtDesignation.ErrorHandlerTag = "300"
         Me.txtDesignation.ErrorTag = ""
         Me.txtDesignation.ErrorText = "Ungültiger Wert!"
-        Me.txtDesignation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.VType_Text
+        Me.txtDesignation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtDesignation.InvalidChar = ""
         Me.txtDesignation.InvalidCharTag = ""
         Me.txtDesignation.Location = New System.Drawing.Point(12, 28)

@@ -89,9 +89,9 @@ Public Class frmAddBasisElement
                 Dim messageBox As New Controls.ExtendedMessageBox(m_resMan.StrResManager)
                 Select Case m_basisType
                     Case BasisType.Layer
-                        messageBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Information, 5197)
+                        messageBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 5197)
                     Case BasisType.Textstyle
-                        messageBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Information, 5198)
+                        messageBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 5198)
                 End Select
             End If
         End If

@@ -117,7 +117,7 @@ Partial Class frmAttributeDataField
         Me.lstAttributes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lstAttributes.FullRowSelect = True
         Me.lstAttributes.HideSelection = False
-        Me.lstAttributes.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.RigtToCursor
+        Me.lstAttributes.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Right
         Me.lstAttributes.LabelEdit = True
         Me.lstAttributes.Location = New System.Drawing.Point(0, 0)
         Me.lstAttributes.MultiSelect = False
@@ -145,7 +145,7 @@ Partial Class frmAttributeDataField
         Me.lstDatafields.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lstDatafields.FullRowSelect = True
         Me.lstDatafields.HideSelection = False
-        Me.lstDatafields.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.RigtToCursor
+        Me.lstDatafields.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Right
         Me.lstDatafields.LabelEdit = True
         Me.lstDatafields.Location = New System.Drawing.Point(0, 0)
         Me.lstDatafields.MultiSelect = False
@@ -263,7 +263,7 @@ Partial Class frmAttributeDataField
         '
         Me.cboNumFormat.DisplayMember = "Text"
         Me.cboNumFormat.FormattingEnabled = True
-        Me.cboNumFormat.InputType = Belnotor.Applications.Controls.ExtendedFormatComboBox.ValueType.Numeric
+        Me.cboNumFormat.InputType = Belnotor.Applications.Controls.ExtendedFormatComboBox.ValueType.Text
         Me.cboNumFormat.ItemBlankText = "#"
         Me.cboNumFormat.ItemTags = "9060;;9020;;9021;;9022;;9023;"
         Me.cboNumFormat.ItemValues = ""

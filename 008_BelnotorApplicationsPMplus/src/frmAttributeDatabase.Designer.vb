@@ -302,7 +302,7 @@ Partial Class frmAttributeDatabase
         Me.lstDataConnection.CorrectionY = 0
         Me.lstDataConnection.FullRowSelect = True
         Me.lstDataConnection.HideSelection = False
-        Me.lstDataConnection.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.TopRight
+        Me.lstDataConnection.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Right
         Me.lstDataConnection.LabelEdit = True
         Me.lstDataConnection.Location = New System.Drawing.Point(0, 0)
         Me.lstDataConnection.MultiSelect = False
@@ -417,7 +417,7 @@ Partial Class frmAttributeDatabase
         Me.lstDatafields.CorrectionY = 0
         Me.lstDatafields.FullRowSelect = True
         Me.lstDatafields.HideSelection = False
-        Me.lstDatafields.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.TopRight
+        Me.lstDatafields.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Right
         Me.lstDatafields.LabelEdit = True
         Me.lstDatafields.Location = New System.Drawing.Point(0, 0)
         Me.lstDatafields.MultiSelect = False

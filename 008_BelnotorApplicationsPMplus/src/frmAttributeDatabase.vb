@@ -1,8 +1,4 @@
-Imports Belnotor.Applications.Progress
-Imports Belnotor.Applications.Common
-Imports Belnotor.Applications.Types.PMplusTypes
 Imports System.Windows.Forms
-Imports Ressourcen = Belnotor.Applications.PMplus.My.Resources.Strings
 Imports Belnotor.Applications.Controls
 Imports System.ComponentModel
 

@@ -224,7 +224,7 @@ Partial Class frmBibliothek
         Me.txtRotation.ErrorHandlerTag = "300"
         Me.txtRotation.ErrorTag = ""
         Me.txtRotation.ErrorText = "Ungültiger Wert!"
-        Me.txtRotation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnValue
+        Me.txtRotation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtRotation.InvalidChar = ""
         Me.txtRotation.InvalidCharTag = ""
         Me.txtRotation.Location = New System.Drawing.Point(78, 19)
@@ -304,7 +304,7 @@ Partial Class frmBibliothek
         Me.txtScaleZ.ErrorHandlerTag = "300"
         Me.txtScaleZ.ErrorTag = ""
         Me.txtScaleZ.ErrorText = "Ungültiger Wert!"
-        Me.txtScaleZ.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnValue
+        Me.txtScaleZ.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtScaleZ.InvalidChar = ""
         Me.txtScaleZ.InvalidCharTag = ""
         Me.txtScaleZ.Location = New System.Drawing.Point(78, 92)
@@ -339,7 +339,7 @@ Partial Class frmBibliothek
         Me.txtScaleX.ErrorHandlerTag = "300"
         Me.txtScaleX.ErrorTag = ""
         Me.txtScaleX.ErrorText = "Ungültiger Wert!"
-        Me.txtScaleX.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnValue
+        Me.txtScaleX.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtScaleX.InvalidChar = ""
         Me.txtScaleX.InvalidCharTag = ""
         Me.txtScaleX.Location = New System.Drawing.Point(78, 46)
@@ -374,7 +374,7 @@ Partial Class frmBibliothek
         Me.txtScaleY.ErrorHandlerTag = "300"
         Me.txtScaleY.ErrorTag = ""
         Me.txtScaleY.ErrorText = "Ungültiger Wert!"
-        Me.txtScaleY.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnValue
+        Me.txtScaleY.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtScaleY.InvalidChar = ""
         Me.txtScaleY.InvalidCharTag = ""
         Me.txtScaleY.Location = New System.Drawing.Point(78, 69)
@@ -462,7 +462,7 @@ Partial Class frmBibliothek
         Me.txtInsertZ.ErrorHandlerTag = "300"
         Me.txtInsertZ.ErrorTag = ""
         Me.txtInsertZ.ErrorText = "Ungültiger Wert!"
-        Me.txtInsertZ.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnValue
+        Me.txtInsertZ.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtInsertZ.InvalidChar = ""
         Me.txtInsertZ.InvalidCharTag = ""
         Me.txtInsertZ.Location = New System.Drawing.Point(78, 66)
@@ -497,7 +497,7 @@ Partial Class frmBibliothek
         Me.txtInsertX.ErrorHandlerTag = "300"
         Me.txtInsertX.ErrorTag = ""
         Me.txtInsertX.ErrorText = "Ungültiger Wert!"
-        Me.txtInsertX.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnValue
+        Me.txtInsertX.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtInsertX.InvalidChar = ""
         Me.txtInsertX.InvalidCharTag = ""
         Me.txtInsertX.Location = New System.Drawing.Point(78, 20)
@@ -532,7 +532,7 @@ Partial Class frmBibliothek
         Me.txtInsertY.ErrorHandlerTag = "300"
         Me.txtInsertY.ErrorTag = ""
         Me.txtInsertY.ErrorText = "Ungültiger Wert!"
-        Me.txtInsertY.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnValue
+        Me.txtInsertY.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtInsertY.InvalidChar = ""
         Me.txtInsertY.InvalidCharTag = ""
         Me.txtInsertY.Location = New System.Drawing.Point(78, 43)
@@ -896,7 +896,7 @@ Partial Class frmBibliothek
         Me.txtFind.ErrorHandlerTag = "300"
         Me.txtFind.ErrorTag = ""
         Me.txtFind.ErrorText = "Ungültiger Wert!"
-        Me.txtFind.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnString
+        Me.txtFind.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtFind.InvalidChar = ""
         Me.txtFind.InvalidCharTag = ""
         Me.txtFind.Location = New System.Drawing.Point(487, 396)
@@ -932,7 +932,7 @@ Partial Class frmBibliothek
         Me.txtType.ErrorHandlerTag = "300"
         Me.txtType.ErrorTag = ""
         Me.txtType.ErrorText = "Ungültiger Wert!"
-        Me.txtType.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnString
+        Me.txtType.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtType.InvalidChar = ""
         Me.txtType.InvalidCharTag = ""
         Me.txtType.Location = New System.Drawing.Point(284, 31)
@@ -968,7 +968,7 @@ Partial Class frmBibliothek
         Me.txtFile.ErrorHandlerTag = "300"
         Me.txtFile.ErrorTag = ""
         Me.txtFile.ErrorText = "Ungültiger Wert!"
-        Me.txtFile.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ftnString
+        Me.txtFile.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtFile.InvalidChar = ""
         Me.txtFile.InvalidCharTag = ""
         Me.txtFile.Location = New System.Drawing.Point(283, 77)
@@ -1005,7 +1005,7 @@ Partial Class frmBibliothek
         Me.cboType.DialogTitle = "Datei wählen"
         Me.cboType.FormattingEnabled = True
         Me.cboType.GenerateKeys = True
-        Me.cboType.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.ftnString
+        Me.cboType.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboType.InvalidChar = ""
         Me.cboType.InvalidCharTag = ""
         Me.cboType.Location = New System.Drawing.Point(282, 31)

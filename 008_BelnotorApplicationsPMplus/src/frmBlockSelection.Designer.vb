@@ -82,7 +82,7 @@ Partial Class frmBlockSelection
         Me.lstBlocks.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lstBlocks.FullRowSelect = True
         Me.lstBlocks.HideSelection = False
-        Me.lstBlocks.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.BottomLeft
+        Me.lstBlocks.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lstBlocks.LabelEdit = True
         Me.lstBlocks.Location = New System.Drawing.Point(0, 0)
         Me.lstBlocks.MultiSelect = False
@@ -194,7 +194,7 @@ Partial Class frmBlockSelection
         Me.txtFind.DialogTitle = "Datei wählen"
         Me.txtFind.ErrorTag = ""
         Me.txtFind.ErrorText = "Ungültiger Wert!"
-        Me.txtFind.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.String
+        Me.txtFind.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtFind.InvalidChar = ""
         Me.txtFind.InvalidCharTag = ""
         Me.txtFind.Location = New System.Drawing.Point(61, 298)

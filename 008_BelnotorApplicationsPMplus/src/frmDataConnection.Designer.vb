@@ -216,7 +216,7 @@ Partial Class frmDataConnection
         Me.txtFind.DialogTitle = "Datei wählen"
         Me.txtFind.ErrorTag = ""
         Me.txtFind.ErrorText = "Ungültiger Wert!"
-        Me.txtFind.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.AlphaNumeric
+        Me.txtFind.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtFind.InvalidChar = ""
         Me.txtFind.InvalidCharTag = ""
         Me.txtFind.Location = New System.Drawing.Point(65, 285)

@@ -129,7 +129,7 @@ Partial Class frmDataTest
         Me.attribute.DialogTag = ""
         Me.attribute.DialogTitle = "Datei wählen"
         Me.attribute.HeaderText = "Attribut"
-        Me.attribute.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.All
+        Me.attribute.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.attribute.InvalidChar = ""
         Me.attribute.InvalidCharTag = ""
         Me.attribute.MaxLength = 32767
@@ -161,7 +161,7 @@ Partial Class frmDataTest
         Me.field.DialogTag = ""
         Me.field.DialogTitle = "Datei wählen"
         Me.field.HeaderText = "Bezeichnung"
-        Me.field.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.All
+        Me.field.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.field.InvalidChar = ""
         Me.field.InvalidCharTag = ""
         Me.field.MaxLength = 32767
@@ -193,7 +193,7 @@ Partial Class frmDataTest
         Me.value.DialogTag = ""
         Me.value.DialogTitle = "Datei wählen"
         Me.value.HeaderText = "Wert"
-        Me.value.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.All
+        Me.value.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.value.InvalidChar = ""
         Me.value.InvalidCharTag = ""
         Me.value.MaxLength = 32767
@@ -270,7 +270,7 @@ Partial Class frmDataTest
         Me.ExtendedDataGridViewTextBoxColumn1.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn1.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn1.HeaderText = "Attribut"
-        Me.ExtendedDataGridViewTextBoxColumn1.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.All
+        Me.ExtendedDataGridViewTextBoxColumn1.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn1.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn1.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn1.MaxLength = 32767
@@ -302,7 +302,7 @@ Partial Class frmDataTest
         Me.ExtendedDataGridViewTextBoxColumn2.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn2.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn2.HeaderText = "Bezeichnung"
-        Me.ExtendedDataGridViewTextBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.All
+        Me.ExtendedDataGridViewTextBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn2.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn2.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn2.MaxLength = 32767
@@ -334,7 +334,7 @@ Partial Class frmDataTest
         Me.ExtendedDataGridViewTextBoxColumn3.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn3.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn3.HeaderText = "Wert"
-        Me.ExtendedDataGridViewTextBoxColumn3.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.All
+        Me.ExtendedDataGridViewTextBoxColumn3.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn3.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn3.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn3.MaxLength = 32767

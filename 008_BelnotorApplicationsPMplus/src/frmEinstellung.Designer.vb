@@ -211,7 +211,7 @@ Partial Friend Class frmEinstellung
         Me.txtLegendSettings.ErrorTag = ""
         Me.txtLegendSettings.ErrorText = "Ungültiger Wert!"
         Me.txtLegendSettings.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtLegendSettings.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.FolderName
+        Me.txtLegendSettings.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Folder
         Me.txtLegendSettings.InvalidChar = ""
         Me.txtLegendSettings.InvalidCharTag = ""
         Me.txtLegendSettings.Location = New System.Drawing.Point(6, 119)
@@ -249,7 +249,7 @@ Partial Friend Class frmEinstellung
         Me.txtUpdateDays.ErrorHandlerTag = "300"
         Me.txtUpdateDays.ErrorTag = ""
         Me.txtUpdateDays.ErrorText = "Ungültiger Wert!"
-        Me.txtUpdateDays.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Number
+        Me.txtUpdateDays.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtUpdateDays.InvalidChar = ""
         Me.txtUpdateDays.InvalidCharTag = ""
         Me.txtUpdateDays.Location = New System.Drawing.Point(340, 273)
@@ -329,7 +329,7 @@ Partial Friend Class frmEinstellung
         Me.txtScaleFactor.ErrorHandlerTag = "300"
         Me.txtScaleFactor.ErrorTag = ""
         Me.txtScaleFactor.ErrorText = "Ungültiger Wert!"
-        Me.txtScaleFactor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DecimalNumber
+        Me.txtScaleFactor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtScaleFactor.InvalidChar = ""
         Me.txtScaleFactor.InvalidCharTag = ""
         Me.txtScaleFactor.Location = New System.Drawing.Point(340, 221)
@@ -477,7 +477,7 @@ Partial Friend Class frmEinstellung
         Me.txtBibli.ErrorTag = ""
         Me.txtBibli.ErrorText = "Ungültiger Wert!"
         Me.txtBibli.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtBibli.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.FolderName
+        Me.txtBibli.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Folder
         Me.txtBibli.InvalidChar = ""
         Me.txtBibli.InvalidCharTag = ""
         Me.txtBibli.Location = New System.Drawing.Point(6, 25)
@@ -549,7 +549,7 @@ Partial Friend Class frmEinstellung
         Me.txtTemp.ErrorTag = ""
         Me.txtTemp.ErrorText = "Ungültiger Wert!"
         Me.txtTemp.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtTemp.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.FolderName
+        Me.txtTemp.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Folder
         Me.txtTemp.InvalidChar = ""
         Me.txtTemp.InvalidCharTag = ""
         Me.txtTemp.Location = New System.Drawing.Point(6, 166)
@@ -592,7 +592,7 @@ Partial Friend Class frmEinstellung
         Me.txtDaten.ErrorTag = ""
         Me.txtDaten.ErrorText = "Ungültiger Wert!"
         Me.txtDaten.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtDaten.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.FileName
+        Me.txtDaten.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.File
         Me.txtDaten.InvalidChar = ""
         Me.txtDaten.InvalidCharTag = ""
         Me.txtDaten.Location = New System.Drawing.Point(6, 72)
@@ -733,7 +733,7 @@ Partial Friend Class frmEinstellung
         Me.DataGridViewTextBoxColumn2.DialogTag = ""
         Me.DataGridViewTextBoxColumn2.DialogTitle = "Datei wählen"
         Me.DataGridViewTextBoxColumn2.HeaderText = "Offset X"
-        Me.DataGridViewTextBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.DecimalNumber
+        Me.DataGridViewTextBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Float
         Me.DataGridViewTextBoxColumn2.InvalidChar = ""
         Me.DataGridViewTextBoxColumn2.InvalidCharTag = ""
         Me.DataGridViewTextBoxColumn2.MaxLength = 32767
@@ -767,7 +767,7 @@ Partial Friend Class frmEinstellung
         Me.DataGridViewTextBoxColumn3.DialogTag = ""
         Me.DataGridViewTextBoxColumn3.DialogTitle = "Datei wählen"
         Me.DataGridViewTextBoxColumn3.HeaderText = "Offset Y"
-        Me.DataGridViewTextBoxColumn3.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.DecimalNumber
+        Me.DataGridViewTextBoxColumn3.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Float
         Me.DataGridViewTextBoxColumn3.InvalidChar = ""
         Me.DataGridViewTextBoxColumn3.InvalidCharTag = ""
         Me.DataGridViewTextBoxColumn3.MaxLength = 32767

@@ -1,6 +1,3 @@
-Imports Belnotor.Applications.Common
-Imports Belnotor.Applications.Data
-Imports PMplus.CAD.BasCAD
 
 ''' <summary>
 ''' Button and tab handlers forward to m_cfrmEinstellung, so it must be assigned before the form is

@@ -37,7 +37,7 @@ Partial Class frmFilterManager
         Me.CtlFilter.QueryDataSorceType = Belnotor.Applications.Controls.ExtendedFilterControl.DataSorceType.None
         Me.CtlFilter.QueryDataTable = Nothing
         Me.CtlFilter.QueryDataView = Nothing
-        Me.CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.QueryList
+        Me.CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended
         Me.CtlFilter.QueryListViewItems = Nothing
         Me.CtlFilter.Size = New System.Drawing.Size(444, 152)
         Me.CtlFilter.SqlText = ""

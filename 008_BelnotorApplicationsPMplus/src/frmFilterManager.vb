@@ -20,9 +20,9 @@ Public Class frmFilterManager
         If (CtlFilter.ExtendedSqlLines()) Then
             ' SqlText existiert -> ExtendedFilter prüfen
             '
-            If (CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.QueryList) Then
+            If (CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended) Then
                 ' für NativeText keine QueryList anzeigen, dann ExtendedList
-                CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.ExtendedList
+                CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended
             End If
             CtlFilter.EnabledSingleButton = False
         End If
@@ -46,7 +46,7 @@ Public Class frmFilterManager
         If (CtlFilter.ExtendedSqlLines()) Then
             ' SqlText existiert 
             '
-            lstType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.ExtendedList
+            lstType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended
             CtlFilter.EnabledSingleButton = False
         End If
         ' Only a change of list type or the first call from Load gets past here, so Load always
@@ -56,7 +56,7 @@ Public Class frmFilterManager
         End If
 
         CtlFilter.QueryListType = lstType
-        If lstType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.ExtendedList Then
+        If lstType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended Then
             ' LstView  anzeigen
             '
             If (Me.Height < 355) Then
@@ -82,10 +82,10 @@ ErrorHandler:
     End Function
 
     Private Sub CtlFilter_OnExtendedButtonClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtlFilter.OnExtendedButtonClicked
-        If (CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.ExtendedList) Then
-            SetQueryListType(Belnotor.Applications.Controls.ExtendedFilterControl.ListType.QueryList, False)
+        If (CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended) Then
+            SetQueryListType(Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended, False)
         Else
-            SetQueryListType(Belnotor.Applications.Controls.ExtendedFilterControl.ListType.ExtendedList, False)
+            SetQueryListType(Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended, False)
         End If
 
     End Sub

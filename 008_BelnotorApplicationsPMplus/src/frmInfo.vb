@@ -8,6 +8,9 @@ Public Class frmInfo
     Friend WithEvents cmdOK As New Button
 
     Public Sub New()
+        Name = "frmInfo"
+        lblInfo.Name = "lblInfo"
+        cmdOK.Name = "cmdOK"
         Dim asm As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly
         Dim ver As Version = asm.GetName.Version
         lblInfo.SetBounds(12, 12, 360, 90)

@@ -219,7 +219,7 @@
         Me.txtZeichen.ErrorTag = ""
         Me.txtZeichen.ErrorText = "Ungültiger Wert!"
         Me.txtZeichen.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtZeichen.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Character
+        Me.txtZeichen.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtZeichen.InvalidChar = ""
         Me.txtZeichen.InvalidCharTag = ""
         Me.txtZeichen.Location = New System.Drawing.Point(251, 92)
@@ -751,7 +751,7 @@
         Me.cboAngle.DialogTag = ""
         Me.cboAngle.DialogTitle = "Datei wählen"
         Me.cboAngle.FormattingEnabled = True
-        Me.cboAngle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.IntegerPositiv
+        Me.cboAngle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Integer
         Me.cboAngle.InvalidChar = ""
         Me.cboAngle.InvalidCharTag = ""
         Me.cboAngle.Items.AddRange(New Object() {"0", "90", "180", "270"})
@@ -791,7 +791,7 @@
         Me.txtHoehe.ErrorTag = ""
         Me.txtHoehe.ErrorText = "Ungültiger Wert!"
         Me.txtHoehe.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.IntegerPositiv
+        Me.txtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtHoehe.InvalidChar = ""
         Me.txtHoehe.InvalidCharTag = ""
         Me.txtHoehe.Location = New System.Drawing.Point(69, 19)
@@ -833,7 +833,7 @@
         Me.txtPraefix.ErrorTag = ""
         Me.txtPraefix.ErrorText = "Ungültiger Wert!"
         Me.txtPraefix.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtPraefix.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Character
+        Me.txtPraefix.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtPraefix.InvalidChar = ""
         Me.txtPraefix.InvalidCharTag = ""
         Me.txtPraefix.Location = New System.Drawing.Point(60, 12)
@@ -910,7 +910,7 @@
         Me.cboAlignment.DialogTitle = "Datei wählen"
         Me.cboAlignment.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboAlignment.FormattingEnabled = True
-        Me.cboAlignment.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Character
+        Me.cboAlignment.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboAlignment.InvalidChar = ""
         Me.cboAlignment.InvalidCharTag = ""
         Me.cboAlignment.Location = New System.Drawing.Point(316, 19)

@@ -247,7 +247,7 @@ Partial Class frmKonfigList
 		Me.lstKonfigView.CorrectionY = 0
 		Me.lstKonfigView.FullRowSelect = True
 		Me.lstKonfigView.HideSelection = False
-		Me.lstKonfigView.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.UpperLeft
+		Me.lstKonfigView.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
 		Me.lstKonfigView.LabelEdit = True
 		Me.lstKonfigView.LargeImageList = Me.imgLst1
 		Me.lstKonfigView.Location = New System.Drawing.Point(9, 29)

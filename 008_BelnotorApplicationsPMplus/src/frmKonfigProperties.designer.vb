@@ -55,7 +55,7 @@ Partial Class frmKonfigProperties
         Me.txtKonfig.DialogTitle = "Datei wählen"
         Me.txtKonfig.ErrorTag = ""
         Me.txtKonfig.ErrorText = "Ungültiger Wert!"
-        Me.txtKonfig.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.String
+        Me.txtKonfig.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtKonfig.InvalidChar = ""
         Me.txtKonfig.InvalidCharTag = ""
         Me.txtKonfig.Location = New System.Drawing.Point(12, 28)
@@ -92,7 +92,7 @@ Partial Class frmKonfigProperties
         Me.txtBeschreibung.DialogTitle = "Datei wählen"
         Me.txtBeschreibung.ErrorTag = ""
         Me.txtBeschreibung.ErrorText = "Ungültiger Wert!"
-        Me.txtBeschreibung.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.String
+        Me.txtBeschreibung.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtBeschreibung.InvalidChar = ""
         Me.txtBeschreibung.InvalidCharTag = ""
         Me.txtBeschreibung.Location = New System.Drawing.Point(12, 72)

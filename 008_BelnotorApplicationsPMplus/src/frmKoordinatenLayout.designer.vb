@@ -127,7 +127,7 @@ Partial Class frmKoordinatenLayout
         Me.lstViewports.CorrectionY = 68
         Me.lstViewports.FullRowSelect = True
         Me.lstViewports.HideSelection = False
-        Me.lstViewports.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Bottom
+        Me.lstViewports.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lstViewports.LabelEdit = True
         Me.lstViewports.Location = New System.Drawing.Point(18, 59)
         Me.lstViewports.MultiSelect = False
@@ -204,7 +204,7 @@ Partial Class frmKoordinatenLayout
         Me.cboDistance.DialogTag = ""
         Me.cboDistance.DialogTitle = "Datei wählen"
         Me.cboDistance.FormattingEnabled = True
-        Me.cboDistance.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.ValueTypeInteger
+        Me.cboDistance.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Integer
         Me.cboDistance.InvalidChar = ""
         Me.cboDistance.InvalidCharTag = ""
         Me.cboDistance.Location = New System.Drawing.Point(113, 19)
@@ -242,7 +242,7 @@ Partial Class frmKoordinatenLayout
         Me.ExtendedTextBox1.ErrorTag = ""
         Me.ExtendedTextBox1.ErrorText = "Ungültiger Wert!"
         Me.ExtendedTextBox1.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.ExtendedTextBox1.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ValueTypeInteger
+        Me.ExtendedTextBox1.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.ExtendedTextBox1.InvalidChar = ""
         Me.ExtendedTextBox1.InvalidCharTag = ""
         Me.ExtendedTextBox1.Location = New System.Drawing.Point(319, 50)
@@ -283,7 +283,7 @@ Partial Class frmKoordinatenLayout
         Me.txtSymbFactor.ErrorTag = ""
         Me.txtSymbFactor.ErrorText = "Ungültiger Wert!"
         Me.txtSymbFactor.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtSymbFactor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ValueTypeInteger
+        Me.txtSymbFactor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtSymbFactor.InvalidChar = ""
         Me.txtSymbFactor.InvalidCharTag = ""
         Me.txtSymbFactor.Location = New System.Drawing.Point(113, 50)
@@ -362,7 +362,7 @@ Partial Class frmKoordinatenLayout
         Me.cboSymbLayer.DialogTag = ""
         Me.cboSymbLayer.DialogTitle = "Datei wählen"
         Me.cboSymbLayer.FormattingEnabled = True
-        Me.cboSymbLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.ValueTypeString
+        Me.cboSymbLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboSymbLayer.InvalidChar = ""
         Me.cboSymbLayer.InvalidCharTag = "7001"
         Me.cboSymbLayer.Location = New System.Drawing.Point(61, 81)
@@ -484,7 +484,7 @@ Partial Class frmKoordinatenLayout
         Me.txtTxtHoehe.ErrorTag = ""
         Me.txtTxtHoehe.ErrorText = "Ungültiger Wert!"
         Me.txtTxtHoehe.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtTxtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ValueTypeInteger
+        Me.txtTxtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtTxtHoehe.InvalidChar = ""
         Me.txtTxtHoehe.InvalidCharTag = ""
         Me.txtTxtHoehe.Location = New System.Drawing.Point(76, 19)
@@ -525,7 +525,7 @@ Partial Class frmKoordinatenLayout
         Me.txtStartPos.ErrorTag = ""
         Me.txtStartPos.ErrorText = "Ungültiger Wert!"
         Me.txtStartPos.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtStartPos.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ValueTypePositiveInteger
+        Me.txtStartPos.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtStartPos.InvalidChar = ""
         Me.txtStartPos.InvalidCharTag = ""
         Me.txtStartPos.Location = New System.Drawing.Point(197, 19)
@@ -566,7 +566,7 @@ Partial Class frmKoordinatenLayout
         Me.txtDisVer.ErrorTag = ""
         Me.txtDisVer.ErrorText = "Ungültiger Wert!"
         Me.txtDisVer.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtDisVer.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ValueTypeInteger
+        Me.txtDisVer.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtDisVer.InvalidChar = ""
         Me.txtDisVer.InvalidCharTag = ""
         Me.txtDisVer.Location = New System.Drawing.Point(325, 50)
@@ -607,7 +607,7 @@ Partial Class frmKoordinatenLayout
         Me.txtDisHor1.ErrorTag = ""
         Me.txtDisHor1.ErrorText = "Ungültiger Wert!"
         Me.txtDisHor1.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtDisHor1.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ValueTypeInteger
+        Me.txtDisHor1.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtDisHor1.InvalidChar = ""
         Me.txtDisHor1.InvalidCharTag = ""
         Me.txtDisHor1.Location = New System.Drawing.Point(130, 50)
@@ -658,7 +658,7 @@ Partial Class frmKoordinatenLayout
         Me.cboTxtLayer.DialogTag = ""
         Me.cboTxtLayer.DialogTitle = "Datei wählen"
         Me.cboTxtLayer.FormattingEnabled = True
-        Me.cboTxtLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.ValueTypeString
+        Me.cboTxtLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboTxtLayer.InvalidChar = ""
         Me.cboTxtLayer.InvalidCharTag = "7001"
         Me.cboTxtLayer.Location = New System.Drawing.Point(61, 81)
@@ -718,7 +718,7 @@ Partial Class frmKoordinatenLayout
         Me.txtRound.ErrorTag = ""
         Me.txtRound.ErrorText = "Ungültiger Wert!"
         Me.txtRound.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtRound.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ValueTypePositiveInteger
+        Me.txtRound.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtRound.InvalidChar = ""
         Me.txtRound.InvalidCharTag = ""
         Me.txtRound.Location = New System.Drawing.Point(339, 19)

@@ -595,7 +595,7 @@ Partial Class frmKoordinatenModel
         Me.cboDistance.DialogTag = ""
         Me.cboDistance.DialogTitle = "Datei wählen"
         Me.cboDistance.FormattingEnabled = True
-        Me.cboDistance.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.LongInteger
+        Me.cboDistance.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Integer
         Me.cboDistance.InvalidChar = ""
         Me.cboDistance.InvalidCharTag = ""
         Me.cboDistance.Location = New System.Drawing.Point(107, 18)
@@ -634,7 +634,7 @@ Partial Class frmKoordinatenModel
         Me.txtEP2X.ErrorTag = ""
         Me.txtEP2X.ErrorText = "Ungültiger Wert!"
         Me.txtEP2X.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtEP2X.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.LongInteger
+        Me.txtEP2X.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtEP2X.InvalidChar = ""
         Me.txtEP2X.InvalidCharTag = ""
         Me.txtEP2X.Location = New System.Drawing.Point(36, 17)
@@ -676,7 +676,7 @@ Partial Class frmKoordinatenModel
         Me.txtEP2Y.ErrorTag = ""
         Me.txtEP2Y.ErrorText = "Ungültiger Wert!"
         Me.txtEP2Y.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtEP2Y.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.LongInteger
+        Me.txtEP2Y.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtEP2Y.InvalidChar = ""
         Me.txtEP2Y.InvalidCharTag = ""
         Me.txtEP2Y.Location = New System.Drawing.Point(36, 43)
@@ -718,7 +718,7 @@ Partial Class frmKoordinatenModel
         Me.txtEP1Y.ErrorTag = ""
         Me.txtEP1Y.ErrorText = "Ungültiger Wert!"
         Me.txtEP1Y.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtEP1Y.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.LongInteger
+        Me.txtEP1Y.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtEP1Y.InvalidChar = ""
         Me.txtEP1Y.InvalidCharTag = ""
         Me.txtEP1Y.Location = New System.Drawing.Point(36, 45)
@@ -760,7 +760,7 @@ Partial Class frmKoordinatenModel
         Me.txtEP1X.ErrorTag = ""
         Me.txtEP1X.ErrorText = "Ungültiger Wert!"
         Me.txtEP1X.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtEP1X.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.LongInteger
+        Me.txtEP1X.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtEP1X.InvalidChar = ""
         Me.txtEP1X.InvalidCharTag = ""
         Me.txtEP1X.Location = New System.Drawing.Point(36, 19)
@@ -788,7 +788,7 @@ Partial Class frmKoordinatenModel
         Me.lblRWLU1.TabIndex = 20
         Me.lblRWLU1.Tag = "6558"
         Me.lblRWLU1.Text = "RW"
-        Me.lblRWLU1.TextDrawMode = Belnotor.Applications.Controls.DrawMode.VerticalUpToDown
+        Me.lblRWLU1.TextDrawMode = Belnotor.Applications.Controls.DrawMode.TopBottom
         Me.lblRWLU1.TransparentBackground = True
         Me.lblRWLU1.Visible = False
         '
@@ -802,7 +802,7 @@ Partial Class frmKoordinatenModel
         Me.lblRWRU1.TabIndex = 19
         Me.lblRWRU1.Tag = "6559"
         Me.lblRWRU1.Text = "RW"
-        Me.lblRWRU1.TextDrawMode = Belnotor.Applications.Controls.DrawMode.VerticalUpToDown
+        Me.lblRWRU1.TextDrawMode = Belnotor.Applications.Controls.DrawMode.TopBottom
         Me.lblRWRU1.TransparentBackground = True
         Me.lblRWRU1.Visible = False
         '
@@ -816,7 +816,7 @@ Partial Class frmKoordinatenModel
         Me.lblRWRO1.TabIndex = 18
         Me.lblRWRO1.Tag = "6560"
         Me.lblRWRO1.Text = "RW"
-        Me.lblRWRO1.TextDrawMode = Belnotor.Applications.Controls.DrawMode.VerticalUpToDown
+        Me.lblRWRO1.TextDrawMode = Belnotor.Applications.Controls.DrawMode.TopBottom
         Me.lblRWRO1.TransparentBackground = True
         Me.lblRWRO1.Visible = False
         '
@@ -830,7 +830,7 @@ Partial Class frmKoordinatenModel
         Me.lblRWLO1.TabIndex = 17
         Me.lblRWLO1.Tag = "6561"
         Me.lblRWLO1.Text = "RW"
-        Me.lblRWLO1.TextDrawMode = Belnotor.Applications.Controls.DrawMode.VerticalUpToDown
+        Me.lblRWLO1.TextDrawMode = Belnotor.Applications.Controls.DrawMode.TopBottom
         Me.lblRWLO1.TransparentBackground = True
         Me.lblRWLO1.Visible = False
         '
@@ -844,7 +844,7 @@ Partial Class frmKoordinatenModel
         Me.lblRWRU.TabIndex = 16
         Me.lblRWRU.Tag = "6562"
         Me.lblRWRU.Text = "RW"
-        Me.lblRWRU.TextDrawMode = Belnotor.Applications.Controls.DrawMode.DownToUp
+        Me.lblRWRU.TextDrawMode = Belnotor.Applications.Controls.DrawMode.BottomUp
         Me.lblRWRU.TransparentBackground = True
         '
         'lblRWLU
@@ -857,7 +857,7 @@ Partial Class frmKoordinatenModel
         Me.lblRWLU.TabIndex = 16
         Me.lblRWLU.Tag = "6563"
         Me.lblRWLU.Text = "RW"
-        Me.lblRWLU.TextDrawMode = Belnotor.Applications.Controls.DrawMode.DownToUp
+        Me.lblRWLU.TextDrawMode = Belnotor.Applications.Controls.DrawMode.BottomUp
         Me.lblRWLU.TransparentBackground = True
         '
         'lblRWLO
@@ -870,7 +870,7 @@ Partial Class frmKoordinatenModel
         Me.lblRWLO.TabIndex = 16
         Me.lblRWLO.Tag = "6564"
         Me.lblRWLO.Text = "RW"
-        Me.lblRWLO.TextDrawMode = Belnotor.Applications.Controls.DrawMode.DownToUp
+        Me.lblRWLO.TextDrawMode = Belnotor.Applications.Controls.DrawMode.BottomUp
         Me.lblRWLO.TransparentBackground = True
         '
         'lblRWRO
@@ -883,7 +883,7 @@ Partial Class frmKoordinatenModel
         Me.lblRWRO.TabIndex = 16
         Me.lblRWRO.Tag = "6565"
         Me.lblRWRO.Text = "RW"
-        Me.lblRWRO.TextDrawMode = Belnotor.Applications.Controls.DrawMode.DownToUp
+        Me.lblRWRO.TextDrawMode = Belnotor.Applications.Controls.DrawMode.BottomUp
         Me.lblRWRO.TransparentBackground = True
         '
         'frmKoordinatenModel

@@ -279,7 +279,7 @@ Partial Class frmLayoutDetails
         Me.lstViewports.CorrectionY = 68
         Me.lstViewports.FullRowSelect = True
         Me.lstViewports.HideSelection = False
-        Me.lstViewports.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Bottom
+        Me.lstViewports.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lstViewports.LabelEdit = True
         Me.lstViewports.Location = New System.Drawing.Point(0, 3)
         Me.lstViewports.MultiSelect = False
@@ -721,7 +721,7 @@ Partial Class frmLayoutDetails
         Me.attribute.DialogTag = ""
         Me.attribute.DialogTitle = "Datei wählen"
         Me.attribute.HeaderText = "Attribut"
-        Me.attribute.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.VBString
+        Me.attribute.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.attribute.InvalidChar = ""
         Me.attribute.InvalidCharTag = ""
         Me.attribute.MaxLength = 32767
@@ -754,7 +754,7 @@ Partial Class frmLayoutDetails
         Me.field.DialogTag = ""
         Me.field.DialogTitle = "Datei wählen"
         Me.field.HeaderText = "Bezeichnung"
-        Me.field.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.VBString
+        Me.field.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.field.InvalidChar = ""
         Me.field.InvalidCharTag = ""
         Me.field.MaxLength = 32767
@@ -786,7 +786,7 @@ Partial Class frmLayoutDetails
         Me.value.DialogTag = ""
         Me.value.DialogTitle = "Datei wählen"
         Me.value.HeaderText = "Wert"
-        Me.value.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.VBString
+        Me.value.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.value.InvalidChar = ""
         Me.value.InvalidCharTag = ""
         Me.value.MaxLength = 32767
@@ -819,7 +819,7 @@ Partial Class frmLayoutDetails
         Me.txtAngle.DialogTitle = "Datei wählen"
         Me.txtAngle.ErrorTag = ""
         Me.txtAngle.ErrorText = "Ungültiger Wert!"
-        Me.txtAngle.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.VBInt32
+        Me.txtAngle.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtAngle.InvalidChar = ""
         Me.txtAngle.InvalidCharTag = ""
         Me.txtAngle.Location = New System.Drawing.Point(246, 316)
@@ -1007,7 +1007,7 @@ Partial Class frmLayoutDetails
         Me.cboMStab.DialogTag = ""
         Me.cboMStab.DialogTitle = "Datei wählen"
         Me.cboMStab.FormattingEnabled = True
-        Me.cboMStab.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.VBInt32
+        Me.cboMStab.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Integer
         Me.cboMStab.InvalidChar = ""
         Me.cboMStab.InvalidCharTag = ""
         Me.cboMStab.Location = New System.Drawing.Point(331, 351)
@@ -1045,7 +1045,7 @@ Partial Class frmLayoutDetails
         Me.cboLayout.DialogTag = ""
         Me.cboLayout.DialogTitle = "Datei wählen"
         Me.cboLayout.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.VBString
+        Me.cboLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboLayout.InvalidChar = ""
         Me.cboLayout.InvalidCharTag = "7001"
         Me.cboLayout.Location = New System.Drawing.Point(64, 12)

@@ -1,4 +1,3 @@
-Imports PMplus.CAD.Geometry
 Public Class frmLayoutDetails
 
     ''' <summary>

@@ -155,7 +155,7 @@ Partial Class frmLayoutSelection
         Me.lvLayouts.CorrectionY = 0
         Me.lvLayouts.FullRowSelect = True
         Me.lvLayouts.HideSelection = False
-        Me.lvLayouts.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Top
+        Me.lvLayouts.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lvLayouts.LabelEdit = True
         Me.lvLayouts.Location = New System.Drawing.Point(0, 0)
         Me.lvLayouts.Name = "lvLayouts"

@@ -191,7 +191,7 @@ Partial Class frmLegendenConfig
         Me.cboContextOption.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboContextOption.FormattingEnabled = True
         Me.cboContextOption.GenerateKeys = True
-        Me.cboContextOption.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Unbegrenzt
+        Me.cboContextOption.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboContextOption.InvalidChar = ""
         Me.cboContextOption.InvalidCharTag = ""
         Me.cboContextOption.Location = New System.Drawing.Point(12, 109)
@@ -229,7 +229,7 @@ Partial Class frmLegendenConfig
         Me.cboContext.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboContext.FormattingEnabled = True
         Me.cboContext.GenerateKeys = True
-        Me.cboContext.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Unbegrenzt
+        Me.cboContext.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboContext.InvalidChar = ""
         Me.cboContext.InvalidCharTag = ""
         Me.cboContext.Location = New System.Drawing.Point(12, 30)

@@ -16,6 +16,11 @@ Public Class frmLegendenContextCleanup
     Private m_contextIds As New List(Of Integer)
 
     Public Sub New()
+        Name = "frmLegendenContextCleanup"
+        lblInfo.Name = "lblInfo"
+        lstContexts.Name = "lstContexts"
+        cmdCleanup.Name = "cmdCleanup"
+        cmdAbbruch.Name = "cmdAbbruch"
         lblInfo.SetBounds(12, 9, 460, 20)
         lblInfo.Text = "Legendenkontexte ohne vorhandene Zeichnung:"
         lstContexts.SetBounds(12, 32, 460, 200)

@@ -698,7 +698,7 @@ Partial Class frmLegendenItems
         Me.txtContext.ErrorHandlerTag = "300"
         Me.txtContext.ErrorTag = ""
         Me.txtContext.ErrorText = "Ungültiger Wert!"
-        Me.txtContext.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.StringType
+        Me.txtContext.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtContext.InvalidChar = ""
         Me.txtContext.InvalidCharTag = ""
         Me.txtContext.Location = New System.Drawing.Point(322, 27)
@@ -734,7 +734,7 @@ Partial Class frmLegendenItems
         Me.txtCaption.ErrorHandlerTag = "300"
         Me.txtCaption.ErrorTag = ""
         Me.txtCaption.ErrorText = "Ungültiger Wert!"
-        Me.txtCaption.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.StringType
+        Me.txtCaption.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtCaption.InvalidChar = ""
         Me.txtCaption.InvalidCharTag = ""
         Me.txtCaption.Location = New System.Drawing.Point(452, 187)
@@ -823,7 +823,7 @@ Partial Class frmLegendenItems
         Me.colFigureReference.DialogTag = ""
         Me.colFigureReference.DialogTitle = "Datei wählen"
         Me.colFigureReference.HeaderText = "FigureReference"
-        Me.colFigureReference.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colFigureReference.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colFigureReference.InvalidChar = ""
         Me.colFigureReference.InvalidCharTag = ""
         Me.colFigureReference.MaxLength = 32767
@@ -859,7 +859,7 @@ Partial Class frmLegendenItems
         Me.colItemId.DialogTag = ""
         Me.colItemId.DialogTitle = "Datei wählen"
         Me.colItemId.HeaderText = "ItemId"
-        Me.colItemId.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colItemId.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colItemId.InvalidChar = ""
         Me.colItemId.InvalidCharTag = ""
         Me.colItemId.MaxLength = 32767
@@ -893,7 +893,7 @@ Partial Class frmLegendenItems
         Me.colContextId.DialogTag = ""
         Me.colContextId.DialogTitle = "Datei wählen"
         Me.colContextId.HeaderText = "ContextId"
-        Me.colContextId.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colContextId.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colContextId.InvalidChar = ""
         Me.colContextId.InvalidCharTag = ""
         Me.colContextId.MaxLength = 32767
@@ -927,7 +927,7 @@ Partial Class frmLegendenItems
         Me.colKey.DialogTag = ""
         Me.colKey.DialogTitle = "Datei wählen"
         Me.colKey.HeaderText = "Key"
-        Me.colKey.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colKey.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colKey.InvalidChar = ""
         Me.colKey.InvalidCharTag = ""
         Me.colKey.MaxLength = 32767
@@ -960,7 +960,7 @@ Partial Class frmLegendenItems
         Me.colObjectType.DialogTag = ""
         Me.colObjectType.DialogTitle = "Datei wählen"
         Me.colObjectType.HeaderText = "ObjectType"
-        Me.colObjectType.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colObjectType.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colObjectType.InvalidChar = ""
         Me.colObjectType.InvalidCharTag = ""
         Me.colObjectType.MaxLength = 32767
@@ -993,7 +993,7 @@ Partial Class frmLegendenItems
         Me.colObjectTypeDisplay.DialogTag = ""
         Me.colObjectTypeDisplay.DialogTitle = "Datei wählen"
         Me.colObjectTypeDisplay.HeaderText = "ObjectTypeDisplay"
-        Me.colObjectTypeDisplay.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colObjectTypeDisplay.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colObjectTypeDisplay.InvalidChar = ""
         Me.colObjectTypeDisplay.InvalidCharTag = ""
         Me.colObjectTypeDisplay.MaxLength = 32767
@@ -1026,7 +1026,7 @@ Partial Class frmLegendenItems
         Me.colReference.DialogTag = ""
         Me.colReference.DialogTitle = "Datei wählen"
         Me.colReference.HeaderText = "Reference"
-        Me.colReference.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colReference.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colReference.InvalidChar = ""
         Me.colReference.InvalidCharTag = ""
         Me.colReference.MaxLength = 32767
@@ -1059,7 +1059,7 @@ Partial Class frmLegendenItems
         Me.colDocument.DialogTag = ""
         Me.colDocument.DialogTitle = "Datei wählen"
         Me.colDocument.HeaderText = "Document"
-        Me.colDocument.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colDocument.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colDocument.InvalidChar = ""
         Me.colDocument.InvalidCharTag = ""
         Me.colDocument.MaxLength = 32767
@@ -1091,7 +1091,7 @@ Partial Class frmLegendenItems
         Me.colExternDocument.DialogTag = ""
         Me.colExternDocument.DialogTitle = "Datei wählen"
         Me.colExternDocument.HeaderText = "ExternDocument"
-        Me.colExternDocument.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colExternDocument.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colExternDocument.InvalidChar = ""
         Me.colExternDocument.InvalidCharTag = ""
         Me.colExternDocument.MaxLength = 32767
@@ -1123,7 +1123,7 @@ Partial Class frmLegendenItems
         Me.colItemCaption.DialogTag = ""
         Me.colItemCaption.DialogTitle = "Datei wählen"
         Me.colItemCaption.HeaderText = "ItemCaption"
-        Me.colItemCaption.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colItemCaption.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colItemCaption.InvalidChar = ""
         Me.colItemCaption.InvalidCharTag = ""
         Me.colItemCaption.MaxLength = 32767
@@ -1155,7 +1155,7 @@ Partial Class frmLegendenItems
         Me.colItemText.DialogTag = ""
         Me.colItemText.DialogTitle = "Datei wählen"
         Me.colItemText.HeaderText = "ItemText"
-        Me.colItemText.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colItemText.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colItemText.InvalidChar = ""
         Me.colItemText.InvalidCharTag = ""
         Me.colItemText.MaxLength = 32767
@@ -1205,7 +1205,7 @@ Partial Class frmLegendenItems
         Me.colLayer.DialogTag = ""
         Me.colLayer.DialogTitle = "Datei wählen"
         Me.colLayer.HeaderText = "Layer"
-        Me.colLayer.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colLayer.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colLayer.InvalidChar = ""
         Me.colLayer.InvalidCharTag = ""
         Me.colLayer.MaxLength = 32767
@@ -1237,7 +1237,7 @@ Partial Class frmLegendenItems
         Me.colColor.DialogTag = ""
         Me.colColor.DialogTitle = "Datei wählen"
         Me.colColor.HeaderText = "Color"
-        Me.colColor.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colColor.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colColor.InvalidChar = ""
         Me.colColor.InvalidCharTag = ""
         Me.colColor.MaxLength = 32767
@@ -1269,7 +1269,7 @@ Partial Class frmLegendenItems
         Me.colTransparency.DialogTag = ""
         Me.colTransparency.DialogTitle = "Datei wählen"
         Me.colTransparency.HeaderText = "Transparency"
-        Me.colTransparency.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colTransparency.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colTransparency.InvalidChar = ""
         Me.colTransparency.InvalidCharTag = ""
         Me.colTransparency.MaxLength = 32767
@@ -1301,7 +1301,7 @@ Partial Class frmLegendenItems
         Me.colLinetype.DialogTag = ""
         Me.colLinetype.DialogTitle = "Datei wählen"
         Me.colLinetype.HeaderText = "Linetype"
-        Me.colLinetype.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colLinetype.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colLinetype.InvalidChar = ""
         Me.colLinetype.InvalidCharTag = ""
         Me.colLinetype.MaxLength = 32767
@@ -1333,7 +1333,7 @@ Partial Class frmLegendenItems
         Me.colLinetypeScale.DialogTag = ""
         Me.colLinetypeScale.DialogTitle = "Datei wählen"
         Me.colLinetypeScale.HeaderText = "LinetypeScale"
-        Me.colLinetypeScale.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colLinetypeScale.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colLinetypeScale.InvalidChar = ""
         Me.colLinetypeScale.InvalidCharTag = ""
         Me.colLinetypeScale.MaxLength = 32767
@@ -1365,7 +1365,7 @@ Partial Class frmLegendenItems
         Me.colLinesWeight.DialogTag = ""
         Me.colLinesWeight.DialogTitle = "Datei wählen"
         Me.colLinesWeight.HeaderText = "LinesWeight"
-        Me.colLinesWeight.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colLinesWeight.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colLinesWeight.InvalidChar = ""
         Me.colLinesWeight.InvalidCharTag = ""
         Me.colLinesWeight.MaxLength = 32767
@@ -1397,7 +1397,7 @@ Partial Class frmLegendenItems
         Me.colLinesWeightDisplay.DialogTag = ""
         Me.colLinesWeightDisplay.DialogTitle = "Datei wählen"
         Me.colLinesWeightDisplay.HeaderText = "LinesWeightDisplay"
-        Me.colLinesWeightDisplay.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colLinesWeightDisplay.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colLinesWeightDisplay.InvalidChar = ""
         Me.colLinesWeightDisplay.InvalidCharTag = ""
         Me.colLinesWeightDisplay.MaxLength = 32767
@@ -1429,7 +1429,7 @@ Partial Class frmLegendenItems
         Me.colFile.DialogTag = ""
         Me.colFile.DialogTitle = "Datei wählen"
         Me.colFile.HeaderText = "File"
-        Me.colFile.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colFile.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colFile.InvalidChar = ""
         Me.colFile.InvalidCharTag = ""
         Me.colFile.MaxLength = 32767
@@ -1461,7 +1461,7 @@ Partial Class frmLegendenItems
         Me.colText.DialogTag = ""
         Me.colText.DialogTitle = "Datei wählen"
         Me.colText.HeaderText = "Text"
-        Me.colText.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colText.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colText.InvalidChar = ""
         Me.colText.InvalidCharTag = ""
         Me.colText.MaxLength = 32767
@@ -1493,7 +1493,7 @@ Partial Class frmLegendenItems
         Me.colDesignation.DialogTag = ""
         Me.colDesignation.DialogTitle = "Datei wählen"
         Me.colDesignation.HeaderText = "Designation"
-        Me.colDesignation.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colDesignation.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colDesignation.InvalidChar = ""
         Me.colDesignation.InvalidCharTag = ""
         Me.colDesignation.MaxLength = 32767
@@ -1525,7 +1525,7 @@ Partial Class frmLegendenItems
         Me.colDescription.DialogTag = ""
         Me.colDescription.DialogTitle = "Datei wählen"
         Me.colDescription.HeaderText = "Description"
-        Me.colDescription.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colDescription.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colDescription.InvalidChar = ""
         Me.colDescription.InvalidCharTag = ""
         Me.colDescription.MaxLength = 32767
@@ -1557,7 +1557,7 @@ Partial Class frmLegendenItems
         Me.colScale.DialogTag = ""
         Me.colScale.DialogTitle = "Datei wählen"
         Me.colScale.HeaderText = "Scale"
-        Me.colScale.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colScale.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colScale.InvalidChar = ""
         Me.colScale.InvalidCharTag = ""
         Me.colScale.MaxLength = 32767
@@ -1589,7 +1589,7 @@ Partial Class frmLegendenItems
         Me.colAngle.DialogTag = ""
         Me.colAngle.DialogTitle = "Datei wählen"
         Me.colAngle.HeaderText = "Angle"
-        Me.colAngle.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colAngle.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colAngle.InvalidChar = ""
         Me.colAngle.InvalidCharTag = ""
         Me.colAngle.MaxLength = 32767
@@ -1622,7 +1622,7 @@ Partial Class frmLegendenItems
         Me.colScale2.DialogTag = ""
         Me.colScale2.DialogTitle = "Datei wählen"
         Me.colScale2.HeaderText = "Scale2"
-        Me.colScale2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colScale2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colScale2.InvalidChar = ""
         Me.colScale2.InvalidCharTag = ""
         Me.colScale2.MaxLength = 32767
@@ -1655,7 +1655,7 @@ Partial Class frmLegendenItems
         Me.colAngleDisplay.DialogTag = ""
         Me.colAngleDisplay.DialogTitle = "Datei wählen"
         Me.colAngleDisplay.HeaderText = "AngleDisplay"
-        Me.colAngleDisplay.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colAngleDisplay.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colAngleDisplay.InvalidChar = ""
         Me.colAngleDisplay.InvalidCharTag = ""
         Me.colAngleDisplay.MaxLength = 32767
@@ -1687,7 +1687,7 @@ Partial Class frmLegendenItems
         Me.colWidth.DialogTag = ""
         Me.colWidth.DialogTitle = "Datei wählen"
         Me.colWidth.HeaderText = "Width"
-        Me.colWidth.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.colWidth.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.colWidth.InvalidChar = ""
         Me.colWidth.InvalidCharTag = ""
         Me.colWidth.MaxLength = 32767
@@ -1721,7 +1721,7 @@ Partial Class frmLegendenItems
         Me.cmsDgvConMnu.ParentDataGridView = Me.dgvItems
         Me.cmsDgvConMnu.QueryCheckBox = Nothing
         Me.cmsDgvConMnu.QueryCheckButton = Me.BindingNavigatorFilterOn
-        Me.cmsDgvConMnu.QueryExtension = Belnotor.Applications.Controls.ExtendedDataGridContextMenu.QueryExtend.Table
+        Me.cmsDgvConMnu.QueryExtension = Belnotor.Applications.Controls.ExtendedDataGridContextMenu.QueryExtend.None
         Me.cmsDgvConMnu.QueryFilterBox = Me.BindingNavigatorFilter
         Me.cmsDgvConMnu.QueryPicBox = Nothing
         Me.cmsDgvConMnu.QueryText = ""
@@ -1756,7 +1756,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn1.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn1.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn1.HeaderText = "FigureReference"
-        Me.ExtendedDataGridViewTextBoxColumn1.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn1.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn1.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn1.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn1.MaxLength = 32767
@@ -1792,7 +1792,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn2.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn2.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn2.HeaderText = "ItemId"
-        Me.ExtendedDataGridViewTextBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn2.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn2.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn2.MaxLength = 32767
@@ -1826,7 +1826,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn3.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn3.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn3.HeaderText = "ContextId"
-        Me.ExtendedDataGridViewTextBoxColumn3.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn3.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn3.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn3.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn3.MaxLength = 32767
@@ -1860,7 +1860,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn4.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn4.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn4.HeaderText = "Key"
-        Me.ExtendedDataGridViewTextBoxColumn4.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn4.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn4.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn4.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn4.MaxLength = 32767
@@ -1893,7 +1893,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn5.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn5.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn5.HeaderText = "ObjectType"
-        Me.ExtendedDataGridViewTextBoxColumn5.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn5.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn5.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn5.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn5.MaxLength = 32767
@@ -1926,7 +1926,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn6.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn6.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn6.HeaderText = "ObjectTypeDisplay"
-        Me.ExtendedDataGridViewTextBoxColumn6.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn6.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn6.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn6.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn6.MaxLength = 32767
@@ -1959,7 +1959,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn7.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn7.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn7.HeaderText = "Reference"
-        Me.ExtendedDataGridViewTextBoxColumn7.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn7.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn7.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn7.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn7.MaxLength = 32767
@@ -1992,7 +1992,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn8.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn8.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn8.HeaderText = "Document"
-        Me.ExtendedDataGridViewTextBoxColumn8.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn8.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn8.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn8.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn8.MaxLength = 32767
@@ -2024,7 +2024,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn9.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn9.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn9.HeaderText = "ExternDocument"
-        Me.ExtendedDataGridViewTextBoxColumn9.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn9.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn9.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn9.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn9.MaxLength = 32767
@@ -2056,7 +2056,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn10.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn10.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn10.HeaderText = "ItemCaption"
-        Me.ExtendedDataGridViewTextBoxColumn10.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn10.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn10.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn10.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn10.MaxLength = 32767
@@ -2088,7 +2088,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn11.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn11.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn11.HeaderText = "ItemText"
-        Me.ExtendedDataGridViewTextBoxColumn11.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn11.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn11.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn11.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn11.MaxLength = 32767
@@ -2120,7 +2120,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn12.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn12.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn12.HeaderText = "Layer"
-        Me.ExtendedDataGridViewTextBoxColumn12.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn12.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn12.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn12.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn12.MaxLength = 32767
@@ -2152,7 +2152,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn13.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn13.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn13.HeaderText = "Color"
-        Me.ExtendedDataGridViewTextBoxColumn13.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn13.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn13.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn13.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn13.MaxLength = 32767
@@ -2184,7 +2184,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn14.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn14.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn14.HeaderText = "Transparency"
-        Me.ExtendedDataGridViewTextBoxColumn14.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn14.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn14.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn14.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn14.MaxLength = 32767
@@ -2216,7 +2216,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn15.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn15.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn15.HeaderText = "Linetype"
-        Me.ExtendedDataGridViewTextBoxColumn15.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn15.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn15.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn15.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn15.MaxLength = 32767
@@ -2248,7 +2248,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn16.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn16.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn16.HeaderText = "LinetypeScale"
-        Me.ExtendedDataGridViewTextBoxColumn16.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn16.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn16.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn16.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn16.MaxLength = 32767
@@ -2280,7 +2280,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn17.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn17.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn17.HeaderText = "LinesWeight"
-        Me.ExtendedDataGridViewTextBoxColumn17.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn17.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn17.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn17.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn17.MaxLength = 32767
@@ -2312,7 +2312,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn18.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn18.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn18.HeaderText = "LinesWeightDisplay"
-        Me.ExtendedDataGridViewTextBoxColumn18.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn18.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn18.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn18.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn18.MaxLength = 32767
@@ -2344,7 +2344,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn19.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn19.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn19.HeaderText = "File"
-        Me.ExtendedDataGridViewTextBoxColumn19.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn19.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn19.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn19.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn19.MaxLength = 32767
@@ -2376,7 +2376,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn20.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn20.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn20.HeaderText = "Text"
-        Me.ExtendedDataGridViewTextBoxColumn20.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn20.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn20.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn20.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn20.MaxLength = 32767
@@ -2408,7 +2408,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn21.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn21.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn21.HeaderText = "Designation"
-        Me.ExtendedDataGridViewTextBoxColumn21.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn21.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn21.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn21.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn21.MaxLength = 32767
@@ -2440,7 +2440,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn22.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn22.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn22.HeaderText = "Description"
-        Me.ExtendedDataGridViewTextBoxColumn22.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn22.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn22.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn22.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn22.MaxLength = 32767
@@ -2472,7 +2472,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn23.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn23.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn23.HeaderText = "Scale"
-        Me.ExtendedDataGridViewTextBoxColumn23.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn23.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn23.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn23.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn23.MaxLength = 32767
@@ -2504,7 +2504,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn24.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn24.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn24.HeaderText = "Angle"
-        Me.ExtendedDataGridViewTextBoxColumn24.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn24.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn24.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn24.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn24.MaxLength = 32767
@@ -2537,7 +2537,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn25.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn25.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn25.HeaderText = "AngleDisplay"
-        Me.ExtendedDataGridViewTextBoxColumn25.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn25.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn25.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn25.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn25.MaxLength = 32767
@@ -2569,7 +2569,7 @@ Partial Class frmLegendenItems
         Me.ExtendedDataGridViewTextBoxColumn26.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn26.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn26.HeaderText = "Width"
-        Me.ExtendedDataGridViewTextBoxColumn26.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.StringType
+        Me.ExtendedDataGridViewTextBoxColumn26.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn26.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn26.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn26.MaxLength = 32767
@@ -2679,7 +2679,7 @@ Partial Class frmLegendenItems
         Me.cboContext.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboContext.FormattingEnabled = True
         Me.cboContext.GenerateKeys = True
-        Me.cboContext.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringType
+        Me.cboContext.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboContext.InvalidChar = ""
         Me.cboContext.InvalidCharTag = ""
         Me.cboContext.Location = New System.Drawing.Point(322, 26)

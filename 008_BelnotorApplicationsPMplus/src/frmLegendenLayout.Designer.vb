@@ -114,7 +114,7 @@ Partial Class frmLegendenLayout
 		Me.cboTemplateFile.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
 		Me.cboTemplateFile.FormattingEnabled = True
 		Me.cboTemplateFile.GenerateKeys = True
-		Me.cboTemplateFile.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.FullValue
+		Me.cboTemplateFile.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
 		Me.cboTemplateFile.InvalidChar = ""
 		Me.cboTemplateFile.InvalidCharTag = ""
 		Me.cboTemplateFile.Location = New System.Drawing.Point(122, 82)
@@ -151,7 +151,7 @@ Partial Class frmLegendenLayout
 		Me.cboPosition.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
 		Me.cboPosition.FormattingEnabled = True
 		Me.cboPosition.GenerateKeys = True
-		Me.cboPosition.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.FullValue
+		Me.cboPosition.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
 		Me.cboPosition.InvalidChar = ""
 		Me.cboPosition.InvalidCharTag = ""
 		Me.cboPosition.Location = New System.Drawing.Point(122, 138)
@@ -218,7 +218,7 @@ Partial Class frmLegendenLayout
 		Me.cboLegLayout.DialogTitle = "Datei wählen"
 		Me.cboLegLayout.FormattingEnabled = True
 		Me.cboLegLayout.GenerateKeys = True
-		Me.cboLegLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.FullValue
+		Me.cboLegLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
 		Me.cboLegLayout.InvalidChar = ""
 		Me.cboLegLayout.InvalidCharTag = ""
 		Me.cboLegLayout.Location = New System.Drawing.Point(122, 19)
@@ -295,7 +295,7 @@ Partial Class frmLegendenLayout
 		Me.cboCadLayout.DialogTitle = "Datei wählen"
 		Me.cboCadLayout.FormattingEnabled = True
 		Me.cboCadLayout.GenerateKeys = True
-		Me.cboCadLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.FullValue
+		Me.cboCadLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
 		Me.cboCadLayout.InvalidChar = ""
 		Me.cboCadLayout.InvalidCharTag = ""
 		Me.cboCadLayout.Location = New System.Drawing.Point(122, 165)

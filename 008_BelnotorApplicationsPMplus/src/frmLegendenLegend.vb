@@ -288,7 +288,7 @@ Public ReadOnly Property InValidLayer() As List(Of String)
         Dim ivLayer As New List(Of String)
 
         If m_contRow.ManuFilter Then
-            ivLayer = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.Layers)
+            ivLayer = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.Layer)
         End If
 
         Return ivLayer
@@ -1271,7 +1271,7 @@ Public Property PrpData() As PropertyData
             ' drawing's. After deletion the combo moves to its first entry.
             If m_prpData.PropertyDs.PropertyContexts.Rows.Count > 1 Then
                 Dim extMsgBox As New ExtendedMessageBox(m_resMan.StrResManager)
-                Dim returnValue As DialogResult = extMsgBox.MsgBox(ExtendedMessageBox.MessageType.YesNo, 5300) 'Wollen Sie den Kontext löschen?
+                Dim returnValue As DialogResult = extMsgBox.MsgBox(ExtendedMessageBox.MessageType.Question, 5300) 'Wollen Sie den Kontext löschen?
                 If returnValue = DialogResult.Yes Then
                     Dim delId As Integer = Convert.ToInt32(m_frmLegItems.cboContext.SelectedValue)
 
@@ -1441,7 +1441,7 @@ Public Property PrpData() As PropertyData
             End If
 
             Dim extMsgBox As New ExtendedMessageBox(m_resMan.StrResManager)
-            Dim rdg As DialogResult = extMsgBox.MsgBox(ExtendedMessageBox.MessageType.YesNo, resNo)
+            Dim rdg As DialogResult = extMsgBox.MsgBox(ExtendedMessageBox.MessageType.Question, resNo)
 
             If rdg = DialogResult.Yes Then
                 Dim delLst As New List(Of Integer)
@@ -1523,7 +1523,7 @@ Public Property PrpData() As PropertyData
             Next
 
             'Bereits vorhandene Layer ausschließen (ausblenden) - Anlage Anzeige und Ausschlussfeld
-            selLayerIncludes = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.Layers)
+            selLayerIncludes = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.Layer)
 
             For Each lyNm As String In selLayerIncludes
 
@@ -1979,7 +1979,7 @@ Public Property PrpData() As PropertyData
             End If
         Next
 
-        If Not m_prpData.SavePropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.Layers, selLayer) Then
+        If Not m_prpData.SavePropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.Layer, selLayer) Then
             'Tabelle wurde bereits in Savepropertysource abgearbeitet
             m_prpData.PropertyDs.PropertySources.AcceptChanges()
             m_prpData.WriteDefXml(basMain.Config.LegendSettingsFile)
@@ -2367,7 +2367,7 @@ Public Property PrpData() As PropertyData
             End If
 
             'Bereits vorhandene ObjectTypes ausschließen (ausblenden) - Anlage Anzeige und Ausschlussfeld
-            Dim selObjTypes As List(Of String) = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.ObjectTypes) 'Ausgeschlossene ObjektTypen
+            Dim selObjTypes As List(Of String) = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.ObjectType) 'Ausgeschlossene ObjektTypen
 
             For Each lvi In m_frmLegOTypes.lvObjectTypes.Items
                 If Not selObjTypes.Contains(lvi.Name) Then
@@ -2403,7 +2403,7 @@ Public Property PrpData() As PropertyData
             'Selektion der im Kontext verwendeten ObjektTypen
             If m_contRow.SelectObjectType = PropertyData.ObjectTypesSelection.Objects Then
                 'Selektion der aktuell selektierten ObjektTypen/Layer
-                Dim selObjTypes As List(Of String) = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.ObjectTypes)
+                Dim selObjTypes As List(Of String) = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.ObjectType)
                 If selObjTypes.Count > 0 Then
                     If selObjTypes.Contains(EntityProperties.CadObjectType.DT_Insert.ToString, StringComparer.OrdinalIgnoreCase) Then
                         objTypes.Add(EntityProperties.CadObjectType.DT_Insert)
@@ -2476,7 +2476,7 @@ Public Property PrpData() As PropertyData
             m_contRow.SelectObjectType = m_frmLegOTypes.cboObjectTypes.SelectedIndex
             m_contRow.AcceptChanges()
 
-            isError = m_prpData.SavePropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.ObjectTypes, selObjTypes)
+            isError = m_prpData.SavePropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.ObjectType, selObjTypes)
 
             m_prpData.PropertyDs.PropertySources.AcceptChanges()
             m_prpData.WriteDefXml(basMain.Config.LegendSettingsFile)

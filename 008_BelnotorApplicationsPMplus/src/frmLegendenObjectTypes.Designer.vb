@@ -122,7 +122,7 @@ Partial Class frmLegendenObjectTypes
         Me.lvObjectTypes.CorrectionY = 0
         Me.lvObjectTypes.FullRowSelect = True
         Me.lvObjectTypes.HideSelection = False
-        Me.lvObjectTypes.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.LEFTTOP
+        Me.lvObjectTypes.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lvObjectTypes.Location = New System.Drawing.Point(10, 70)
         Me.lvObjectTypes.MultiSelect = False
         Me.lvObjectTypes.Name = "lvObjectTypes"
@@ -158,7 +158,7 @@ Partial Class frmLegendenObjectTypes
         Me.cboObjectTypes.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboObjectTypes.FormattingEnabled = True
         Me.cboObjectTypes.GenerateKeys = True
-        Me.cboObjectTypes.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.STRING
+        Me.cboObjectTypes.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboObjectTypes.InvalidChar = ""
         Me.cboObjectTypes.InvalidCharTag = ""
         Me.cboObjectTypes.Location = New System.Drawing.Point(10, 31)

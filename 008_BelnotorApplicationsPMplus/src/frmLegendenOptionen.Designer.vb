@@ -582,7 +582,7 @@ Partial Class frmLegendenOptionen
         Me.cboAlignment.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboAlignment.FormattingEnabled = True
         Me.cboAlignment.GenerateKeys = True
-        Me.cboAlignment.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboAlignment.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboAlignment.InvalidChar = ""
         Me.cboAlignment.InvalidCharTag = ""
         Me.cboAlignment.Location = New System.Drawing.Point(12, 231)
@@ -636,7 +636,7 @@ Partial Class frmLegendenOptionen
         Me.cboTemplateFile.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboTemplateFile.FormattingEnabled = True
         Me.cboTemplateFile.GenerateKeys = True
-        Me.cboTemplateFile.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboTemplateFile.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboTemplateFile.InvalidChar = ""
         Me.cboTemplateFile.InvalidCharTag = ""
         Me.cboTemplateFile.Location = New System.Drawing.Point(13, 423)
@@ -674,7 +674,7 @@ Partial Class frmLegendenOptionen
         Me.cboLayer.DialogTitle = "Datei wählen"
         Me.cboLayer.FormattingEnabled = True
         Me.cboLayer.GenerateKeys = True
-        Me.cboLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboLayer.InvalidChar = ""
         Me.cboLayer.InvalidCharTag = ""
         Me.cboLayer.Location = New System.Drawing.Point(12, 24)
@@ -712,7 +712,7 @@ Partial Class frmLegendenOptionen
         Me.cboStyle.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboStyle.FormattingEnabled = True
         Me.cboStyle.GenerateKeys = True
-        Me.cboStyle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboStyle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboStyle.InvalidChar = ""
         Me.cboStyle.InvalidCharTag = ""
         Me.cboStyle.Location = New System.Drawing.Point(12, 105)
@@ -751,7 +751,7 @@ Partial Class frmLegendenOptionen
         Me.cboLinetype.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboLinetype.FormattingEnabled = True
         Me.cboLinetype.GenerateKeys = True
-        Me.cboLinetype.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboLinetype.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboLinetype.InvalidChar = ""
         Me.cboLinetype.InvalidCharTag = ""
         Me.cboLinetype.Location = New System.Drawing.Point(12, 147)
@@ -795,7 +795,7 @@ Partial Class frmLegendenOptionen
         Me.txtBlockTemplate.ErrorHandlerTag = "300"
         Me.txtBlockTemplate.ErrorTag = ""
         Me.txtBlockTemplate.ErrorText = "Ungültiger Wert!"
-        Me.txtBlockTemplate.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.TextField
+        Me.txtBlockTemplate.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtBlockTemplate.InvalidChar = ""
         Me.txtBlockTemplate.InvalidCharTag = ""
         Me.txtBlockTemplate.Location = New System.Drawing.Point(12, 364)
@@ -860,7 +860,7 @@ Partial Class frmLegendenOptionen
         Me.cboCadLayout.DialogTitle = "Datei wählen"
         Me.cboCadLayout.FormattingEnabled = True
         Me.cboCadLayout.GenerateKeys = True
-        Me.cboCadLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboCadLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboCadLayout.InvalidChar = ""
         Me.cboCadLayout.InvalidCharTag = ""
         Me.cboCadLayout.Location = New System.Drawing.Point(13, 437)
@@ -897,7 +897,7 @@ Partial Class frmLegendenOptionen
         Me.cboPosition1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPosition1.FormattingEnabled = True
         Me.cboPosition1.GenerateKeys = True
-        Me.cboPosition1.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboPosition1.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPosition1.InvalidChar = ""
         Me.cboPosition1.InvalidCharTag = ""
         Me.cboPosition1.Location = New System.Drawing.Point(13, 383)
@@ -934,7 +934,7 @@ Partial Class frmLegendenOptionen
         Me.cboPosition.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPosition.FormattingEnabled = True
         Me.cboPosition.GenerateKeys = True
-        Me.cboPosition.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboPosition.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPosition.InvalidChar = ""
         Me.cboPosition.InvalidCharTag = ""
         Me.cboPosition.Location = New System.Drawing.Point(13, 410)
@@ -970,7 +970,7 @@ Partial Class frmLegendenOptionen
         Me.cboFactor.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboFactor.FormattingEnabled = True
         Me.cboFactor.GenerateKeys = True
-        Me.cboFactor.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboFactor.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboFactor.InvalidChar = ""
         Me.cboFactor.InvalidCharTag = ""
         Me.cboFactor.Location = New System.Drawing.Point(92, 276)
@@ -1044,7 +1044,7 @@ Partial Class frmLegendenOptionen
         Me.txtFactor.ErrorHandlerTag = "300"
         Me.txtFactor.ErrorTag = ""
         Me.txtFactor.ErrorText = "Ungültiger Wert!"
-        Me.txtFactor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numerical
+        Me.txtFactor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtFactor.InvalidChar = ""
         Me.txtFactor.InvalidCharTag = ""
         Me.txtFactor.Location = New System.Drawing.Point(12, 277)
@@ -1079,7 +1079,7 @@ Partial Class frmLegendenOptionen
         Me.txtDistLeft.ErrorHandlerTag = "300"
         Me.txtDistLeft.ErrorTag = ""
         Me.txtDistLeft.ErrorText = "Ungültiger Wert!"
-        Me.txtDistLeft.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numerical
+        Me.txtDistLeft.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtDistLeft.InvalidChar = ""
         Me.txtDistLeft.InvalidCharTag = ""
         Me.txtDistLeft.Location = New System.Drawing.Point(12, 430)
@@ -1115,7 +1115,7 @@ Partial Class frmLegendenOptionen
         Me.txtDistBottom.ErrorHandlerTag = "300"
         Me.txtDistBottom.ErrorTag = ""
         Me.txtDistBottom.ErrorText = "Ungültiger Wert!"
-        Me.txtDistBottom.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numerical
+        Me.txtDistBottom.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtDistBottom.InvalidChar = ""
         Me.txtDistBottom.InvalidCharTag = ""
         Me.txtDistBottom.Location = New System.Drawing.Point(92, 267)
@@ -1151,7 +1151,7 @@ Partial Class frmLegendenOptionen
         Me.txtDistTop.ErrorHandlerTag = "300"
         Me.txtDistTop.ErrorTag = ""
         Me.txtDistTop.ErrorText = "Ungültiger Wert!"
-        Me.txtDistTop.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numerical
+        Me.txtDistTop.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtDistTop.InvalidChar = ""
         Me.txtDistTop.InvalidCharTag = ""
         Me.txtDistTop.Location = New System.Drawing.Point(12, 241)
@@ -1187,7 +1187,7 @@ Partial Class frmLegendenOptionen
         Me.txtDistRight.ErrorHandlerTag = "300"
         Me.txtDistRight.ErrorTag = ""
         Me.txtDistRight.ErrorText = "Ungültiger Wert!"
-        Me.txtDistRight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numerical
+        Me.txtDistRight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtDistRight.InvalidChar = ""
         Me.txtDistRight.InvalidCharTag = ""
         Me.txtDistRight.Location = New System.Drawing.Point(92, 215)
@@ -1223,7 +1223,7 @@ Partial Class frmLegendenOptionen
         Me.txtWidth.ErrorHandlerTag = "300"
         Me.txtWidth.ErrorTag = ""
         Me.txtWidth.ErrorText = "Ungültiger Wert!"
-        Me.txtWidth.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numerical
+        Me.txtWidth.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtWidth.InvalidChar = ""
         Me.txtWidth.InvalidCharTag = ""
         Me.txtWidth.Location = New System.Drawing.Point(92, 190)
@@ -1268,7 +1268,7 @@ Partial Class frmLegendenOptionen
         Me.txtHeight.ErrorHandlerTag = "300"
         Me.txtHeight.ErrorTag = ""
         Me.txtHeight.ErrorText = "Ungültiger Wert!"
-        Me.txtHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numerical
+        Me.txtHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtHeight.InvalidChar = ""
         Me.txtHeight.InvalidCharTag = ""
         Me.txtHeight.Location = New System.Drawing.Point(12, 231)
@@ -1445,7 +1445,7 @@ Partial Class frmLegendenOptionen
         Me.txtLegSection.ErrorHandlerTag = "300"
         Me.txtLegSection.ErrorTag = ""
         Me.txtLegSection.ErrorText = "Ungültiger Wert!"
-        Me.txtLegSection.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.TextField
+        Me.txtLegSection.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtLegSection.InvalidChar = ""
         Me.txtLegSection.InvalidCharTag = ""
         Me.txtLegSection.Location = New System.Drawing.Point(18, 29)
@@ -1482,7 +1482,7 @@ Partial Class frmLegendenOptionen
         Me.txtDesignation.ErrorHandlerTag = "300"
         Me.txtDesignation.ErrorTag = ""
         Me.txtDesignation.ErrorText = "Ungültiger Wert!"
-        Me.txtDesignation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.TextField
+        Me.txtDesignation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtDesignation.InvalidChar = ""
         Me.txtDesignation.InvalidCharTag = ""
         Me.txtDesignation.Location = New System.Drawing.Point(18, 75)
@@ -1521,7 +1521,7 @@ Partial Class frmLegendenOptionen
         Me.cboLegSection.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboLegSection.FormattingEnabled = True
         Me.cboLegSection.GenerateKeys = True
-        Me.cboLegSection.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboLegSection.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboLegSection.InvalidChar = ""
         Me.cboLegSection.InvalidCharTag = ""
         Me.cboLegSection.Location = New System.Drawing.Point(18, 29)
@@ -1560,7 +1560,7 @@ Partial Class frmLegendenOptionen
         Me.cboDesignation.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboDesignation.FormattingEnabled = True
         Me.cboDesignation.GenerateKeys = True
-        Me.cboDesignation.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextField
+        Me.cboDesignation.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboDesignation.InvalidChar = ""
         Me.cboDesignation.InvalidCharTag = ""
         Me.cboDesignation.Location = New System.Drawing.Point(18, 75)
@@ -1594,7 +1594,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn1.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn1.Frozen = True
         Me.ExtendedDataGridViewTextBoxColumn1.HeaderText = "Key"
-        Me.ExtendedDataGridViewTextBoxColumn1.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.TextField
+        Me.ExtendedDataGridViewTextBoxColumn1.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn1.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn1.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn1.MaxLength = 32767
@@ -1604,7 +1604,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn1.RessoureTag = ""
         Me.ExtendedDataGridViewTextBoxColumn1.ShowButton = False
         Me.ExtendedDataGridViewTextBoxColumn1.ShowDialog = True
-        Me.ExtendedDataGridViewTextBoxColumn1.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.UniqueValue
+        Me.ExtendedDataGridViewTextBoxColumn1.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.CaseInSensitiv
         Me.ExtendedDataGridViewTextBoxColumn1.Visible = False
         '
         'ExtendedDataGridViewTextBoxColumn2
@@ -1628,7 +1628,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn2.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn2.Frozen = True
         Me.ExtendedDataGridViewTextBoxColumn2.HeaderText = "Order"
-        Me.ExtendedDataGridViewTextBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.TextField
+        Me.ExtendedDataGridViewTextBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn2.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn2.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn2.MaxLength = 32767
@@ -1638,7 +1638,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn2.RessoureTag = ""
         Me.ExtendedDataGridViewTextBoxColumn2.ShowButton = False
         Me.ExtendedDataGridViewTextBoxColumn2.ShowDialog = True
-        Me.ExtendedDataGridViewTextBoxColumn2.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.UniqueValue
+        Me.ExtendedDataGridViewTextBoxColumn2.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.CaseInSensitiv
         Me.ExtendedDataGridViewTextBoxColumn2.Visible = False
         '
         'ExtendedDataGridViewTextBoxColumn3
@@ -1661,7 +1661,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn3.DialogTag = ""
         Me.ExtendedDataGridViewTextBoxColumn3.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn3.HeaderText = "Beschreibung"
-        Me.ExtendedDataGridViewTextBoxColumn3.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.TextField
+        Me.ExtendedDataGridViewTextBoxColumn3.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn3.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn3.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn3.MaxLength = 32767
@@ -1672,7 +1672,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn3.RessoureTag = ""
         Me.ExtendedDataGridViewTextBoxColumn3.ShowButton = False
         Me.ExtendedDataGridViewTextBoxColumn3.ShowDialog = True
-        Me.ExtendedDataGridViewTextBoxColumn3.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.UniqueValue
+        Me.ExtendedDataGridViewTextBoxColumn3.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.CaseInSensitiv
         Me.ExtendedDataGridViewTextBoxColumn3.Visible = False
         Me.ExtendedDataGridViewTextBoxColumn3.Width = 120
         '
@@ -1697,7 +1697,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn4.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn4.FillWeight = 115.1832!
         Me.ExtendedDataGridViewTextBoxColumn4.HeaderText = "Bestandteil"
-        Me.ExtendedDataGridViewTextBoxColumn4.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.TextField
+        Me.ExtendedDataGridViewTextBoxColumn4.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewTextBoxColumn4.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn4.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn4.MaxLength = 32767
@@ -1708,7 +1708,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn4.RessoureTag = ""
         Me.ExtendedDataGridViewTextBoxColumn4.ShowButton = False
         Me.ExtendedDataGridViewTextBoxColumn4.ShowDialog = True
-        Me.ExtendedDataGridViewTextBoxColumn4.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.UniqueValue
+        Me.ExtendedDataGridViewTextBoxColumn4.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.CaseInSensitiv
         Me.ExtendedDataGridViewTextBoxColumn4.Width = 84
         '
         'ExtendedDataGridViewComboBoxColumn1
@@ -1736,7 +1736,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewComboBoxColumn1.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.Nothing
         Me.ExtendedDataGridViewComboBoxColumn1.FillWeight = 146.7242!
         Me.ExtendedDataGridViewComboBoxColumn1.HeaderText = "Layer"
-        Me.ExtendedDataGridViewComboBoxColumn1.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewComboBoxColumn.ValueType.TextField
+        Me.ExtendedDataGridViewComboBoxColumn1.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewComboBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewComboBoxColumn1.InvalidChar = ""
         Me.ExtendedDataGridViewComboBoxColumn1.InvalidCharTag = ""
         Me.ExtendedDataGridViewComboBoxColumn1.MaxLength = 32767
@@ -1771,7 +1771,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn5.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn5.FillWeight = 69.66718!
         Me.ExtendedDataGridViewTextBoxColumn5.HeaderText = "Breite"
-        Me.ExtendedDataGridViewTextBoxColumn5.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Numerical
+        Me.ExtendedDataGridViewTextBoxColumn5.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Float
         Me.ExtendedDataGridViewTextBoxColumn5.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn5.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn5.MaxLength = 32767
@@ -1781,7 +1781,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn5.RessoureTag = ""
         Me.ExtendedDataGridViewTextBoxColumn5.ShowButton = False
         Me.ExtendedDataGridViewTextBoxColumn5.ShowDialog = True
-        Me.ExtendedDataGridViewTextBoxColumn5.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.UniqueValue
+        Me.ExtendedDataGridViewTextBoxColumn5.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.CaseInSensitiv
         Me.ExtendedDataGridViewTextBoxColumn5.Width = 67
         '
         'ExtendedDataGridViewTextBoxColumn6
@@ -1805,7 +1805,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn6.DialogTitle = "Datei wählen"
         Me.ExtendedDataGridViewTextBoxColumn6.FillWeight = 72.66875!
         Me.ExtendedDataGridViewTextBoxColumn6.HeaderText = "Höhe"
-        Me.ExtendedDataGridViewTextBoxColumn6.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Numerical
+        Me.ExtendedDataGridViewTextBoxColumn6.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.ValueType.Float
         Me.ExtendedDataGridViewTextBoxColumn6.InvalidChar = ""
         Me.ExtendedDataGridViewTextBoxColumn6.InvalidCharTag = ""
         Me.ExtendedDataGridViewTextBoxColumn6.MaxLength = 32767
@@ -1815,7 +1815,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewTextBoxColumn6.RessoureTag = ""
         Me.ExtendedDataGridViewTextBoxColumn6.ShowButton = False
         Me.ExtendedDataGridViewTextBoxColumn6.ShowDialog = True
-        Me.ExtendedDataGridViewTextBoxColumn6.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.UniqueValue
+        Me.ExtendedDataGridViewTextBoxColumn6.UniqueValue = Belnotor.Applications.Controls.ExtendedDataGridViewTextBoxColumn.UniqueType.CaseInSensitiv
         Me.ExtendedDataGridViewTextBoxColumn6.Width = 69
         '
         'ExtendedDataGridViewComboBoxColumn2
@@ -1843,7 +1843,7 @@ Partial Class frmLegendenOptionen
         Me.ExtendedDataGridViewComboBoxColumn2.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.Nothing
         Me.ExtendedDataGridViewComboBoxColumn2.FillWeight = 145.2284!
         Me.ExtendedDataGridViewComboBoxColumn2.HeaderText = "Stil"
-        Me.ExtendedDataGridViewComboBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewComboBoxColumn.ValueType.TextField
+        Me.ExtendedDataGridViewComboBoxColumn2.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewComboBoxColumn.ValueType.Text
         Me.ExtendedDataGridViewComboBoxColumn2.InvalidChar = ""
         Me.ExtendedDataGridViewComboBoxColumn2.InvalidCharTag = ""
         Me.ExtendedDataGridViewComboBoxColumn2.MaxLength = 32767

@@ -224,7 +224,7 @@ Partial Class frmLegendenPosition
         Me.txtHeight.ErrorHandlerTag = "300"
         Me.txtHeight.ErrorTag = ""
         Me.txtHeight.ErrorText = "Ungültiger Wert!"
-        Me.txtHeight.InputType = Global.Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric
+        Me.txtHeight.InputType = Global.Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtHeight.InvalidChar = ""
         Me.txtHeight.InvalidCharTag = ""
         Me.txtHeight.Location = New System.Drawing.Point(17, 206)
@@ -281,7 +281,7 @@ Partial Class frmLegendenPosition
         Me.txtWidth.ErrorHandlerTag = "300"
         Me.txtWidth.ErrorTag = ""
         Me.txtWidth.ErrorText = "Ungültiger Wert!"
-        Me.txtWidth.InputType = Global.Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric
+        Me.txtWidth.InputType = Global.Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtWidth.InvalidChar = ""
         Me.txtWidth.InvalidCharTag = ""
         Me.txtWidth.Location = New System.Drawing.Point(94, 206)
@@ -396,7 +396,7 @@ Partial Class frmLegendenPosition
         Me.txtLineWidth.ErrorHandlerTag = "300"
         Me.txtLineWidth.ErrorTag = ""
         Me.txtLineWidth.ErrorText = "Ungültiger Wert!"
-        Me.txtLineWidth.InputType = Global.Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric
+        Me.txtLineWidth.InputType = Global.Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtLineWidth.InvalidChar = ""
         Me.txtLineWidth.InvalidCharTag = ""
         Me.txtLineWidth.Location = New System.Drawing.Point(17, 249)

@@ -1,4 +1,3 @@
-Imports Belnotor.Applications.PMplus.AcadSchema
 
 Public Class frmLegendenPosition
     Public m_cfrmLegPos As CfrmLegendenPosition

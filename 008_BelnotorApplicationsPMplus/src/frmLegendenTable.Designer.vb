@@ -353,7 +353,7 @@ Partial Class frmLegendenTable
         Me.txtRowHeightHl.ErrorHandlerTag = "300"
         Me.txtRowHeightHl.ErrorTag = ""
         Me.txtRowHeightHl.ErrorText = "Ungültiger Wert!"
-        Me.txtRowHeightHl.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtRowHeightHl.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtRowHeightHl.InvalidChar = ""
         Me.txtRowHeightHl.InvalidCharTag = ""
         Me.txtRowHeightHl.Location = New System.Drawing.Point(112, 36)
@@ -400,7 +400,7 @@ Partial Class frmLegendenTable
         Me.txtRowHeightDl.ErrorHandlerTag = "300"
         Me.txtRowHeightDl.ErrorTag = ""
         Me.txtRowHeightDl.ErrorText = "Ungültiger Wert!"
-        Me.txtRowHeightDl.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtRowHeightDl.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtRowHeightDl.InvalidChar = ""
         Me.txtRowHeightDl.InvalidCharTag = ""
         Me.txtRowHeightDl.Location = New System.Drawing.Point(112, 122)
@@ -444,7 +444,7 @@ Partial Class frmLegendenTable
         Me.txtRowCount.ErrorHandlerTag = "300"
         Me.txtRowCount.ErrorTag = ""
         Me.txtRowCount.ErrorText = "Ungültiger Wert!"
-        Me.txtRowCount.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.IntegerValue
+        Me.txtRowCount.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtRowCount.InvalidChar = ""
         Me.txtRowCount.InvalidCharTag = ""
         Me.txtRowCount.Location = New System.Drawing.Point(112, 164)
@@ -509,7 +509,7 @@ Partial Class frmLegendenTable
         Me.txtRowHeightHt.ErrorHandlerTag = "300"
         Me.txtRowHeightHt.ErrorTag = ""
         Me.txtRowHeightHt.ErrorText = "Ungültiger Wert!"
-        Me.txtRowHeightHt.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtRowHeightHt.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtRowHeightHt.InvalidChar = ""
         Me.txtRowHeightHt.InvalidCharTag = ""
         Me.txtRowHeightHt.Location = New System.Drawing.Point(112, 79)
@@ -572,7 +572,7 @@ Partial Class frmLegendenTable
         Me.cboLayer.DialogTitle = "Datei wählen"
         Me.cboLayer.FormattingEnabled = True
         Me.cboLayer.GenerateKeys = True
-        Me.cboLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboLayer.InvalidChar = ""
         Me.cboLayer.InvalidCharTag = ""
         Me.cboLayer.Location = New System.Drawing.Point(12, 35)
@@ -606,7 +606,7 @@ Partial Class frmLegendenTable
         Me.txtWidth.ErrorHandlerTag = "300"
         Me.txtWidth.ErrorTag = ""
         Me.txtWidth.ErrorText = "Ungültiger Wert!"
-        Me.txtWidth.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtWidth.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtWidth.InvalidChar = ""
         Me.txtWidth.InvalidCharTag = ""
         Me.txtWidth.Location = New System.Drawing.Point(12, 78)
@@ -654,7 +654,7 @@ Partial Class frmLegendenTable
         Me.txtHeight.ErrorHandlerTag = "300"
         Me.txtHeight.ErrorTag = ""
         Me.txtHeight.ErrorText = "Ungültiger Wert!"
-        Me.txtHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtHeight.InvalidChar = ""
         Me.txtHeight.InvalidCharTag = ""
         Me.txtHeight.Location = New System.Drawing.Point(92, 78)
@@ -709,7 +709,7 @@ Partial Class frmLegendenTable
         Me.txtTitle.ErrorHandlerTag = "300"
         Me.txtTitle.ErrorTag = ""
         Me.txtTitle.ErrorText = "Ungültiger Wert!"
-        Me.txtTitle.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.StringValue
+        Me.txtTitle.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtTitle.InvalidChar = ""
         Me.txtTitle.InvalidCharTag = ""
         Me.txtTitle.Location = New System.Drawing.Point(12, 35)
@@ -752,7 +752,7 @@ Partial Class frmLegendenTable
         Me.txtTitleHeight.ErrorHandlerTag = "300"
         Me.txtTitleHeight.ErrorTag = ""
         Me.txtTitleHeight.ErrorText = "Ungültiger Wert!"
-        Me.txtTitleHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtTitleHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtTitleHeight.InvalidChar = ""
         Me.txtTitleHeight.InvalidCharTag = ""
         Me.txtTitleHeight.Location = New System.Drawing.Point(12, 78)
@@ -801,7 +801,7 @@ Partial Class frmLegendenTable
         Me.cboTitleStyle.DialogTitle = "Datei wählen"
         Me.cboTitleStyle.FormattingEnabled = True
         Me.cboTitleStyle.GenerateKeys = True
-        Me.cboTitleStyle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboTitleStyle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboTitleStyle.InvalidChar = ""
         Me.cboTitleStyle.InvalidCharTag = ""
         Me.cboTitleStyle.Location = New System.Drawing.Point(13, 121)
@@ -874,7 +874,7 @@ Partial Class frmLegendenTable
         Me.cboTitleAlig.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboTitleAlig.FormattingEnabled = True
         Me.cboTitleAlig.GenerateKeys = True
-        Me.cboTitleAlig.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboTitleAlig.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboTitleAlig.InvalidChar = ""
         Me.cboTitleAlig.InvalidCharTag = ""
         Me.cboTitleAlig.Location = New System.Drawing.Point(214, 77)
@@ -951,7 +951,7 @@ Partial Class frmLegendenTable
         Me.cboDataType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboDataType.FormattingEnabled = True
         Me.cboDataType.GenerateKeys = True
-        Me.cboDataType.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboDataType.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboDataType.InvalidChar = ""
         Me.cboDataType.InvalidCharTag = ""
         Me.cboDataType.Location = New System.Drawing.Point(214, 78)
@@ -1005,7 +1005,7 @@ Partial Class frmLegendenTable
         Me.cboDataStyle.DialogTitle = "Datei wählen"
         Me.cboDataStyle.FormattingEnabled = True
         Me.cboDataStyle.GenerateKeys = True
-        Me.cboDataStyle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboDataStyle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboDataStyle.InvalidChar = ""
         Me.cboDataStyle.InvalidCharTag = ""
         Me.cboDataStyle.Location = New System.Drawing.Point(12, 78)
@@ -1040,7 +1040,7 @@ Partial Class frmLegendenTable
         Me.txtDataHeight.ErrorHandlerTag = "300"
         Me.txtDataHeight.ErrorTag = ""
         Me.txtDataHeight.ErrorText = "Ungültiger Wert!"
-        Me.txtDataHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtDataHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtDataHeight.InvalidChar = ""
         Me.txtDataHeight.InvalidCharTag = ""
         Me.txtDataHeight.Location = New System.Drawing.Point(12, 35)
@@ -1077,7 +1077,7 @@ Partial Class frmLegendenTable
         Me.cboDataAlig.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboDataAlig.FormattingEnabled = True
         Me.cboDataAlig.GenerateKeys = True
-        Me.cboDataAlig.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboDataAlig.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboDataAlig.InvalidChar = ""
         Me.cboDataAlig.InvalidCharTag = ""
         Me.cboDataAlig.Location = New System.Drawing.Point(214, 34)
@@ -1183,7 +1183,7 @@ Partial Class frmLegendenTable
         Me.cboTextAlig.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboTextAlig.FormattingEnabled = True
         Me.cboTextAlig.GenerateKeys = True
-        Me.cboTextAlig.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboTextAlig.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboTextAlig.InvalidChar = ""
         Me.cboTextAlig.InvalidCharTag = ""
         Me.cboTextAlig.Location = New System.Drawing.Point(214, 77)
@@ -1258,7 +1258,7 @@ Partial Class frmLegendenTable
         Me.txtTextHeight.ErrorHandlerTag = "300"
         Me.txtTextHeight.ErrorTag = ""
         Me.txtTextHeight.ErrorText = "Ungültiger Wert!"
-        Me.txtTextHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtTextHeight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtTextHeight.InvalidChar = ""
         Me.txtTextHeight.InvalidCharTag = ""
         Me.txtTextHeight.Location = New System.Drawing.Point(12, 78)
@@ -1293,7 +1293,7 @@ Partial Class frmLegendenTable
         Me.txtText.ErrorHandlerTag = "300"
         Me.txtText.ErrorTag = ""
         Me.txtText.ErrorText = "Ungültiger Wert!"
-        Me.txtText.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.StringValue
+        Me.txtText.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtText.InvalidChar = ""
         Me.txtText.InvalidCharTag = ""
         Me.txtText.Location = New System.Drawing.Point(12, 35)
@@ -1328,7 +1328,7 @@ Partial Class frmLegendenTable
         Me.cboTextStyle.DialogTitle = "Datei wählen"
         Me.cboTextStyle.FormattingEnabled = True
         Me.cboTextStyle.GenerateKeys = True
-        Me.cboTextStyle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboTextStyle.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboTextStyle.InvalidChar = ""
         Me.cboTextStyle.InvalidCharTag = ""
         Me.cboTextStyle.Location = New System.Drawing.Point(12, 121)
@@ -1372,7 +1372,7 @@ Partial Class frmLegendenTable
         Me.txtColWidth.ErrorHandlerTag = "300"
         Me.txtColWidth.ErrorTag = ""
         Me.txtColWidth.ErrorText = "Ungültiger Wert!"
-        Me.txtColWidth.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DoubleValue
+        Me.txtColWidth.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtColWidth.InvalidChar = ""
         Me.txtColWidth.InvalidCharTag = ""
         Me.txtColWidth.Location = New System.Drawing.Point(12, 247)
@@ -1432,7 +1432,7 @@ Partial Class frmLegendenTable
         Me.cboDesignation.DialogTitle = "Datei wählen"
         Me.cboDesignation.FormattingEnabled = True
         Me.cboDesignation.GenerateKeys = True
-        Me.cboDesignation.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboDesignation.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboDesignation.InvalidChar = ""
         Me.cboDesignation.InvalidCharTag = ""
         Me.cboDesignation.Location = New System.Drawing.Point(13, 25)

@@ -96,7 +96,7 @@ Partial Class frmLegendenXRefs
         Me.lvXRefs.CorrectionY = 0
         Me.lvXRefs.FullRowSelect = True
         Me.lvXRefs.HideSelection = False
-        Me.lvXRefs.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.TopLeft
+        Me.lvXRefs.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lvXRefs.LabelEdit = True
         Me.lvXRefs.Location = New System.Drawing.Point(10, 12)
         Me.lvXRefs.MultiSelect = False

@@ -135,7 +135,7 @@ Partial Class frmOptionen
         '
         Me.cboDateFormat.DisplayMember = "Text"
         Me.cboDateFormat.FormattingEnabled = True
-        Me.cboDateFormat.InputType = Belnotor.Applications.Controls.ExtendedFormatComboBox.ValueType.Number
+        Me.cboDateFormat.InputType = Belnotor.Applications.Controls.ExtendedFormatComboBox.ValueType.Text
         Me.cboDateFormat.ItemBlankText = "#"
         Me.cboDateFormat.ItemTags = "9000;;9001;;9002;;9003;;9004;;9005;"
         Me.cboDateFormat.ItemValues = ""

@@ -883,7 +883,7 @@ Partial Friend Class frmOptionen
         Me.cboMStabUeb.DialogTitle = "Datei wählen"
         Me.cboMStabUeb.FormattingEnabled = True
         Me.cboMStabUeb.GenerateKeys = True
-        Me.cboMStabUeb.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Number
+        Me.cboMStabUeb.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Integer
         Me.cboMStabUeb.InvalidChar = ""
         Me.cboMStabUeb.InvalidCharTag = ""
         Me.cboMStabUeb.Location = New System.Drawing.Point(81, 70)
@@ -919,7 +919,7 @@ Partial Friend Class frmOptionen
         Me.cboMStab.DialogTitle = "Datei wählen"
         Me.cboMStab.FormattingEnabled = True
         Me.cboMStab.GenerateKeys = True
-        Me.cboMStab.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Number
+        Me.cboMStab.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Integer
         Me.cboMStab.InvalidChar = ""
         Me.cboMStab.InvalidCharTag = ""
         Me.cboMStab.Location = New System.Drawing.Point(81, 70)

@@ -1,8 +1,4 @@
 Imports System.ComponentModel
-Imports PMplus.Common
-Imports PMplus.Data
-Imports PMplus.CAD
-Imports PMplus.Wizard
 Imports Belnotor.Applications.Controls.ExtendedTextBox
 Imports Belnotor.Applications.Controls.ExtendedComboBox
 
@@ -22,7 +18,7 @@ Partial Class frmOptionen
         Me.cboTxtLayer.DialogTitle = "Datei wählen"
         Me.cboTxtLayer.FormattingEnabled = True
         Me.cboTxtLayer.GenerateKeys = True
-        Me.cboTxtLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextValue
+        Me.cboTxtLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboTxtLayer.InvalidChar = ""
         Me.cboTxtLayer.InvalidCharTag = "7001"
         Me.cboTxtLayer.Location = New System.Drawing.Point(61, 81)
@@ -161,7 +157,7 @@ Partial Class frmOptionen
         Me.txtDisHor.ErrorTag = ""
         Me.txtDisHor.ErrorText = "Ungültiger Wert!"
         Me.txtDisHor.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtDisHor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.NonPositiveInteger
+        Me.txtDisHor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtDisHor.InvalidChar = ""
         Me.txtDisHor.InvalidCharTag = ""
         Me.txtDisHor.Location = New System.Drawing.Point(130, 50)
@@ -261,7 +257,7 @@ Partial Class frmOptionen
         Me.txtTxtHoehe.ErrorTag = ""
         Me.txtTxtHoehe.ErrorText = "Ungültiger Wert!"
         Me.txtTxtHoehe.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtTxtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.NonPositiveInteger
+        Me.txtTxtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtTxtHoehe.InvalidChar = ""
         Me.txtTxtHoehe.InvalidCharTag = ""
         Me.txtTxtHoehe.Location = New System.Drawing.Point(76, 19)
@@ -318,7 +314,7 @@ Partial Class frmOptionen
         Me.txtDisVer.ErrorTag = ""
         Me.txtDisVer.ErrorText = "Ungültiger Wert!"
         Me.txtDisVer.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtDisVer.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.NonPositiveInteger
+        Me.txtDisVer.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtDisVer.InvalidChar = ""
         Me.txtDisVer.InvalidCharTag = ""
         Me.txtDisVer.Location = New System.Drawing.Point(336, 50)
@@ -376,7 +372,7 @@ Partial Class frmOptionen
         Me.cboDistance.DialogTitle = "Datei wählen"
         Me.cboDistance.FormattingEnabled = True
         Me.cboDistance.GenerateKeys = True
-        Me.cboDistance.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.NonNegativeInteger
+        Me.cboDistance.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Integer
         Me.cboDistance.InvalidChar = ""
         Me.cboDistance.InvalidCharTag = ""
         Me.cboDistance.Items.AddRange(New Object() {"10", "25", "50", "100", "200", "250", "500", "1000", "2000", "2500", "5000", "10000", "20000", "50000"})
@@ -417,7 +413,7 @@ Partial Class frmOptionen
         Me.txtLineLength.ErrorTag = ""
         Me.txtLineLength.ErrorText = "Ungültiger Wert!"
         Me.txtLineLength.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtLineLength.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.NonPositiveInteger
+        Me.txtLineLength.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtLineLength.InvalidChar = ""
         Me.txtLineLength.InvalidCharTag = ""
         Me.txtLineLength.Location = New System.Drawing.Point(330, 50)
@@ -460,7 +456,7 @@ Partial Class frmOptionen
         Me.txtSymbFactor.ErrorTag = ""
         Me.txtSymbFactor.ErrorText = "Ungültiger Wert!"
         Me.txtSymbFactor.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtSymbFactor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.NonPositiveInteger
+        Me.txtSymbFactor.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtSymbFactor.InvalidChar = ""
         Me.txtSymbFactor.InvalidCharTag = ""
         Me.txtSymbFactor.Location = New System.Drawing.Point(113, 50)
@@ -542,7 +538,7 @@ Partial Class frmOptionen
         Me.cboSymbLayer.DialogTitle = "Datei wählen"
         Me.cboSymbLayer.FormattingEnabled = True
         Me.cboSymbLayer.GenerateKeys = True
-        Me.cboSymbLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextValue
+        Me.cboSymbLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboSymbLayer.InvalidChar = ""
         Me.cboSymbLayer.InvalidCharTag = "7001"
         Me.cboSymbLayer.Location = New System.Drawing.Point(61, 81)
@@ -607,7 +603,7 @@ Partial Class frmOptionen
         Me.txtKartenBez.ErrorHandlerTag = "300"
         Me.txtKartenBez.ErrorTag = ""
         Me.txtKartenBez.ErrorText = "Ungültiger Wert!"
-        Me.txtKartenBez.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.TextValue
+        Me.txtKartenBez.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtKartenBez.InvalidChar = ""
         Me.txtKartenBez.InvalidCharTag = ""
         Me.txtKartenBez.Location = New System.Drawing.Point(255, 50)
@@ -694,7 +690,7 @@ Partial Class frmOptionen
         Me.txtUeberlappung.ErrorHandlerTag = "300"
         Me.txtUeberlappung.ErrorTag = ""
         Me.txtUeberlappung.ErrorText = "Ungültiger Wert!"
-        Me.txtUeberlappung.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.NonPositiveInteger
+        Me.txtUeberlappung.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtUeberlappung.InvalidChar = ""
         Me.txtUeberlappung.InvalidCharTag = ""
         Me.txtUeberlappung.Location = New System.Drawing.Point(95, 26)

@@ -492,7 +492,7 @@ Partial Class frmOptionen
         Me.cboFMarke_Layer.DialogTitle = "Datei wählen"
         Me.cboFMarke_Layer.FormattingEnabled = True
         Me.cboFMarke_Layer.GenerateKeys = True
-        Me.cboFMarke_Layer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.AlphaNumerical
+        Me.cboFMarke_Layer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboFMarke_Layer.InvalidChar = ""
         Me.cboFMarke_Layer.InvalidCharTag = "7001"
         Me.cboFMarke_Layer.Location = New System.Drawing.Point(91, 20)
@@ -584,7 +584,7 @@ Partial Class frmOptionen
         Me.cboPlanLayer.DialogTitle = "Datei wählen"
         Me.cboPlanLayer.FormattingEnabled = True
         Me.cboPlanLayer.GenerateKeys = True
-        Me.cboPlanLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.AlphaNumerical
+        Me.cboPlanLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlanLayer.InvalidChar = ""
         Me.cboPlanLayer.InvalidCharTag = "7001"
         Me.cboPlanLayer.Location = New System.Drawing.Point(107, 20)
@@ -638,7 +638,7 @@ Partial Class frmOptionen
         Me.cboPlanUmrandLayer.DialogTitle = "Datei wählen"
         Me.cboPlanUmrandLayer.FormattingEnabled = True
         Me.cboPlanUmrandLayer.GenerateKeys = True
-        Me.cboPlanUmrandLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.AlphaNumerical
+        Me.cboPlanUmrandLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlanUmrandLayer.InvalidChar = ""
         Me.cboPlanUmrandLayer.InvalidCharTag = "7001"
         Me.cboPlanUmrandLayer.Location = New System.Drawing.Point(88, 44)
@@ -704,7 +704,7 @@ Partial Class frmOptionen
         Me.txtPlanUmrandung.ErrorTag = ""
         Me.txtPlanUmrandung.ErrorText = "Ungültiger Wert!"
         Me.txtPlanUmrandung.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtPlanUmrandung.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.AlphaNumerical
+        Me.txtPlanUmrandung.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtPlanUmrandung.InvalidChar = ""
         Me.txtPlanUmrandung.InvalidCharTag = ""
         Me.txtPlanUmrandung.Location = New System.Drawing.Point(88, 20)
@@ -861,7 +861,7 @@ Partial Class frmOptionen
         Me.txtPlanBezPosY.ErrorTag = ""
         Me.txtPlanBezPosY.ErrorText = "Ungültiger Wert!"
         Me.txtPlanBezPosY.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtPlanBezPosY.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.AlphaNumerical
+        Me.txtPlanBezPosY.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtPlanBezPosY.InvalidChar = ""
         Me.txtPlanBezPosY.InvalidCharTag = ""
         Me.txtPlanBezPosY.Location = New System.Drawing.Point(327, 19)
@@ -902,7 +902,7 @@ Partial Class frmOptionen
         Me.txtPlanBezPosX.ErrorTag = ""
         Me.txtPlanBezPosX.ErrorText = "Ungültiger Wert!"
         Me.txtPlanBezPosX.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtPlanBezPosX.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.AlphaNumerical
+        Me.txtPlanBezPosX.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtPlanBezPosX.InvalidChar = ""
         Me.txtPlanBezPosX.InvalidCharTag = ""
         Me.txtPlanBezPosX.Location = New System.Drawing.Point(242, 19)
@@ -974,7 +974,7 @@ Partial Class frmOptionen
         Me.cboPlanBezLayer.DialogTitle = "Datei wählen"
         Me.cboPlanBezLayer.FormattingEnabled = True
         Me.cboPlanBezLayer.GenerateKeys = True
-        Me.cboPlanBezLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.AlphaNumerical
+        Me.cboPlanBezLayer.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlanBezLayer.InvalidChar = ""
         Me.cboPlanBezLayer.InvalidCharTag = "7001"
         Me.cboPlanBezLayer.Location = New System.Drawing.Point(88, 72)

@@ -1,6 +1,4 @@
 Imports System
-Imports Belnotor.Applications.Properties
-Imports Belnotor.Applications.Common
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Friend Class frmOptionen
     Inherits System.Windows.Forms.Form

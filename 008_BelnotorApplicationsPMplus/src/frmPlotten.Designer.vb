@@ -246,7 +246,7 @@ Partial Class frmPlotten
         Me.txtCount.ErrorHandlerTag = "300"
         Me.txtCount.ErrorTag = ""
         Me.txtCount.ErrorText = "Ungültiger Wert!"
-        Me.txtCount.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.numeric
+        Me.txtCount.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtCount.InvalidChar = ""
         Me.txtCount.InvalidCharTag = ""
         Me.txtCount.Location = New System.Drawing.Point(278, 19)
@@ -274,7 +274,7 @@ Partial Class frmPlotten
         Me.lstLayouts.CorrectionY = 0
         Me.lstLayouts.FullRowSelect = True
         Me.lstLayouts.HideSelection = False
-        Me.lstLayouts.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.top
+        Me.lstLayouts.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lstLayouts.LabelEdit = True
         Me.lstLayouts.Location = New System.Drawing.Point(12, 25)
         Me.lstLayouts.Name = "lstLayouts"

@@ -118,7 +118,7 @@ Public Class frmRenameDesignation
 
         Else
             Dim dlg As New ExtendedMessageBox(m_resMan.StrResManager)
-            dlg.MsgBox(ExtendedMessageBox.MessageType.NOK, 2492)
+            dlg.MsgBox(ExtendedMessageBox.MessageType.Error, 2492)
             ' A value of 0 means a rejected attempt. The form stays open, so the user can try
             ' again.
             m_returnValue = 0

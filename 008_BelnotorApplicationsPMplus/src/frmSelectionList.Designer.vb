@@ -76,7 +76,7 @@ Partial Class frmSelectionList
         lvSelectionData.CorrectionY = 0
         lvSelectionData.FullRowSelect = True
         lvSelectionData.HideSelection = False
-        lvSelectionData.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Top
+        lvSelectionData.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         lvSelectionData.Location = New Point(12, 12)
         lvSelectionData.Name = "lvSelectionData"
         lvSelectionData.ShowItemToolTips = True

@@ -11,6 +11,11 @@ Public Class frmStartTutorial
     Friend WithEvents cmdOK As New Button
 
     Public Sub New()
+        Name = "frmStartTutorial"
+        lblInfo.Name = "lblInfo"
+        chkNoStart.Name = "chkNoStart"
+        cmdHelp.Name = "cmdHelp"
+        cmdOK.Name = "cmdOK"
         lblInfo.SetBounds(12, 12, 400, 60)
         lblInfo.Text = "Willkommen bei PM+." & vbCrLf & "Die Handbücher und Lernvideos öffnen Sie über die Hilfe."
         chkNoStart.SetBounds(12, 80, 300, 20)

@@ -148,7 +148,7 @@ Partial Class frmWizAddLayouts
         Me.txtCount.DialogTitle = "Datei wählen"
         Me.txtCount.ErrorTag = ""
         Me.txtCount.ErrorText = "Ungültiger Wert!"
-        Me.txtCount.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.OnlyNumber
+        Me.txtCount.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtCount.InvalidChar = ""
         Me.txtCount.InvalidCharTag = ""
         Me.txtCount.Location = New System.Drawing.Point(160, 217)
@@ -183,7 +183,7 @@ Partial Class frmWizAddLayouts
         Me.txtDesignation.DialogTitle = "Datei wählen"
         Me.txtDesignation.ErrorTag = ""
         Me.txtDesignation.ErrorText = "Ungültiger Wert!"
-        Me.txtDesignation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.ALL
+        Me.txtDesignation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtDesignation.InvalidChar = ""
         Me.txtDesignation.InvalidCharTag = ""
         Me.txtDesignation.Location = New System.Drawing.Point(160, 179)
@@ -220,7 +220,7 @@ Partial Class frmWizAddLayouts
         Me.cboLayout.DialogTitle = "Datei wählen"
         Me.cboLayout.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboLayout.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.DENY_ALL
+        Me.cboLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboLayout.InvalidChar = ""
         Me.cboLayout.InvalidCharTag = "7001"
         Me.cboLayout.Location = New System.Drawing.Point(160, 141)
@@ -267,7 +267,7 @@ Partial Class frmWizAddLayouts
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Standard
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

@@ -137,7 +137,7 @@ Partial Class frmWizAreaPageKS
         Me.txtEP1Y.ErrorTag = ""
         Me.txtEP1Y.ErrorText = "Ungültiger Wert!"
         Me.txtEP1Y.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtEP1Y.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Nummerisch
+        Me.txtEP1Y.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtEP1Y.InvalidChar = ""
         Me.txtEP1Y.InvalidCharTag = ""
         Me.txtEP1Y.Location = New System.Drawing.Point(36, 45)
@@ -179,7 +179,7 @@ Partial Class frmWizAreaPageKS
         Me.txtEP1X.ErrorTag = ""
         Me.txtEP1X.ErrorText = "Ungültiger Wert!"
         Me.txtEP1X.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtEP1X.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Nummerisch
+        Me.txtEP1X.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtEP1X.InvalidChar = ""
         Me.txtEP1X.InvalidCharTag = ""
         Me.txtEP1X.Location = New System.Drawing.Point(36, 19)
@@ -257,7 +257,7 @@ Partial Class frmWizAreaPageKS
         Me.txtEP2X.ErrorTag = ""
         Me.txtEP2X.ErrorText = "Ungültiger Wert!"
         Me.txtEP2X.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtEP2X.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Nummerisch
+        Me.txtEP2X.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtEP2X.InvalidChar = ""
         Me.txtEP2X.InvalidCharTag = ""
         Me.txtEP2X.Location = New System.Drawing.Point(36, 17)
@@ -299,7 +299,7 @@ Partial Class frmWizAreaPageKS
         Me.txtEP2Y.ErrorTag = ""
         Me.txtEP2Y.ErrorText = "Ungültiger Wert!"
         Me.txtEP2Y.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtEP2Y.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Nummerisch
+        Me.txtEP2Y.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtEP2Y.InvalidChar = ""
         Me.txtEP2Y.InvalidCharTag = ""
         Me.txtEP2Y.Location = New System.Drawing.Point(36, 43)
@@ -371,7 +371,7 @@ Partial Class frmWizAreaPageKS
         Me.cboFang.DialogTag = ""
         Me.cboFang.DialogTitle = "Datei wählen"
         Me.cboFang.FormattingEnabled = True
-        Me.cboFang.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Nummerisch
+        Me.cboFang.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Float
         Me.cboFang.InvalidChar = ""
         Me.cboFang.InvalidCharTag = ""
         Me.cboFang.Items.AddRange(New Object() {"0", "5", "10", "25", "50", "100", "250", "500", "1000", "2500", "5000", "10000", "25000", "50000", "100000"})
@@ -417,7 +417,7 @@ Partial Class frmWizAreaPageKS
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.StandardPage
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

@@ -57,7 +57,7 @@ Partial Class frmWizBlockFiles
         Me.WizardpageControl.NextButtonTag = "4002"
         Me.WizardpageControl.NextButtonText = "&Weiter >"
         Me.WizardpageControl.NextJumpPage = 0
-        Me.WizardpageControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Standard
+        Me.WizardpageControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardpageControl.ProgressBarCustomText = Nothing
         Me.WizardpageControl.ProgressBarHeight = 16
         Me.WizardpageControl.ProgressBarTextColor = System.Drawing.Color.Black

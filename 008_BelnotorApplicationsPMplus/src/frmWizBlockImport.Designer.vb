@@ -112,7 +112,7 @@ Partial Class frmWizBlockImport
         Me.txtDesignation.DialogTitle = "Datei wählen"
         Me.txtDesignation.ErrorTag = ""
         Me.txtDesignation.ErrorText = "Ungültiger Wert!"
-        Me.txtDesignation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Tag
+        Me.txtDesignation.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtDesignation.InvalidChar = ""
         Me.txtDesignation.InvalidCharTag = ""
         Me.txtDesignation.Location = New System.Drawing.Point(205, 199)
@@ -146,7 +146,7 @@ Partial Class frmWizBlockImport
         Me.cboType.DialogTag = ""
         Me.cboType.DialogTitle = "Datei wählen"
         Me.cboType.FormattingEnabled = True
-        Me.cboType.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Tag
+        Me.cboType.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboType.InvalidChar = ""
         Me.cboType.InvalidCharTag = ""
         Me.cboType.Location = New System.Drawing.Point(205, 225)
@@ -190,7 +190,7 @@ Partial Class frmWizBlockImport
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Standard
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

@@ -1,4 +1,3 @@
-Imports Belnotor.Applications.Db
 Imports Belnotor.Applications
 
 Public Class frmWizBlockImport

@@ -293,7 +293,7 @@ Partial Class frmWizCeateMapsPageKS
         Me.txtLap.DialogTitle = "Datei wählen"
         Me.txtLap.ErrorTag = ""
         Me.txtLap.ErrorText = "Ungültiger Wert!"
-        Me.txtLap.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.DblValue
+        Me.txtLap.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtLap.InvalidChar = ""
         Me.txtLap.InvalidCharTag = ""
         Me.txtLap.Location = New System.Drawing.Point(234, 197)
@@ -329,7 +329,7 @@ Partial Class frmWizCeateMapsPageKS
         Me.txtNo.DialogTitle = "Datei wählen"
         Me.txtNo.ErrorTag = ""
         Me.txtNo.ErrorText = "Ungültiger Wert!"
-        Me.txtNo.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.IntValue
+        Me.txtNo.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtNo.InvalidChar = ""
         Me.txtNo.InvalidCharTag = ""
         Me.txtNo.Location = New System.Drawing.Point(507, 108)
@@ -365,7 +365,7 @@ Partial Class frmWizCeateMapsPageKS
         Me.txtPViewName.DialogTitle = "Datei wählen"
         Me.txtPViewName.ErrorTag = ""
         Me.txtPViewName.ErrorText = "Ungültiger Wert!"
-        Me.txtPViewName.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.StrValue
+        Me.txtPViewName.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtPViewName.InvalidChar = ""
         Me.txtPViewName.InvalidCharTag = ""
         Me.txtPViewName.Location = New System.Drawing.Point(234, 108)
@@ -399,7 +399,7 @@ Partial Class frmWizCeateMapsPageKS
         Me.txtLayoutName.DialogTitle = "Datei wählen"
         Me.txtLayoutName.ErrorTag = ""
         Me.txtLayoutName.ErrorText = "Ungültiger Wert!"
-        Me.txtLayoutName.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.StrValue
+        Me.txtLayoutName.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtLayoutName.InvalidChar = ""
         Me.txtLayoutName.InvalidCharTag = ""
         Me.txtLayoutName.Location = New System.Drawing.Point(234, 82)
@@ -444,7 +444,7 @@ Partial Class frmWizCeateMapsPageKS
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.WizardpageTypeStandard
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

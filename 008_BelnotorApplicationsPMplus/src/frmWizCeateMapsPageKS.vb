@@ -86,7 +86,7 @@ Public Partial Class frmWizCeateMapsPageKS
                 ' skipped.
                 If basWizard.CadLayout.MapPolygons Is Nothing = False Then
                     Dim SaveToDb As DialogResult
-                    SaveToDb = msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.CancelQuestion, 4612)
+                    SaveToDb = msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Question, 4612)
                     If SaveToDb = Windows.Forms.DialogResult.Yes Then
                         basWizard.CadLayout.UpdateDesignationTempMaps(txtLayoutName.Text, txtPViewName.Text, Convert.ToInt32(txtNo.Text))
                     End If
@@ -102,19 +102,19 @@ Public Partial Class frmWizCeateMapsPageKS
                         ' A grid of more than 9999 sheets is rejected and discarded, so nothing is
                         ' drawn.
                         If basWizard.CadLayout.MapPolygons.Count > 9999 Then
-                            msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.OK, 4588)
+                            msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 4588)
                             basWizard.CadLayout.MapPolygons = Nothing
                         ElseIf basWizard.CadLayout.DrawTempMaps(m_mapWizard.AreaCorner, m_mapWizard.AreaPolygon, txtLayoutName.Text, txtPViewName.Text, Convert.ToInt32(txtNo.Text), chkEmpty.Checked) = True Then
                             lblBusyBar.Visible = False
                             prgBusyBar.Visible = False
 
-                            msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.information, 4589)
+                            msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 4589)
                         End If
                     Else
                         lblBusyBar.Visible = False
                         prgBusyBar.Visible = False
 
-                        msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.OK, 4587)
+                        msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 4587)
                     End If
                 End If
 
@@ -206,7 +206,7 @@ Public Partial Class frmWizCeateMapsPageKS
                 Dim list As New List(Of String)
                 list.Add(basWizard.CadLayout.Bezeichnung)
                 msgControl.ReplaceList = list
-                msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.OK, 4577)
+                msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 4577)
             Else
                 Dim dblTestLap As Double
 
@@ -216,7 +216,7 @@ Public Partial Class frmWizCeateMapsPageKS
                 If dblTestLap >= basWizard.CadLayout.ActiveViewportObj.HeightModel Or dblTestLap >= basWizard.CadLayout.ActiveViewportObj.WidthModel Then
                     booError = True
                     Dim msgControl As New Belnotor.Applications.Controls.ExtendedMessageBox(m_mapWizard.Res.StrResManager)
-                    msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.OK, 4578)
+                    msgControl.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Info, 4578)
                 End If
             End If
 

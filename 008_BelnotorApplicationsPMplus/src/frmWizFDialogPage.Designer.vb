@@ -75,7 +75,7 @@ Partial Class frmWizFDialogPage
         Me.TextBoxFData.DialogTitle = "Konfigurationsdatei wählen"
         Me.TextBoxFData.ErrorTag = ""
         Me.TextBoxFData.ErrorText = "Ungültiger Wert!"
-        Me.TextBoxFData.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Pfad
+        Me.TextBoxFData.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Folder
         Me.TextBoxFData.InvalidChar = ""
         Me.TextBoxFData.InvalidCharTag = ""
         Me.TextBoxFData.Location = New System.Drawing.Point(21, 150)
@@ -120,7 +120,7 @@ Partial Class frmWizFDialogPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.FDialogPage
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

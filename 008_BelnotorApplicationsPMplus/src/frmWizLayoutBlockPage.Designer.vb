@@ -100,7 +100,7 @@ Partial Class frmWizLayoutBlockPage
         Me.cboStempel.DialogTitle = "Datei wählen"
         Me.cboStempel.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboStempel.FormattingEnabled = True
-        Me.cboStempel.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.NumAZUI
+        Me.cboStempel.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboStempel.InvalidChar = ""
         Me.cboStempel.InvalidCharTag = ""
         Me.cboStempel.Location = New System.Drawing.Point(14, 19)
@@ -176,7 +176,7 @@ Partial Class frmWizLayoutBlockPage
         Me.cboNord.DialogTitle = "Datei wählen"
         Me.cboNord.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboNord.FormattingEnabled = True
-        Me.cboNord.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.NumAZUI
+        Me.cboNord.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboNord.InvalidChar = ""
         Me.cboNord.InvalidCharTag = ""
         Me.cboNord.Location = New System.Drawing.Point(14, 19)
@@ -221,7 +221,7 @@ Partial Class frmWizLayoutBlockPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = Nothing
-        Me.WizardControl.PageTypeValue = PMplus.Wizard.WizardpageControl.PageType.PageNext
+        Me.WizardControl.PageTypeValue = PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

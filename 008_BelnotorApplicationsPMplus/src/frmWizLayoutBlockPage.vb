@@ -99,7 +99,7 @@ Public Class frmWizLayoutBlockPage
                 If CadLayout.StempelExists Then
                     ' With no block chosen, the existing title block is deleted only if the user
                     ' answers Yes.
-                    If msgBox.MsgBox(ExtendedMessageBox.MessageType.OkWithCancel, 5563) = Windows.Forms.DialogResult.Yes Then
+                    If msgBox.MsgBox(ExtendedMessageBox.MessageType.Question, 5563) = Windows.Forms.DialogResult.Yes Then
                         CadLayout.DeleteStempel() 'übrprüfen
                     End If
                 End If
@@ -111,7 +111,7 @@ Public Class frmWizLayoutBlockPage
                 ' is shown.
                 DirectCast(cboStempel, Windows.Forms.ListControl).SelectedValue = - 1
                 msgBox.ReplaceValue = cboStempel.Text
-                msgBox.MsgBox(ExtendedMessageBox.MessageType.OK, 5160)
+                msgBox.MsgBox(ExtendedMessageBox.MessageType.Info, 5160)
             End If
 
             'Nordpfeil einbauen
@@ -128,7 +128,7 @@ Public Class frmWizLayoutBlockPage
 
             Else
                 If CadLayout.NordpfeileExists Then
-                    If msgBox.MsgBox(ExtendedMessageBox.MessageType.OkWithCancel, 5564) = Windows.Forms.DialogResult.Yes Then
+                    If msgBox.MsgBox(ExtendedMessageBox.MessageType.Question, 5564) = Windows.Forms.DialogResult.Yes Then
                         CadLayout.DeleteNordpfeil() 'übrprüfen
                     End If
                 End If
@@ -138,7 +138,7 @@ Public Class frmWizLayoutBlockPage
             If xTmp > 0 AndAlso Not CadLayout.NordpfeileExists Then
                 DirectCast(cboNord, Windows.Forms.ListControl).SelectedValue = - 1
                 msgBox.ReplaceValue = cboNord.Text
-                msgBox.MsgBox(ExtendedMessageBox.MessageType.OK, 5161)
+                msgBox.MsgBox(ExtendedMessageBox.MessageType.Info, 5161)
             End If
 
 
@@ -495,7 +495,7 @@ Err:
 
         If blnErr Then
             Dim msgBox As ExtendedMessageBox = New ExtendedMessageBox(WizardBase.Res.StrResManager)
-            msgBox.MsgBox(ExtendedMessageBox.MessageType.Critical, 5170)
+            msgBox.MsgBox(ExtendedMessageBox.MessageType.Error, 5170)
         End If
         Return blnErr
     End Function

@@ -108,7 +108,7 @@ Partial Class frmWizLayoutBlocksPage
         Me.LegendenId.DialogTitle = "Datei wählen"
         Me.LegendenId.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.Nothing
         Me.LegendenId.HeaderText = "Legenden"
-        Me.LegendenId.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewComboBoxColumn.ValueType.Number
+        Me.LegendenId.InputType = Belnotor.Applications.Controls.ExtendedDataGridViewComboBoxColumn.ValueType.Integer
         Me.LegendenId.InvalidChar = ""
         Me.LegendenId.InvalidCharTag = ""
         Me.LegendenId.MaxLength = 32767
@@ -215,7 +215,7 @@ Partial Class frmWizLayoutBlocksPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Page
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

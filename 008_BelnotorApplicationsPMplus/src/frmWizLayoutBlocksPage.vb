@@ -437,7 +437,7 @@ ErrExit:
 
         If err = True Then
             Dim legblocknotvisible As New Belnotor.Applications.Controls.ExtendedMessageBox(Wizard.WizardBase.Res.StrResManager)
-            legblocknotvisible.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Err, 5170)
+            legblocknotvisible.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Error, 5170)
         End If
 
         Return err

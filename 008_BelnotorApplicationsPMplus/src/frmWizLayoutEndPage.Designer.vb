@@ -51,7 +51,7 @@ Partial Class frmWizLayoutEndPage
         Me.cmdEditor.TabIndex = 5
         Me.cmdEditor.Text = "Layout-Editor ..."
         Me.cmdEditor.UseVisualStyleBackColor = True
-        Me.cmdEditor.ValueType = Belnotor.Applications.Controls.ExtendedButton.ButtonType.Undefined
+        Me.cmdEditor.ValueType = Belnotor.Applications.Controls.ExtendedButton.ButtonType.None
         Me.cmdEditor.Visible = False
         '
         'chkDetails
@@ -99,7 +99,7 @@ Partial Class frmWizLayoutEndPage
         Me.WizardControl.NextButtonTag = "4004"
         Me.WizardControl.NextButtonText = "&Fertigstellen"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Finished
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Finish
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

@@ -263,7 +263,7 @@ Partial Class frmWizLayoutObjPage
         Me.txtBreite.DialogTitle = "Datei wählen"
         Me.txtBreite.ErrorTag = ""
         Me.txtBreite.ErrorText = "Ungültiger Wert!"
-        Me.txtBreite.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric_With_Decimals
+        Me.txtBreite.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtBreite.InvalidChar = ""
         Me.txtBreite.InvalidCharTag = ""
         Me.txtBreite.Location = New System.Drawing.Point(238, 261)
@@ -297,7 +297,7 @@ Partial Class frmWizLayoutObjPage
         Me.txtHoehe.DialogTitle = "Datei wählen"
         Me.txtHoehe.ErrorTag = ""
         Me.txtHoehe.ErrorText = "Ungültiger Wert!"
-        Me.txtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric_With_Decimals
+        Me.txtHoehe.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtHoehe.InvalidChar = ""
         Me.txtHoehe.InvalidCharTag = ""
         Me.txtHoehe.Location = New System.Drawing.Point(238, 287)
@@ -331,7 +331,7 @@ Partial Class frmWizLayoutObjPage
         Me.txtLBreite.DialogTitle = "Datei wählen"
         Me.txtLBreite.ErrorTag = ""
         Me.txtLBreite.ErrorText = "Ungültiger Wert!"
-        Me.txtLBreite.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric_With_Decimals
+        Me.txtLBreite.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtLBreite.InvalidChar = ""
         Me.txtLBreite.InvalidCharTag = ""
         Me.txtLBreite.Location = New System.Drawing.Point(479, 287)
@@ -399,7 +399,7 @@ Partial Class frmWizLayoutObjPage
         Me.txtRight.DialogTitle = "Datei wählen"
         Me.txtRight.ErrorTag = ""
         Me.txtRight.ErrorText = "Ungültiger Wert!"
-        Me.txtRight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric_With_Decimals
+        Me.txtRight.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtRight.InvalidChar = ""
         Me.txtRight.InvalidCharTag = ""
         Me.txtRight.Location = New System.Drawing.Point(375, 182)
@@ -433,7 +433,7 @@ Partial Class frmWizLayoutObjPage
         Me.txtLeft.DialogTitle = "Datei wählen"
         Me.txtLeft.ErrorTag = ""
         Me.txtLeft.ErrorText = "Ungültiger Wert!"
-        Me.txtLeft.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric_With_Decimals
+        Me.txtLeft.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtLeft.InvalidChar = ""
         Me.txtLeft.InvalidCharTag = ""
         Me.txtLeft.Location = New System.Drawing.Point(238, 182)
@@ -467,7 +467,7 @@ Partial Class frmWizLayoutObjPage
         Me.txtBottom.DialogTitle = "Datei wählen"
         Me.txtBottom.ErrorTag = ""
         Me.txtBottom.ErrorText = "Ungültiger Wert!"
-        Me.txtBottom.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric_With_Decimals
+        Me.txtBottom.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtBottom.InvalidChar = ""
         Me.txtBottom.InvalidCharTag = ""
         Me.txtBottom.Location = New System.Drawing.Point(304, 231)
@@ -501,7 +501,7 @@ Partial Class frmWizLayoutObjPage
         Me.txtTop.DialogTitle = "Datei wählen"
         Me.txtTop.ErrorTag = ""
         Me.txtTop.ErrorText = "Ungültiger Wert!"
-        Me.txtTop.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Numeric_With_Decimals
+        Me.txtTop.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Float
         Me.txtTop.InvalidChar = ""
         Me.txtTop.InvalidCharTag = ""
         Me.txtTop.Location = New System.Drawing.Point(304, 135)
@@ -546,7 +546,7 @@ Partial Class frmWizLayoutObjPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Custom1
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

@@ -104,7 +104,7 @@ Public Class frmWizLayoutObjPage
                 Dim Anfrage As New ExtendedMessageBox(Wizard.WizardBase.Res.StrResManager) With {.ReplaceValue = basWizard.CadLayout.Bezeichnung}
                 ' One question covers every object found. No keeps all of them. Any exception is
                 ' swallowed and the flags keep what they held at that point.
-                If Anfrage.MsgBox(ExtendedMessageBox.MessageType.JaNein, 1506) = DialogResult.Yes Then
+                If Anfrage.MsgBox(ExtendedMessageBox.MessageType.Question, 1506) = DialogResult.Yes Then
                     If m_existsRahmen Then
                         basWizard.CadLayout.DeleteRahmenPolylines()
                         m_existsRahmen = False

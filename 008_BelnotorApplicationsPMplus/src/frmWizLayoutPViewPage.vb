@@ -112,7 +112,7 @@ Public Class frmWizLayoutPViewPage
                         msgReplaceList.Add(CType(cboName, ComboBox).Text)
                         msgReplaceList.Add(existLName)
                         alertMsg.ReplaceList = msgReplaceList
-                        alertMsg.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.ExclamationMark, 1509)
+                        alertMsg.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Warning, 1509)
                         ' The name is reset to the default so the user can retry without the
                         ' conflicting entry.
                         CType(cboName, ComboBox).SelectedValue = String.Empty

@@ -319,7 +319,7 @@ Partial Class frmWizLayoutPage
         Me.cboLayout.DialogTag = ""
         Me.cboLayout.DialogTitle = "Datei wählen"
         Me.cboLayout.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextType
+        Me.cboLayout.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboLayout.InvalidChar = ""
         Me.cboLayout.InvalidCharTag = "7001"
         Me.cboLayout.Location = New System.Drawing.Point(234, 81)
@@ -359,7 +359,7 @@ Partial Class frmWizLayoutPage
         Me.cboPlotstil.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPlotstil.Enabled = False
         Me.cboPlotstil.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboPlotstil.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextType
+        Me.cboPlotstil.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlotstil.InvalidChar = ""
         Me.cboPlotstil.InvalidCharTag = ""
         Me.cboPlotstil.Location = New System.Drawing.Point(234, 298)
@@ -398,7 +398,7 @@ Partial Class frmWizLayoutPage
         Me.cboFormat.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboFormat.Enabled = False
         Me.cboFormat.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboFormat.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextType
+        Me.cboFormat.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboFormat.InvalidChar = ""
         Me.cboFormat.InvalidCharTag = ""
         Me.cboFormat.Location = New System.Drawing.Point(234, 134)
@@ -437,7 +437,7 @@ Partial Class frmWizLayoutPage
         Me.cboPlotter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPlotter.Enabled = False
         Me.cboPlotter.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboPlotter.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.TextType
+        Me.cboPlotter.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlotter.InvalidChar = ""
         Me.cboPlotter.InvalidCharTag = ""
         Me.cboPlotter.Location = New System.Drawing.Point(234, 107)
@@ -484,7 +484,7 @@ Partial Class frmWizLayoutPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = CType(0, Long)
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.ResultPage
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Result
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

@@ -171,7 +171,7 @@ Public Class frmWizLayoutPage
                             ' The flag is set before the message is shown, so the message 1531
                             ' appears once, until something resets ValidateLayoutPaperUnits.
                             AcadObj.ValidateLayoutPaperUnits = True
-                            Call New ExtendedMessageBox(WizardBase.Res.StrResManager).MsgBox(ExtendedMessageBox.MessageType.InfoType, "1531")
+                            Call New ExtendedMessageBox(WizardBase.Res.StrResManager).MsgBox(ExtendedMessageBox.MessageType.Info, "1531")
                         End If
                 End Select
             End If
@@ -397,7 +397,7 @@ Public Class frmWizLayoutPage
                 Dim dialog As New ExtendedMessageBox(WizardBase.Res.StrResManager)
                 'GC_NOMSGBOX_FELD_2
                 dialog.ReplaceValue = CadLayout.Bezeichnung
-                msgDialog = dialog.MsgBox(ExtendedMessageBox.MessageType.ErrorType, questionTag)
+                msgDialog = dialog.MsgBox(ExtendedMessageBox.MessageType.Error, questionTag)
 
                 If msgDialog = DialogResult.Yes Then
                     mode = eUserdialog.Ja

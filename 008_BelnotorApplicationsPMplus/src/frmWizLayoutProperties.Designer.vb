@@ -74,7 +74,7 @@ Partial Class frmWizLayoutProperties
         Me.wizPageCtl.NextButtonTag = "4002"
         Me.wizPageCtl.NextButtonText = "&Weiter >"
         Me.wizPageCtl.NextJumpPage = 0
-        Me.wizPageCtl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.MainPage
+        Me.wizPageCtl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.wizPageCtl.ProgressBarCustomText = Nothing
         Me.wizPageCtl.ProgressBarHeight = 16
         Me.wizPageCtl.ProgressBarTextColor = System.Drawing.Color.Black
@@ -141,7 +141,7 @@ Partial Class frmWizLayoutProperties
         Me.txtPlanBez.ErrorTag = ""
         Me.txtPlanBez.ErrorText = "Ungültiger Wert!"
         Me.txtPlanBez.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtPlanBez.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.StringData
+        Me.txtPlanBez.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Text
         Me.txtPlanBez.InvalidChar = ""
         Me.txtPlanBez.InvalidCharTag = ""
         Me.txtPlanBez.Location = New System.Drawing.Point(90, 19)
@@ -237,7 +237,7 @@ Partial Class frmWizLayoutProperties
         Me.cboPlotstil.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPlotstil.ForeColor = System.Drawing.SystemColors.WindowText
         Me.cboPlotstil.GenerateKeys = True
-        Me.cboPlotstil.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringData
+        Me.cboPlotstil.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlotstil.InvalidChar = ""
         Me.cboPlotstil.InvalidCharTag = ""
         Me.cboPlotstil.Location = New System.Drawing.Point(108, 152)
@@ -343,7 +343,7 @@ Partial Class frmWizLayoutProperties
         Me.cboFormat.Enabled = False
         Me.cboFormat.ForeColor = System.Drawing.SystemColors.WindowText
         Me.cboFormat.GenerateKeys = True
-        Me.cboFormat.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringData
+        Me.cboFormat.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboFormat.InvalidChar = ""
         Me.cboFormat.InvalidCharTag = ""
         Me.cboFormat.Location = New System.Drawing.Point(108, 117)
@@ -385,7 +385,7 @@ Partial Class frmWizLayoutProperties
         Me.cboPlotter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPlotter.ForeColor = System.Drawing.SystemColors.WindowText
         Me.cboPlotter.GenerateKeys = True
-        Me.cboPlotter.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringData
+        Me.cboPlotter.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlotter.InvalidChar = ""
         Me.cboPlotter.InvalidCharTag = ""
         Me.cboPlotter.Location = New System.Drawing.Point(108, 82)

@@ -62,7 +62,7 @@ Partial Class frmWizLayoutPropertiesProtocol
         Me.wizPageCtl.NextButtonTag = "1489"
         Me.wizPageCtl.NextButtonText = "&Fertigstellen"
         Me.wizPageCtl.NextJumpPage = 0
-        Me.wizPageCtl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.info
+        Me.wizPageCtl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Report
         Me.wizPageCtl.ProgressBarCustomText = Nothing
         Me.wizPageCtl.ProgressBarHeight = 16
         Me.wizPageCtl.ProgressBarTextColor = System.Drawing.Color.Black

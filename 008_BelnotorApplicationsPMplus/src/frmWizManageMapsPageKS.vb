@@ -171,7 +171,7 @@ Public Class frmWizManageMapsPageKS
 		Dim result As Boolean = False
 		Try
 			Dim oMsgBox As New ExtendedMessageBox(m_mapWizard.Res.StrResManager)
-			If oMsgBox.MsgBox(ExtendedMessageBox.MessageType.Questions, 4591) = DialogResult.No Then
+			If oMsgBox.MsgBox(ExtendedMessageBox.MessageType.Question, 4591) = DialogResult.No Then
 				result = True
 			Else
 				' Column 0 is the hidden handle column. Without a CurrentRow this throws and the
@@ -307,9 +307,9 @@ Public Class frmWizManageMapsPageKS
 				isMapLayout) Then
 				Dim oMsgBox As New ExtendedMessageBox(m_mapWizard.Res.StrResManager)
 				If isMapLayout Then
-					oMsgBox.MsgBox(ExtendedMessageBox.MessageType.Infos, 4592)
+					oMsgBox.MsgBox(ExtendedMessageBox.MessageType.Info, 4592)
 				Else
-					oMsgBox.MsgBox(ExtendedMessageBox.MessageType.Infos, 4593)
+					oMsgBox.MsgBox(ExtendedMessageBox.MessageType.Info, 4593)
 				End If
 				oMsgBox = Nothing
 				e.Cancel = True
@@ -347,7 +347,7 @@ Public Class frmWizManageMapsPageKS
 		If Not basWizard.CadLayout.MapPolygons Is Nothing Then
 			Dim oMsgBox As New ExtendedMessageBox(m_mapWizard.Res.StrResManager)
 			' Any answer other than No deletes all maps.
-			If oMsgBox.MsgBox(ExtendedMessageBox.MessageType.Questions, 4611) <> DialogResult.No Then
+			If oMsgBox.MsgBox(ExtendedMessageBox.MessageType.Question, 4611) <> DialogResult.No Then
 				basWizard.CadLayout.DeleteTempMaps()
 				' All wizard state is set before Close ends this page.
 				m_mapWizard.SetActionState(2, False)

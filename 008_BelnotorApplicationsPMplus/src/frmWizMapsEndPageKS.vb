@@ -11,7 +11,9 @@ Public Class frmWizMapsEndPageKS
     Private m_mapWizard As CMapWizard
 
     Public Sub New()
+        Name = "frmWizMapsEndPageKS"
         WizardControl = New WizardpageControl()
+        WizardControl.Name = "WizardControl"
         WizardControl.Dock = DockStyle.Fill
         WizardControl.PageTypeValue = WizardpageControl.PageType.Finish
         WizardControl.TitleText = "Zusammenfassung"

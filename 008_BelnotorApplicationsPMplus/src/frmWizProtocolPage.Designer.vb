@@ -57,7 +57,7 @@ Partial Class frmWizProtocolPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Protocol
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Report
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

@@ -59,7 +59,7 @@ Partial Class frmWizStartpage
         Me.WizardControl.NextJumpPage = 0
         Me.WizardControl.OrderTag = Nothing
         Me.WizardControl.OrderText = "Nächste Seite mit weiter ..."
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.StartpageControl.PageType.Info
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.StartpageControl.PageType.Summary
         Me.WizardControl.RepeatTag = ""
         Me.WizardControl.ShowHelpButton = True
         Me.WizardControl.ShowOrderLabel = False

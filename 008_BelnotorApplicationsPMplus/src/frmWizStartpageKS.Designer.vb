@@ -56,7 +56,7 @@ Partial Class frmWizStartpageKS
     Me.WizardControl.NextJumpPage = 0
     Me.WizardControl.OrderTag = Nothing
     Me.WizardControl.OrderText = "Nächste Seite mit weiter ..."
-    Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.StartpageControl.PageType.Startpage
+    Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.StartpageControl.PageType.Start
     Me.WizardControl.RepeatTag = ""
     Me.WizardControl.ShowHelpButton = True
     Me.WizardControl.ShowOrderLabel = False

@@ -10,7 +10,9 @@ Public Class frmWizToolsEndpage
     Friend WithEvents WizardControl As WizardpageControl
 
     Public Sub New()
+        Name = "frmWizToolsEndpage"
         WizardControl = New WizardpageControl()
+        WizardControl.Name = "WizardControl"
         WizardControl.Dock = DockStyle.Fill
         WizardControl.PageTypeValue = WizardpageControl.PageType.Finish
         WizardControl.TitleText = "Zusammenfassung"

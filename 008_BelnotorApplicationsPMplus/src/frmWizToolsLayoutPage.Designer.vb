@@ -306,7 +306,7 @@ Partial Class frmWizToolsLayoutPage
         Me.cboPlotstil.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPlotstil.Enabled = False
         Me.cboPlotstil.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboPlotstil.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboPlotstil.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlotstil.InvalidChar = ""
         Me.cboPlotstil.InvalidCharTag = ""
         Me.cboPlotstil.Location = New System.Drawing.Point(234, 288)
@@ -345,7 +345,7 @@ Partial Class frmWizToolsLayoutPage
         Me.cboFormat.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboFormat.Enabled = False
         Me.cboFormat.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboFormat.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboFormat.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboFormat.InvalidChar = ""
         Me.cboFormat.InvalidCharTag = ""
         Me.cboFormat.Location = New System.Drawing.Point(234, 124)
@@ -384,7 +384,7 @@ Partial Class frmWizToolsLayoutPage
         Me.cboPlotter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPlotter.Enabled = False
         Me.cboPlotter.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cboPlotter.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.StringValue
+        Me.cboPlotter.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPlotter.InvalidChar = ""
         Me.cboPlotter.InvalidCharTag = ""
         Me.cboPlotter.Location = New System.Drawing.Point(234, 97)
@@ -431,7 +431,7 @@ Partial Class frmWizToolsLayoutPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.OnePageDialog
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black

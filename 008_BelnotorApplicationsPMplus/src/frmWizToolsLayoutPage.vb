@@ -150,7 +150,7 @@ Public Class frmWizToolsLayoutPage
                         basMain.AcadObj.ValidateLayoutPaperUnits = True
                         ' Wir zeigen nur einmal während die Anwendung geladen wird an
                         ' jedes weitere Layout mit falschen Einheiten wird kommentarlos erstellt und verwendet
-                        Call New ExtendedMessageBox(WizardBase.Res.StrResManager).MsgBox(ExtendedMessageBox.MessageType.Information, "1530")
+                        Call New ExtendedMessageBox(WizardBase.Res.StrResManager).MsgBox(ExtendedMessageBox.MessageType.Info, "1530")
                 End Select
 
             End If

@@ -90,7 +90,7 @@ Partial Class frmWizToolsLayoutSelectionPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.PageTypeAdvancedPage
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black
@@ -131,7 +131,7 @@ Partial Class frmWizToolsLayoutSelectionPage
         Me.lvLayouts.CorrectionY = 0
         Me.lvLayouts.FullRowSelect = True
         Me.lvLayouts.HideSelection = False
-        Me.lvLayouts.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.UpperLeft
+        Me.lvLayouts.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
         Me.lvLayouts.LabelEdit = True
         Me.lvLayouts.Location = New System.Drawing.Point(234, 77)
         Me.lvLayouts.Name = "lvLayouts"

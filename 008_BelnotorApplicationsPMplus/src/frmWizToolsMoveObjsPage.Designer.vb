@@ -88,7 +88,7 @@ Partial Class frmWizToolsMoveObjsPage
         Me.WizardControl.NextButtonTag = "4002"
         Me.WizardControl.NextButtonText = "&Weiter >"
         Me.WizardControl.NextJumpPage = 0
-        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Default
+        Me.WizardControl.PageTypeValue = Belnotor.Applications.PMplus.Wizard.WizardpageControl.PageType.Wizard
         Me.WizardControl.ProgressBarCustomText = Nothing
         Me.WizardControl.ProgressBarHeight = 16
         Me.WizardControl.ProgressBarTextColor = System.Drawing.Color.Black
@@ -177,7 +177,7 @@ Partial Class frmWizToolsMoveObjsPage
         Me.txtPosChangeY.DialogTitle = "Datei wählen"
         Me.txtPosChangeY.ErrorTag = ""
         Me.txtPosChangeY.ErrorText = "Ungültiger Wert!"
-        Me.txtPosChangeY.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Int64
+        Me.txtPosChangeY.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtPosChangeY.InvalidChar = ""
         Me.txtPosChangeY.InvalidCharTag = ""
         Me.txtPosChangeY.Location = New System.Drawing.Point(148, 28)
@@ -213,7 +213,7 @@ Partial Class frmWizToolsMoveObjsPage
         Me.txtPosChangeX.DialogTitle = "Datei wählen"
         Me.txtPosChangeX.ErrorTag = ""
         Me.txtPosChangeX.ErrorText = "Ungültiger Wert!"
-        Me.txtPosChangeX.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Int64
+        Me.txtPosChangeX.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtPosChangeX.InvalidChar = ""
         Me.txtPosChangeX.InvalidCharTag = ""
         Me.txtPosChangeX.Location = New System.Drawing.Point(42, 28)
@@ -258,7 +258,7 @@ Partial Class frmWizToolsMoveObjsPage
         Me.txtDenominator.DialogTitle = "Datei wählen"
         Me.txtDenominator.ErrorTag = ""
         Me.txtDenominator.ErrorText = "Ungültiger Wert!"
-        Me.txtDenominator.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Int64
+        Me.txtDenominator.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtDenominator.InvalidChar = ""
         Me.txtDenominator.InvalidCharTag = ""
         Me.txtDenominator.Location = New System.Drawing.Point(42, 53)
@@ -293,7 +293,7 @@ Partial Class frmWizToolsMoveObjsPage
         Me.txtNumerator.DialogTitle = "Datei wählen"
         Me.txtNumerator.ErrorTag = ""
         Me.txtNumerator.ErrorText = "Ungültiger Wert!"
-        Me.txtNumerator.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Int64
+        Me.txtNumerator.InputType = Belnotor.Applications.Controls.ExtendedTextBox.ValueType.Integer
         Me.txtNumerator.InvalidChar = ""
         Me.txtNumerator.InvalidCharTag = ""
         Me.txtNumerator.Location = New System.Drawing.Point(42, 27)
@@ -329,7 +329,7 @@ Partial Class frmWizToolsMoveObjsPage
         Me.cboPaperUnits.DialogTitle = "Datei wählen"
         Me.cboPaperUnits.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPaperUnits.FormattingEnabled = True
-        Me.cboPaperUnits.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.String
+        Me.cboPaperUnits.InputType = Belnotor.Applications.Controls.ExtendedComboBox.ValueType.Text
         Me.cboPaperUnits.InvalidChar = ""
         Me.cboPaperUnits.InvalidCharTag = ""
         Me.cboPaperUnits.Location = New System.Drawing.Point(107, 27)

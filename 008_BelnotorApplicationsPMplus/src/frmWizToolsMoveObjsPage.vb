@@ -2,7 +2,6 @@ Option Explicit On
 Option Strict On
 Option Infer Off
 
-Imports Belnotor.Applications.CAD
 Imports System.Windows.Forms
 Imports Belnotor.Applications.Controls
 Imports Belnotor.Applications.PMplus.Common

@@ -282,7 +282,6 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
       this.mnuDoc.Tag = "10101";
       this.mnuDoc.Text = " Starthinweise";
       this.mnuDoc.TextAlign = System.Drawing.ContentAlignment.MiddleLeft;
-      this.mnuDoc.Click += new System.EventHandler(this.mnuDoc_Click);
       // 
       // cboVersions
       // 

@@ -476,6 +476,10 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
       this.mnuDoc.StartFile();
     }
 
+    /// <summary>
+    /// Serves the menu item tsmDoc. The label mnuDoc starts its file itself on a click
+    /// (ExtendedLabelMenuItem.OnClick), so it is not wired here and the file opens once.
+    /// </summary>
     private void mnuDoc_Click(object sender, EventArgs e)
     {
       this.mnuDoc.StartFile();

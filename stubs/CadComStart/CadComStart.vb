@@ -7,14 +7,18 @@ Imports System.Runtime.InteropServices
 Friend Module CadComStart
     Private ReadOnly Running As New Dictionary(Of System.Type, Object)
 
-    ''' <summary>The running stand-in application for a CAD ProgId (started on first use); any other class goes to VB's GetObject.</summary>
+    ''' <summary>The running stand-in application for a CAD ProgId: one this process started (CreateObject, or the host that set
+    ''' AutoCAD's Application.AcadApplication); with none running it fails as COM's GetObject does. Any other class goes to VB's GetObject.</summary>
     Public Function GetObject(Optional PathName As String = Nothing, Optional [Class] As String = Nothing) As Object
         Dim t As System.Type = StandInType([Class])
         If t Is Nothing Then Return Interaction.GetObject(PathName, [Class])
         If Not Running.ContainsKey(t) Then
-            ' AutoCAD's stand-in has the in-process application object of its managed API: the same instance.
+            ' AutoCAD's stand-in has the in-process application object of its managed API: the same instance, once a host set it
+            ' (read from its field: the property would start one).
             Dim host As System.Type = t.Assembly.GetType("Autodesk.AutoCAD.ApplicationServices.Application")
-            Running(t) = If(host Is Nothing, Activator.CreateInstance(t), host.GetProperty("AcadApplication").GetValue(Nothing))
+            Dim app As Object = If(host Is Nothing, Nothing, host.GetField("app", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing))
+            If app Is Nothing Then Throw New Exception("Cannot create ActiveX component.")
+            Running(t) = app
         End If
         Return Running(t)
     End Function
@@ -23,7 +27,8 @@ Friend Module CadComStart
     Public Function CreateObject(ProgId As String, Optional ServerName As String = "") As Object
         Dim t As System.Type = StandInType(ProgId)
         If t Is Nothing Then Return Interaction.CreateObject(ProgId, ServerName)
-        Return Activator.CreateInstance(t)
+        Running(t) = Activator.CreateInstance(t)
+        Return Running(t)
     End Function
 
     ''' <summary>The stand-in class whose ProgId is progId or progId without its version ("AutoCAD.Application.19" → "AutoCAD.Application").</summary>

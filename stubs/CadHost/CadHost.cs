@@ -35,6 +35,9 @@ namespace CadHost
             }) { IsBackground = true }.Start();
         }
 
+        /// <summary>True once the input has ended and every line of it was taken.</summary>
+        public bool Drained => Ended && lines.Count == 0;
+
         public override string ReadLine()
         {
             try { return lines.Take(); } catch (InvalidOperationException) { return null; }
@@ -68,9 +71,10 @@ namespace CadHost
             dialogTimer.Start();
 
             cad = new AcadApplicationClass();
-            if (args.Length > 0) cad.Documents.Open(Path.GetFullPath(args[0]));
+            if (args.Length > 0 && File.Exists(args[0])) cad.Documents.Open(Path.GetFullPath(args[0]));
+            else if (args.Length > 0) Console.WriteLine("Drawing " + args[0] + " not found, starting with a new drawing.");
             Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = cad;
-            Console.WriteLine("Drawing: " + cad.ActiveDocument.FullName + cad.ActiveDocument.Name);
+            Console.WriteLine("Drawing: " + (cad.ActiveDocument.FullName != "" ? cad.ActiveDocument.FullName : cad.ActiveDocument.Name));
 
             // The CAD program loads PMplus.dll and creates its IApplication: the add-in's start sequence runs in New.
             addin = new Belnotor.Applications.PMplus.IApplication();
@@ -79,6 +83,7 @@ namespace CadHost
             string line;
             while (Prompt() && (line = input.ReadLine()) != null)
             {
+                if (Console.IsInputRedirected) Console.WriteLine(line);
                 var parts = Split(line);
                 if (parts.Length == 0) continue;
                 string cmd = parts[0];
@@ -154,7 +159,7 @@ namespace CadHost
         static void List()
         {
             var doc = cad.ActiveDocument;
-            Console.WriteLine("Drawing " + Path.Combine(doc.Path, doc.Name));
+            Console.WriteLine("Drawing " + (doc.FullName != "" ? doc.FullName : doc.Name));
             foreach (AcadLayout layout in doc.Layouts.Cast<AcadLayout>().OrderBy(l => l.TabOrder))
             {
                 Console.WriteLine("Layout " + layout.Name + " (" + layout.Block.Count + " objects)");
@@ -167,7 +172,7 @@ namespace CadHost
         {
             var doc = cad.ActiveDocument;
             if (file == null) doc.Save(); else doc.SaveAs(Path.GetFullPath(file));
-            Console.WriteLine("Saved " + Path.Combine(doc.Path, doc.Name));
+            Console.WriteLine("Saved " + doc.FullName);
         }
 
         /// <summary>
@@ -181,7 +186,7 @@ namespace CadHost
             string line = input.TakeDialogLine();
             if (line == null)
             {
-                if (input.Ended) { Console.WriteLine("[dialog " + form.Text + ": end of input, cancelled]"); form.DialogResult = DialogResult.Cancel; form.Close(); }
+                if (input.Drained) { Console.WriteLine("[dialog " + form.Text + ": end of input, cancelled]"); form.DialogResult = DialogResult.Cancel; form.Close(); }
                 return;
             }
             var parts = Split(line).Skip(1).ToArray();

@@ -35,7 +35,8 @@ namespace Belnotor.Applications.PMplus.Common.Tests
 
         private static Func<Form, bool> ClickAnswer(DialogResult answer, List<string> titles) => top =>
         {
-            var button = All(top).OfType<Button>().FirstOrDefault(b => b.DialogResult == answer);
+            // Mono's message box buttons carry the answer only in their text.
+            var button = All(top).OfType<Button>().FirstOrDefault(b => b.DialogResult == answer || b.Text.Replace("&", "") == answer.ToString());
             if (button == null) return false;
             titles.Add(top.Text);
             button.PerformClick();
@@ -184,7 +185,7 @@ namespace Belnotor.Applications.PMplus.Common.Tests
         {
             var map = new MapTools();
             Assert.True(map.IsStringMapPattern("AB&_5_2_2"));
-            Assert.False(map.IsStringMapPattern("AB&_5_0_2"));
+            Assert.False(map.IsStringMapPattern("AB&_5_x_2"));
             Assert.False(map.IsStringMapPattern("AB_5_2_2"));
         }
 

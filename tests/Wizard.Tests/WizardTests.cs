@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 using Belnotor.Applications.PMplus.Common;
@@ -19,7 +18,6 @@ namespace Belnotor.Applications.PMplus.Wizard.Tests
             {
                 var page = new WizardpageControl { Dock = DockStyle.Fill };
                 page.PageTypeValue = type;
-                page.WizardpageImage = new Bitmap(8, 8);
                 var form = new Form { Text = "Seite", ClientSize = page.Size };
                 form.Controls.Add(page);
                 wiz.AddWizardForm(form);
@@ -51,7 +49,9 @@ namespace Belnotor.Applications.PMplus.Wizard.Tests
                 var page = top.Controls.OfType<WizardpageControl>().FirstOrDefault();
                 if (page == null) return false;
                 seen.Add(WizardBase.CurrentPage + ":" + (page.WizardpageImage != null) + ":" + page.ShowHelpButton + ":" + page.NextButtonText);
-                button(page).PerformClick();
+                // Clicked after the tick returns: Mono fires no tick while one runs, and the click may
+                // open a modal box.
+                top.BeginInvoke((Action)button(page).PerformClick);
                 return true;
             };
         }
@@ -61,7 +61,7 @@ namespace Belnotor.Applications.PMplus.Wizard.Tests
             return top =>
             {
                 if (top.GetType().Name != "MessageBoxForm") return false;
-                top.Controls.OfType<Button>().First(b => b.DialogResult == answer).PerformClick();
+                top.BeginInvoke((Action)top.Controls.OfType<Button>().First(b => b.Text.Replace("&", "") == answer.ToString()).PerformClick);
                 return true;
             };
         }
@@ -91,6 +91,21 @@ namespace Belnotor.Applications.PMplus.Wizard.Tests
             Assert.Equal(new[] { "1", "2", "2" }, seen.Select(s => s.Split(':')[0]));
             Assert.Equal(2, wiz.ExitPage);
             Assert.Equal(WizardBase.PageCloseMode.Close, WizardBase.CloseResult);
+        }
+
+        [Fact]
+        public void HelpButtonOpensTheHelpOfThePage()
+        {
+            var wiz = NewWizard(WizardpageControl.PageType.Result);
+            var seen = new List<string>();
+            string caption = null;
+            // No manual lies in out/Documentation, so the help viewer reports the missing PDF.
+            Drive(() => wiz.StartWizard(1),
+                Click(seen, p => p.HelpButton),
+                top => { caption = top.Text; return Answer(DialogResult.OK)(top); },
+                Click(seen, p => p.NextButton));
+            Assert.Contains("Hilfe", caption);
+            Assert.Equal(new[] { "1:True:True:&Fertigstellen", "1:True:True:&Fertigstellen" }, seen);
         }
     }
 }
