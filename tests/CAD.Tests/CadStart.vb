@@ -25,6 +25,7 @@ Module CadStart
             Dim config As New Belnotor.Applications.PMplus.Data.ConfigData()
             config.Daten = Folder
             Dim def As New Belnotor.Applications.PMplus.Data.DefData()
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "PMplusDef.xml"), Path.Combine(Folder, "PMplusDef.xml"))
             Assert.False(def.ReadDefXml(Path.Combine(Folder, "PMplusDef.xml")))
             def.SelectOptionen(1)
             StempelId = def.DefDs.Bloecke.AddBloeckeRow(2, "Stempel A", "PM_Stempel", 0, 0, 0, 0, 1, 1, 1).BlockId
