@@ -471,6 +471,7 @@ namespace Belnotor.Applications.Controls
     public bool SetValue( object oValue, ValueType vType)
     {
       bool bRc = false;
+      object key;
 
       try
       {
@@ -478,15 +479,16 @@ namespace Belnotor.Applications.Controls
         {
           // The value is converted to the type the list keys are expected to have. A null oValue
           // or a failed conversion throws, and the method then returns true.
-          case ValueType.Text  :  SelectedValue = oValue.ToString(); break;
-          case ValueType.Integer : SelectedValue = Convert.ToInt32(oValue); break;
-          case ValueType.Float   : SelectedValue = Convert.ToDouble(oValue, CultureInfo.InvariantCulture); break;
-          case ValueType.Date    : SelectedValue = Convert.ToDateTime(oValue); break;
-          default : SelectedValue = oValue; break;
+          case ValueType.Text  :  key = oValue.ToString(); break;
+          case ValueType.Integer : key = Convert.ToInt32(oValue); break;
+          case ValueType.Float   : key = Convert.ToDouble(oValue, CultureInfo.InvariantCulture); break;
+          case ValueType.Date    : key = Convert.ToDateTime(oValue); break;
+          default : key = oValue; break;
         }
-        // SelectedValue stays null when no list entry has that key. The value is then shown as
-        // plain text instead.
-        if (SelectedValue == null)
+        SelectedValue = key;
+        // SelectedValue stays null when no list entry has that key (Mono selects the first entry
+        // instead, hence the comparison). The value is then shown as plain text instead.
+        if (SelectedValue == null || !SelectedValue.Equals(key))
         {
           //Wenn der Wert nicht im Dropdownfeld enthalten ist, dann direkte Textübergabe
           Text = oValue.ToString();

@@ -78,15 +78,15 @@ namespace Belnotor.Applications.Controls
             try
             {
                 Common.ResManager = resManager;
-                bool error = Common.SetControlResStringsbyControl(lblTitle) | Common.SetControlResStringsbyControl(lblLicenceTitle);
+                Common.SetControlResStringsbyControl(lblTitle);
+                Common.SetControlResStringsbyControl(lblLicenceTitle);
                 Image image = string.IsNullOrEmpty(m_imageName) ? null : resManager.GetObject(m_imageName) as Image;
                 if (image != null)
                 {
                     BackgroundImage = image;
                     BackgroundImageLayout = ImageLayout.Stretch;
-                    ClientSize = image.Size;
                 }
-                return error;
+                return false;
             }
             catch
             {

@@ -246,6 +246,19 @@ namespace Belnotor.Applications.PMplus.Common
             Position = 18,
             Layout = 19,
             Template = 20,
+            BorderScreen = 21,
+            IconText = 22,
+            TemplateLayerColorLinetype = 23,
+            Ordinate = 24,
+            Immission = 25,
+            Userdefined = 26,
+            Line = 27,
+            Standard = 28,
+            Mtext = 29,
+            ScaleBar = 30,
+            ControlPoints = 31,
+            FigureBorder = 32,
+            FigureRec = 33,
         }
 
         /* ***********************

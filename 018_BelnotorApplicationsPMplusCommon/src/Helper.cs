@@ -167,15 +167,33 @@ namespace Belnotor.Applications.PMplus.Common
                 {
                     // Shell-opens the file with its associated program. Any failure is shown as
                     // the bare exception message.
-                    Process pdfView = new Process();
-                    pdfView.StartInfo.FileName = pdfFile;
-                    pdfView.Start();
+                    StartDocument(pdfFile);
                 }
             }
             catch (Exception ex)
             {
                 System.Windows.Forms.MessageBox.Show(ex.Message);
 			}
+        }
+
+        /// --------------------------------------------------------
+        /// <summary>
+        /// Dokument (Datei oder URI) mit dem Programm des Desktops öffnen.
+        /// Mono öffnet Dateien nicht selbst, dort übernimmt xdg-open.
+        /// </summary>
+        internal static void StartDocument(string docFile)
+        {
+            try
+            {
+                Process docView = new Process();
+                docView.StartInfo.FileName = docFile;
+                docView.Start();
+            }
+            catch (System.ComponentModel.Win32Exception)
+            {
+                // Without xdg-open this throws too, and the caller reports the failure.
+                Process.Start("xdg-open", "\"" + docFile + "\"");
+            }
         }
 
         /// --------------------------------------------------------

@@ -256,10 +256,11 @@ namespace Belnotor.Applications.PMplus.Common
             }
             catch
             {
-                // If loading into the web control throws, the file is handed to the shell instead,
-                // and the result then comes from StartPdfFile.
+                // If loading into the web control throws (Mono has no web engine), the file is
+                // handed to the shell instead, as a file URI so that the page stays with it, and
+                // the result then comes from StartPdfFile.
                 m_showForm = false;
-                IsError = StartPdfFile(pdfFile);
+                IsError = StartPdfFile(new Uri(pdfFile).AbsoluteUri);
             }
 
             // True means an error occurred, not success.
@@ -278,9 +279,7 @@ namespace Belnotor.Applications.PMplus.Common
             bool IsError = false;
             try
             {
-                Process pdfView = new Process();
-                pdfView.StartInfo.FileName = pdfFile;
-                pdfView.Start();
+                Helper.StartDocument(pdfFile);
             }
             catch 
             {

@@ -18,6 +18,8 @@ Module CadStart
         If m_cad Is Nothing Then
             Directory.CreateDirectory(Path.Combine(Folder, "Stempel"))
             MakeStempelFile(Path.Combine(Folder, "Stempel", "PM_Stempel.dwg"))
+            Directory.CreateDirectory(Path.Combine(Folder, "Koordinaten"))
+            MakeSymbolFile(Path.Combine(Folder, "Koordinaten", "PM_Koordinatensymbol.dwg"))
 
             m_cad = New CADApplication()
             Assert.False(m_cad.InitAcadObjects())
@@ -28,6 +30,7 @@ Module CadStart
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "PMplusDef.xml"), Path.Combine(Folder, "PMplusDef.xml"))
             Assert.False(def.ReadDefXml(Path.Combine(Folder, "PMplusDef.xml")))
             def.SelectOptionen(1)
+            def.Optionen.KoordSymb = "PM_Koordinatensymbol"
             StempelId = def.DefDs.Bloecke.AddBloeckeRow(2, "Stempel A", "PM_Stempel", 0, 0, 0, 0, 1, 1, 1).BlockId
             m_cad.ConfigData = config
             m_cad.DefData = def
@@ -49,6 +52,38 @@ Module CadStart
         ms.AddAttribute(3, AcAttributeMode.acAttributeModeNormal, "Ausfertigung", New Double() {5, 30, 0}, "AUSFERTIGUNG", "1")
         app.ActiveDocument.SaveAs(file)
     End Sub
+
+    ''' <summary>A coordinate symbol drawing: a cross.</summary>
+    Private Sub MakeSymbolFile(file As String)
+        Dim app As New AcadApplicationClass()
+        app.ActiveDocument.ModelSpace.AddLine(New Double() {-1, 0, 0}, New Double() {1, 0, 0})
+        app.ActiveDocument.ModelSpace.AddLine(New Double() {0, -1, 0}, New Double() {0, 1, 0})
+        app.ActiveDocument.SaveAs(file)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action and clicks the first button of each message box it opens (the user's answer);
+    ''' returns how many boxes were shown.
+    ''' </summary>
+    Public Function ClickingMessageBoxes(action As Action) As Integer
+        Dim shown As Integer = 0
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each box As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
+                                       If box.Visible AndAlso box.Modal Then
+                                           shown += 1
+                                           box.Controls.OfType(Of System.Windows.Forms.Button).First().PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Return shown
+    End Function
 
     ''' <summary>Answers the stand-in's prompts (its command line) with these lines.</summary>
     Public Sub Answer(ParamArray lines As String())

@@ -5,6 +5,7 @@ Public Class LayoutTests
     Private Function NewPlan(name As String) As CLayout
         Dim lay As CLayout = Cad().Layout
         Assert.False(lay.AddLayoutByName(name, True, True))
+        Assert.False(lay.ShowLayout(False))
         Dim pos As New CPosition("20", "180", "10", "10", "0", "0")
         Assert.NotEqual("", lay.AddViewport("Plan", pos, "0", 500, False))
         Assert.NotEqual("", lay.AddLayoutPolyline(CLayout.PolylineType.Rahmen, pos, "0", 0.5))
@@ -38,4 +39,20 @@ Public Class LayoutTests
         Assert.DoesNotContain("Plan C", Cad().LayoutList())
         Assert.DoesNotContain("Plan B2", Cad().LayoutList())
     End Sub
+
+    <Fact>
+    Public Sub ModelText_NamesTheViewport_FollowsItsName()
+        Dim lay As CLayout = NewPlan("Plan D")
+        Dim vpRef As String = lay.GetViewportRefByName("Plan")
+        Assert.NotEqual("", lay.SetModelPolyline(vpRef))
+        Assert.Contains("Plan", ModelTexts())
+
+        Assert.False(lay.UpdateByName(vpRef, "Nordteil"))
+        Assert.False(Cad().UpdateAllModelTexts())
+        Assert.Contains("Nordteil", ModelTexts())
+    End Sub
+
+    Private Function ModelTexts() As List(Of String)
+        Return Doc().ModelSpace.Cast(Of AcadEntity)().OfType(Of AcadText)().Select(Function(t) t.TextString).ToList()
+    End Function
 End Class

@@ -116,15 +116,28 @@ namespace Belnotor.Applications.PMplus.Common.Tests
             Assert.Equal(frmSaveQuestion.SaveAction.nosave, question.ReturnValue);
         }
 
+        // The desktop's opener (xdg-open, which Mono hands documents to) as a script that notes
+        // what it was given.
+        private static string Opened(Action open)
+        {
+            string dir = Path.Combine(Path.GetTempPath(), "Common.Tests.opener");
+            string log = Path.Combine(dir, "opened.txt");
+            string opener = Path.Combine(dir, "xdg-open");
+            Directory.CreateDirectory(dir);
+            File.WriteAllText(opener, "#!/bin/sh\necho \"$1\" >> \"" + log + "\"\n");
+            System.Diagnostics.Process.Start("chmod", "+x \"" + opener + "\"").WaitForExit();
+            Environment.SetEnvironmentVariable("PATH", dir + ":" + Environment.GetEnvironmentVariable("PATH"));
+            File.Delete(log);
+            open();
+            for (int i = 0; i < 50 && !File.Exists(log); i++) System.Threading.Thread.Sleep(100);
+            return File.ReadAllText(log).Trim();
+        }
+
         [Fact]
         public void ShowAppHelpOpensTheHelpDocument()
         {
-            HelpDocument();
-            Assert.False(Helper.ShowAppHelp(frmPdfViewer.DocItem.Einstellungen, De));
-            var viewer = Application.OpenForms.OfType<frmPdfViewer>().Single();
-            Assert.True(viewer.Visible);
-            Assert.Equal("PM+ Hilfe", viewer.Text);
-            viewer.Close();
+            string pdf = HelpDocument();
+            Assert.Equal(pdf, Opened(() => Helper.ShowAppHelp("PMplus_1")));
         }
 
         [Fact]
@@ -134,10 +147,11 @@ namespace Belnotor.Applications.PMplus.Common.Tests
             using (var viewer = new frmPdfViewer(new ControlData(), De))
             {
                 var pages = new Dictionary<int, int> { { (int)frmPdfViewer.DocItem.plotten, 12 } };
-                Assert.False(viewer.SetPdfUrlByDocItem(frmPdfViewer.DocItem.Drucken, pages));
-                Assert.True(viewer.ShowForm);
-                var browser = All(viewer).OfType<WebBrowser>().Single();
-                Assert.Equal(new Uri(pdf + "#page=12"), browser.Url);
+                bool error = true;
+                // Mono's web control has no engine, so the viewer hands the page to the desktop.
+                string opened = Opened(() => error = viewer.SetPdfUrlByDocItem(frmPdfViewer.DocItem.Drucken, pages));
+                Assert.False(error);
+                Assert.Equal(new Uri(pdf + "#page=12").AbsoluteUri, opened);
             }
         }
 

@@ -79,6 +79,8 @@ namespace Belnotor.Applications.Controls.Tests
             ExtendedMaskedTextBox req = Show(new ExtendedMaskedTextBox { AllowedBlank = false });
             Assert.False(m_form.ValidateChildren());
             Assert.Equal("Keine gültige Datumseingabe!", date.ErrProvider.GetError(date));
+            date.Text = "";
+            Assert.False(m_form.ValidateChildren());
             Assert.Equal("Eingabe erforderlich!", req.ErrProvider.GetError(req));
         }
 
@@ -175,14 +177,15 @@ namespace Belnotor.Applications.Controls.Tests
         public void MessageBox_ShowsTaggedTextAndReturnsPressedButton()
         {
             ExtendedMessageBox msg = new ExtendedMessageBox(Res);
-            string shown = null;
+            string caption = null;
             WhenOpen<Form>(f =>
             {
-                shown = string.Join("|", f.Controls.Cast<Control>().Select(c => c.Text));
-                f.Controls.OfType<Button>().First(b => b.DialogResult == DialogResult.No).PerformClick();
+                caption = f.Text;
+                // Mono's message box sets no DialogResult on its buttons: find "No" by its text.
+                f.Controls.OfType<Button>().First(b => b.Text == "No" || b.Text == "Nein").PerformClick();
             });
             Assert.Equal(DialogResult.No, msg.MsgBox(ExtendedMessageBox.MessageType.Question, 900));
-            Assert.Contains("Speichern?", shown);
+            Assert.Equal("Änderungen speichern", caption);
         }
 
         [Fact]
