@@ -23,6 +23,7 @@ namespace Belnotor.Applications.PMplus.Versions
         private bool m_updateVersion = true;
         private string m_information = string.Empty;
         private bool m_checkUpdates = false;
+        private bool m_webVersionsError = false;
 
         private List<VersionDetails> m_dlFiles = new List<VersionDetails>();
         private Resource m_res = null;
@@ -226,8 +227,8 @@ namespace Belnotor.Applications.PMplus.Versions
                     m_res = new Resource(m_language, true);
                 }
 
-                // PMplusVersions.xml from web
-                string url = "http://updates.example/PMplusVersions.xml";
+                // PMplusVersions.xml from web (server address from the program's settings)
+                string url = Properties.Settings.Default.UpdateServer + "PMplusVersions.xml";
                 DataTable dtVersion = GetDataTabelByUrl(url);
 
                 if (dtVersion != null)
@@ -281,6 +282,7 @@ namespace Belnotor.Applications.PMplus.Versions
                 res = true;
             }
 
+            m_webVersionsError = res;
             return res;
         }
 
@@ -323,8 +325,8 @@ namespace Belnotor.Applications.PMplus.Versions
                     m_res = new Resource(m_language, true);
                 }
 
-                // PMplusInformation.xml from web
-                string url = "http://updates.example/PMplusInformation.xml";
+                // PMplusInformation.xml from web (server address from the program's settings)
+                string url = Properties.Settings.Default.UpdateServer + "PMplusInformation.xml";
 
                 InfoData webInfoData = new InfoData();
                 DataTable dtInfo = GetDataTabelByUrl(url);
@@ -431,7 +433,7 @@ namespace Belnotor.Applications.PMplus.Versions
                     }
                     else
                     {
-                        if (m_installVersion != string.Empty)
+                        if (!m_webVersionsError)
                         {
                             // no new version is required
                             List<string> param = new List<string>();

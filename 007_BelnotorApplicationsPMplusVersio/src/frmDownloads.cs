@@ -149,6 +149,14 @@ namespace Belnotor.Applications.PMplus.Versions
                 this.m_htmDoc += this.m_htmDocEnd;
                 // Setting DocumentText navigates to about:blank, which webCtl_Navigated ignores.
                 this.webCtl.DocumentText = this.m_htmDoc;
+                // Mono's WebBrowser has no engine and shows nothing (as with 006's ExtendedWebControl), so
+                // there the list goes to the desktop's viewer as a file.
+                if (Type.GetType("Mono.Runtime") != null)
+                {
+                    string htmFile = Path.Combine(Path.GetTempPath(), "PMplusDownloads.htm");
+                    File.WriteAllText(htmFile, this.m_htmDoc, System.Text.Encoding.UTF8);
+                    System.Diagnostics.Process.Start(htmFile);
+                }
             }
             catch (Exception e)
             {

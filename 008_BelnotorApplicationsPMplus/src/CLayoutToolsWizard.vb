@@ -82,7 +82,7 @@ Public Class CLayoutToolsWizard
     ''' </summary>
     Public Function LayoutToolsWizard(ByVal initPage As Integer) As Boolean
         Dim isError As Boolean = False
-        Dim returnVal As WizardBase.PageCloseMode = WizardBase.PageCloseMode.Forward
+        Dim returnVal As WizardBase.PageCloseMode = WizardBase.PageCloseMode.Action
         Dim isInitPage As Boolean = False
 
         Try
@@ -92,9 +92,9 @@ Public Class CLayoutToolsWizard
                 m_currentPage = initPage
             End If
 
-            ' Each pass that closes with Forward reopens the wizard at the page it was left on,
+            ' Each pass that closes with Action reopens the wizard at the page it was left on,
             ' because isInitPage stays True after the first pass.
-            Do Until returnVal <> WizardBase.PageCloseMode.Forward
+            Do Until returnVal <> WizardBase.PageCloseMode.Action
                 If (basMain.Config.StartseiteMap = "1" And isInitPage = False) Then
                     m_wizBase.StartWizard(2, 2, m_wizTitle)
                 ElseIf m_currentPage > -1 And isInitPage = True Then

@@ -227,7 +227,7 @@ Public Class CMapWizard
                 End If
             End If
 
-            Dim dlgResult As WizardBase.PageCloseMode = WizardBase.PageCloseMode.linkButton
+            Dim dlgResult As WizardBase.PageCloseMode = WizardBase.PageCloseMode.Action
             Dim getParams As Boolean = False
             ' -1 means no page was requested. Any other value makes the first run open that
             ' page.
@@ -259,14 +259,14 @@ Public Class CMapWizard
                 getParams = True
                 dlgResult = WizardBase.CloseMode
                 Select Case dlgResult
-                    Case WizardBase.PageCloseMode.closeButton
+                    Case WizardBase.PageCloseMode.Close
                         Select Case WizardBase.CloseResult
-                            Case WizardBase.PageCloseMode.noCloseButton
+                            Case WizardBase.PageCloseMode.Cancel
                         End Select
                     ' A link close means the page wants input from the drawing. After it is
                     ' handled, the loop reopens the wizard at the same page with the fields
                     ' filled.
-                    Case WizardBase.PageCloseMode.linkButton
+                    Case WizardBase.PageCloseMode.Action
                         Select Case m_wizAction
                             Case ObjectAction.corner
                                 Dim points As List(Of Double)
@@ -295,7 +295,7 @@ Public Class CMapWizard
                                 End If
                         End Select
                 End Select
-            Loop While dlgResult = WizardBase.PageCloseMode.linkButton
+            Loop While dlgResult = WizardBase.PageCloseMode.Action
         Catch ex As Exception
             errvalue = True
         End Try

@@ -122,7 +122,7 @@ Public Class CLayoutWizard
 
     Public Function LayoutWizard(ByVal initPage As Integer) As Boolean
         Dim isError As Boolean = False
-        Dim returnVal As WizardBase.PageCloseMode = WizardBase.PageCloseMode.Forward
+        Dim returnVal As WizardBase.PageCloseMode = WizardBase.PageCloseMode.Action
         Dim isInitPage As Boolean = False
 
         Try
@@ -140,8 +140,8 @@ Public Class CLayoutWizard
                 m_fLayout.FillData(basMain.AcadObj.GetActiveLayout(String.Empty))
             End If
 
-            ' The wizard is reopened at its exit page for as long as a pass ends with Forward.
-            Do Until returnVal <> WizardBase.PageCloseMode.Forward
+            ' The wizard is reopened at its exit page for as long as a pass ends with Action.
+            Do Until returnVal <> WizardBase.PageCloseMode.Action
                 If (basMain.Config.Startseite = "1" And isInitPage = False) Then
                     m_wizBase.StartWizard(2, 2, m_wizTitle)
                 ElseIf m_currentPage > -1 And isInitPage = True Then
@@ -163,7 +163,7 @@ Public Class CLayoutWizard
                         If WizardBase.CloseResult = WizardBase.PageCloseMode.Cancel Then
                             CadLayout.RestoreBackupLayout()
                         End If
-                    Case WizardBase.PageCloseMode.Forward
+                    Case WizardBase.PageCloseMode.Action
                         ' CreateBy asks for a corner and reopens the wizard, and MoveInto ends the
                         ' loop with Layout. Any other action reopens the wizard unchanged.
                         Select Case CadLayout.JigAction
@@ -171,14 +171,14 @@ Public Class CLayoutWizard
                                 ' Neuanlage des Layouts
                                 CadLayout.JigCorner = basMain.AcadObj.GetCorner(WizardBase.Res.GetResStringValue(4105), WizardBase.Res.GetResStringValue(4106), True)
                                 ' Continue Do re-tests the loop condition while returnVal is still
-                                ' Forward, so the wizard is shown again.
+                                ' Action, so the wizard is shown again.
                                 Continue Do
                             Case CAD.CLayout.ObjectAction.MoveInto
                                 ' Ändern der Maßstabsposition
                             Case Else
                                 Continue Do ' nicht escapen
                         End Select
-                        returnVal = WizardBase.PageCloseMode.Layout
+                        returnVal = WizardBase.PageCloseMode.Close
                 End Select
             Loop
 

@@ -2041,7 +2041,7 @@ Public Class CfrmLegendenOptionen
                     ctl.Text = String.Empty
                 End If
 
-            Case Common.EntityProperties.EntityPropertyType.Rotate
+            Case Common.EntityProperties.EntityPropertyType.Angle
 
             Case Common.EntityProperties.EntityPropertyType.Visible
         End Select
@@ -2355,25 +2355,25 @@ Public Class CfrmLegendenOptionen
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.ObjectType, oiOType)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Layer, oiLayer)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Linetype, oiLTyp)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.CadColor, oiColor)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Color, oiColor)
         ' oiDesig is the block name for BlockRef and the text style for text types; it is unused
         ' for Polyline2D.
         Select Case oiOType
             Case "BlockRef"
                 entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Designation, oiDesig)
-                entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.DBConnection_FileName, m_defaultLegFile)
+                entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.File, m_defaultLegFile)
 
             Case "Polyline2D"
 
             Case Else
-                entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.TextStyle, oiDesig)
+                entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Style, oiDesig)
         End Select
 
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Width, oiWidth)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Height, oiHeight)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.PL_Border, oiBorder)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.PL_LoopProperties, oiLoopPrp)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.PL_AreaSymbol, oiAreaSymb)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Border, oiBorder)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.LoopProperties, oiLoopPrp)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.AreaSymbol, oiAreaSymb)
 
         Return entityOptionItems
 
@@ -2390,7 +2390,7 @@ Public Class CfrmLegendenOptionen
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.ObjectType, oiOType)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Layer, oiLayer)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Linetype, oiLTyp)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.CadColor, oiColor)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Color, oiColor)
 
         Select Case oiOType
             Case "BlockRef"
@@ -2398,17 +2398,17 @@ Public Class CfrmLegendenOptionen
             Case "Polyline2D"
 
             Case Else
-                entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.TextStyle, oiDesig)
+                entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Style, oiDesig)
         End Select
 
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Width, oiWidth)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Height, oiHeight)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.PL_Border, oiBorder)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.DBConnection_FileName, oiFile)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.CadLayout, oiLayout)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Border, oiBorder)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.File, oiFile)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Layout, oiLayout)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Position, oiPosition)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.InsPtX, oiInsPointX)
-        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.InsPtY, oiInsPointY)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.InsertPointX, oiInsPointX)
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.InsertPointY, oiInsPointY)
 
         Return entityOptionItems
 

@@ -105,16 +105,16 @@ Public Class ctlLegendenSpecification
             m_resDicPrp.Add(8, "2306") 'Bezeichnung
             ' === [ Text ] ==================================================================================
             Select Case m_prpObjTyp
-                Case CadObjectType.LegDataText ' === [ Text ] =========================================================
+                Case CadObjectType.Text ' === [ Text ] =========================================================
                     m_resDicPrp.Add(13, "2307") ' Textstyle
                     m_resDicPrp.Add(15, "2308") ' Textfarbe
                     m_resDicPrp.Add(14, "2309") ' Textgrösse
                     m_resDicPrp.Add(17, "2310") ' Textblocksatz
                     ' === [ BlockName ] =============================================================================
-                Case CadObjectType.LegDataSymbolGrPts ' === [ Symbol ] ============================================
+                Case CadObjectType.Symbol ' === [ Symbol ] ============================================
                     m_resDicPrp.Add(14, "2311") 'Symbolgrösse
                     m_resDicPrp.Add(18, "2312") 'Symbolblockname
-                Case CadObjectType.LegDataLine ' === [ Linie ] ========================================================
+                Case CadObjectType.Line ' === [ Linie ] ========================================================
                     m_resDicPrp.Add(13, "2313") 'Bemassungsstil
                     m_resDicPrp.Add(14, "2314") 'Verkettungslänge
                     m_resDicPrp.Add(15, "2315") 'Linienbogenradius
@@ -127,7 +127,7 @@ Public Class ctlLegendenSpecification
                     m_resDicPrp.Add(14, "2334") 'Grösse
                     m_resDicPrp.Add(17, "2335") 'Blocksatz
                     m_resDicPrp.Add(15, "2336") 'Farbe
-                Case CadObjectType.LegDataTKSchraffur
+                Case CadObjectType.Hatch
                     m_resDicPrp.Add(13, "2330") 'Textstyle
                     m_resDicPrp.Add(14, "2331") 'Grösse
                     m_resDicPrp.Add(15, "2332") 'Farbe

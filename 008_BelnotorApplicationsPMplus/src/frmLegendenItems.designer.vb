@@ -794,7 +794,8 @@ Partial Class frmLegendenItems
         DataGridViewCellStyle1.ForeColor = System.Drawing.Color.Green
         DataGridViewCellStyle1.NullValue = False
         Me.colRefStatus.DefaultCellStyle = DataGridViewCellStyle1
-        Me.colRefStatus.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        ' Popup, as designed, is refused by Mono's DataGridViewCheckBoxColumn; Flat draws the same box.
+        Me.colRefStatus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.colRefStatus.HeaderText = "Abbildung"
         Me.colRefStatus.Name = "colRefStatus"
         Me.colRefStatus.Resizable = System.Windows.Forms.DataGridViewTriState.[True]

@@ -434,36 +434,36 @@ Public Property PrpData() As PropertyData
             Dim lstObjTypes As List(Of String)
 
             lstObjTypes = New List(Of String)
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_Insert))
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.BlockRef))
             ' Dictionary.Add throws on a repeated key. The page filters, like the column
             ' properties, may therefore be registered only once per instance.
-            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Symbole, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.DT_Insert, m_resMan.GetResStringValue(2450)))   'Symbole
+            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Symbol, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.BlockRef, m_resMan.GetResStringValue(2450)))   'Symbole
 
             lstObjTypes = New List(Of String)
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_Polyline).Replace("AcDb*", "*"))
-            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Linien, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.DT_Polyline, m_resMan.GetResStringValue(2461)))   'Linien
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.Polyline).Replace("AcDb*", "*"))
+            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Line, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.Polyline, m_resMan.GetResStringValue(2461)))   'Linien
 
             lstObjTypes = New List(Of String)
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_Hatch))
-            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Flächen, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.DT_Hatch, m_resMan.GetResStringValue(2452)))   'Flächen
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.Hatch))
+            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Area, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.Hatch, m_resMan.GetResStringValue(2452)))   'Flächen
 
             lstObjTypes = New List(Of String)
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_mText).Replace("AcDb*", "*"))
-            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Texte, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.DT_mText, m_resMan.GetResStringValue(2453)))     'Texte
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.MText).Replace("AcDb*", "*"))
+            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Text, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.MText, m_resMan.GetResStringValue(2453)))     'Texte
 
             lstObjTypes = New List(Of String)
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_Circle))
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_ArcSegment))
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_Ellipse))
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_Spline))
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.Circle))
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.Arc))
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.Ellipse))
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.GroupCurved))
             ' This page gathers four entity types in its filter, but its CadObjectType is
             ' DT_Arc. That is the type used for its option section and its property
             ' specification.
-            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Kreise, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.DT_Arc, m_resMan.GetResStringValue(2462))) 'Bögen
+            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Circle, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.GroupCircle, m_resMan.GetResStringValue(2462))) 'Bögen
 
             lstObjTypes = New List(Of String)
-            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.DT_rText).Replace("AcDb*", "*"))
-            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Bemaßung, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.DT_rText, m_resMan.GetResStringValue(2458)))      'Ruhender Text
+            lstObjTypes.Add(objTypes.GetEntityTypeName(EntityProperties.CadObjectType.GroupBem).Replace("AcDb*", "*"))
+            m_dictDvFilter.Add(EntityProperties.CadObjectGroup.Bem, New PageDataGridViewFilters(lstObjTypes, m_prpData, EntityProperties.CadObjectType.GroupBem, m_resMan.GetResStringValue(2458)))      'Ruhender Text
             objTypes = Nothing
 
             m_frmLegItems = New frmLegendenItems With {.m_cfrmLegenden = Me}
@@ -605,7 +605,7 @@ Public Property PrpData() As PropertyData
                         cps.Add(col.Index, New DataGridViewColumnItem())    '"Unbekanntes" Element
                 End Select
             Next
-            m_colProps.Add(EntityProperties.CadObjectGroup.Symbole, cps)
+            m_colProps.Add(EntityProperties.CadObjectGroup.Symbol, cps)
 
             'DefaultColumnProperties
             cps = New Dictionary(Of Integer, DataGridViewColumnItem)
@@ -628,7 +628,7 @@ Public Property PrpData() As PropertyData
                         cps.Add(col.Index, New DataGridViewColumnItem())    '"Unbekanntes" Element
                 End Select
             Next
-            m_colProps.Add(EntityProperties.CadObjectGroup.Linien, cps)
+            m_colProps.Add(EntityProperties.CadObjectGroup.Line, cps)
 
             'DefaultColumnProperties
             cps = New Dictionary(Of Integer, DataGridViewColumnItem)
@@ -657,7 +657,7 @@ Public Property PrpData() As PropertyData
                         cps.Add(col.Index, New DataGridViewColumnItem())    '"Unbekanntes" Element
                 End Select
             Next
-            m_colProps.Add(EntityProperties.CadObjectGroup.Flächen, cps)
+            m_colProps.Add(EntityProperties.CadObjectGroup.Area, cps)
 
             'DefaultColumnProperties
             cps = New Dictionary(Of Integer, DataGridViewColumnItem)
@@ -689,7 +689,7 @@ Public Property PrpData() As PropertyData
                         cps.Add(col.Index, New DataGridViewColumnItem())    '"Unbekanntes" Element
                 End Select
             Next
-            m_colProps.Add(EntityProperties.CadObjectGroup.Texte, cps)
+            m_colProps.Add(EntityProperties.CadObjectGroup.Text, cps)
 
             'DefaultColumnProperties
             cps = New Dictionary(Of Integer, DataGridViewColumnItem)
@@ -715,7 +715,7 @@ Public Property PrpData() As PropertyData
                         cps.Add(col.Index, New DataGridViewColumnItem())    '"Unbekanntes" Element
                 End Select
             Next
-            m_colProps.Add(EntityProperties.CadObjectGroup.Kreise, cps)
+            m_colProps.Add(EntityProperties.CadObjectGroup.Circle, cps)
 
             'DefaultColumnProperties
             cps = New Dictionary(Of Integer, DataGridViewColumnItem)
@@ -744,7 +744,7 @@ Public Property PrpData() As PropertyData
                         cps.Add(col.Index, New DataGridViewColumnItem())    '"Unbekanntes" Element
                 End Select
             Next
-            m_colProps.Add(EntityProperties.CadObjectGroup.Bemaßung, cps)
+            m_colProps.Add(EntityProperties.CadObjectGroup.Bem, cps)
         Catch ex As Exception
             isError = True
             MsgBox(ex.Message, vbCritical, basMain.AppTitle)
@@ -905,15 +905,15 @@ Public Property PrpData() As PropertyData
         Dim pgType As EntityProperties.CadObjectGroup = Nothing
 
         If m_frmLegItems.optGrdAre.Checked Then
-            pgType = EntityProperties.CadObjectGroup.Flächen
+            pgType = EntityProperties.CadObjectGroup.Area
         ElseIf m_frmLegItems.optGrdLin.Checked Then
-            pgType = EntityProperties.CadObjectGroup.Linien
+            pgType = EntityProperties.CadObjectGroup.Line
         ElseIf m_frmLegItems.optGrdTxt.Checked Then
-            pgType = EntityProperties.CadObjectGroup.Texte
+            pgType = EntityProperties.CadObjectGroup.Text
         ElseIf m_frmLegItems.optGrdCir.Checked Then
-            pgType = EntityProperties.CadObjectGroup.Kreise
+            pgType = EntityProperties.CadObjectGroup.Circle
         ElseIf m_frmLegItems.optGrdBem.Checked Then
-            pgType = EntityProperties.CadObjectGroup.Bemaßung
+            pgType = EntityProperties.CadObjectGroup.Bem
         Else
             'checked = symbole
         End If
@@ -2118,22 +2118,22 @@ Public Property PrpData() As PropertyData
             m_prpObjTyp = m_dictDvFilter(selObjType).CadObjectType
             Dim sectKey As String = String.Empty
             Select Case m_prpObjTyp
-                Case EntityProperties.CadObjectType.DT_Insert     'Symbol
+                Case EntityProperties.CadObjectType.BlockRef     'Symbol
                     sectKey = "K_4_1"
 
-                Case EntityProperties.CadObjectType.DT_Polyline   'Polylinie
+                Case EntityProperties.CadObjectType.Polyline   'Polylinie
                     sectKey = "K_4_2"
 
-                Case EntityProperties.CadObjectType.DT_Hatch      'Fläche (Hatch)
+                Case EntityProperties.CadObjectType.Hatch      'Fläche (Hatch)
                     sectKey = "K_4_3"
 
-                Case EntityProperties.CadObjectType.DT_mText      'mehrzeilig
+                Case EntityProperties.CadObjectType.MText      'mehrzeilig
                     sectKey = "K_4_4"
 
-                Case EntityProperties.CadObjectType.DT_Arc           'Radius / Bogen
+                Case EntityProperties.CadObjectType.GroupCircle           'Radius / Bogen
                     sectKey = "K_4_5"
 
-                Case EntityProperties.CadObjectType.DT_rText
+                Case EntityProperties.CadObjectType.GroupBem
                     sectKey = "K_4_6"
 
             End Select
@@ -2173,32 +2173,32 @@ Public Property PrpData() As PropertyData
         propEntity.Closed = False
 
         Select Case cadObjType
-            Case EntityProperties.CadObjectType.DT_Insert
+            Case EntityProperties.CadObjectType.BlockRef
                 'Einfügen-Reference Tag
                 propEntity.Designation = True
 
-            Case EntityProperties.CadObjectType.DT_Polyline
+            Case EntityProperties.CadObjectType.Polyline
                 'Linien-Array
                 propEntity.Linetype = True
                 propEntity.Scale = True
                 propEntity.Closed = True
 
-            Case EntityProperties.CadObjectType.DT_Hatch
+            Case EntityProperties.CadObjectType.Hatch
                 'Fläche
                 propEntity.Designation = True
 
-            Case EntityProperties.CadObjectType.DT_mText
+            Case EntityProperties.CadObjectType.MText
                 'mText
                 propEntity.Designation = True
                 propEntity.Scale = True
 
-            Case EntityProperties.CadObjectType.DT_Arc
+            Case EntityProperties.CadObjectType.GroupCircle
                 'Bogen-Radius
                 propEntity.Scale = True
                 propEntity.Width = True
                 propEntity.Angle = True
 
-            Case EntityProperties.CadObjectType.DT_rText
+            Case EntityProperties.CadObjectType.GroupBem
                 'rText
                 propEntity.Designation = True
 
@@ -2358,12 +2358,12 @@ Public Property PrpData() As PropertyData
 
             'ObjectTypes vorbesetzen
             If m_frmLegOTypes.lvObjectTypes.Items.Count = 0 Then
-                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2450)).Name = EntityProperties.CadObjectType.DT_Insert.ToString       'Symbole
-                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2461)).Name = EntityProperties.CadObjectType.DT_Polyline.ToString     'Linien
-                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2452)).Name = EntityProperties.CadObjectType.DT_Hatch.ToString        'Flächen
-                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2453)).Name = EntityProperties.CadObjectType.DT_mText.ToString        'Texte
-                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2462)).Name = EntityProperties.CadObjectType.DT_Arc.ToString          'Kreise/Bögen
-                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2456)).Name = EntityProperties.CadObjectType.DT_rText.ToString       'Ruhender Text
+                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2450)).Name = EntityProperties.CadObjectType.BlockRef.ToString       'Symbole
+                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2461)).Name = EntityProperties.CadObjectType.Polyline.ToString     'Linien
+                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2452)).Name = EntityProperties.CadObjectType.Hatch.ToString        'Flächen
+                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2453)).Name = EntityProperties.CadObjectType.MText.ToString        'Texte
+                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2462)).Name = EntityProperties.CadObjectType.GroupCircle.ToString          'Kreise/Bögen
+                m_frmLegOTypes.lvObjectTypes.Items.Add(m_resMan.GetResStringValue(2456)).Name = EntityProperties.CadObjectType.GroupBem.ToString       'Ruhender Text
             End If
 
             'Bereits vorhandene ObjectTypes ausschließen (ausblenden) - Anlage Anzeige und Ausschlussfeld
@@ -2405,23 +2405,23 @@ Public Property PrpData() As PropertyData
                 'Selektion der aktuell selektierten ObjektTypen/Layer
                 Dim selObjTypes As List(Of String) = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.ObjectType)
                 If selObjTypes.Count > 0 Then
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.DT_Insert.ToString, StringComparer.OrdinalIgnoreCase) Then
-                        objTypes.Add(EntityProperties.CadObjectType.DT_Insert)
+                    If selObjTypes.Contains(EntityProperties.CadObjectType.BlockRef.ToString, StringComparer.OrdinalIgnoreCase) Then
+                        objTypes.Add(EntityProperties.CadObjectType.BlockRef)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.DT_Polyline.ToString, StringComparer.OrdinalIgnoreCase) Then
-                        objTypes.Add(EntityProperties.CadObjectType.DT_Polyline)
+                    If selObjTypes.Contains(EntityProperties.CadObjectType.Polyline.ToString, StringComparer.OrdinalIgnoreCase) Then
+                        objTypes.Add(EntityProperties.CadObjectType.Polyline)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.DT_Hatch.ToString, StringComparer.OrdinalIgnoreCase) Then
-                        objTypes.Add(EntityProperties.CadObjectType.DT_Hatch)
+                    If selObjTypes.Contains(EntityProperties.CadObjectType.Hatch.ToString, StringComparer.OrdinalIgnoreCase) Then
+                        objTypes.Add(EntityProperties.CadObjectType.Hatch)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.DT_mText.ToString, StringComparer.OrdinalIgnoreCase) Then
-                        objTypes.Add(EntityProperties.CadObjectType.DT_mText)
+                    If selObjTypes.Contains(EntityProperties.CadObjectType.MText.ToString, StringComparer.OrdinalIgnoreCase) Then
+                        objTypes.Add(EntityProperties.CadObjectType.MText)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.DT_Arc.ToString, StringComparer.OrdinalIgnoreCase) Then
-                        objTypes.Add(EntityProperties.CadObjectType.DT_Arc)
+                    If selObjTypes.Contains(EntityProperties.CadObjectType.GroupCircle.ToString, StringComparer.OrdinalIgnoreCase) Then
+                        objTypes.Add(EntityProperties.CadObjectType.GroupCircle)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.DT_rText.ToString, StringComparer.OrdinalIgnoreCase) Then
-                        objTypes.Add(EntityProperties.CadObjectType.DT_rText)
+                    If selObjTypes.Contains(EntityProperties.CadObjectType.GroupBem.ToString, StringComparer.OrdinalIgnoreCase) Then
+                        objTypes.Add(EntityProperties.CadObjectType.GroupBem)
                     End If
                 End If
             Else
@@ -2430,12 +2430,12 @@ Public Property PrpData() As PropertyData
         End If
         If m_contRow.ManuFilter Or objTypes.Count = 0 Then
             'Übernahme aller ObjektTypen, wenn alles unmanuell oder keine ObjektTypen zugeordnet wurden (Anpassung ö1501 - Import)
-            objTypes.Add(EntityProperties.CadObjectType.DT_Insert)
-            objTypes.Add(EntityProperties.CadObjectType.DT_Polyline)
-            objTypes.Add(EntityProperties.CadObjectType.DT_Hatch)
-            objTypes.Add(EntityProperties.CadObjectType.DT_mText)
-            objTypes.Add(EntityProperties.CadObjectType.DT_Arc)
-            objTypes.Add(EntityProperties.CadObjectType.DT_rText)
+            objTypes.Add(EntityProperties.CadObjectType.BlockRef)
+            objTypes.Add(EntityProperties.CadObjectType.Polyline)
+            objTypes.Add(EntityProperties.CadObjectType.Hatch)
+            objTypes.Add(EntityProperties.CadObjectType.MText)
+            objTypes.Add(EntityProperties.CadObjectType.GroupCircle)
+            objTypes.Add(EntityProperties.CadObjectType.GroupBem)
         End If
 
         Return objTypes
@@ -2646,12 +2646,12 @@ Public Property PrpData() As PropertyData
     ''' Reads a single referenced insert with the given properties.
     ''' </summary>
     Public Function GetLegItemsByCad(entPrp As EntityProperties, entRef As String) As Boolean
-        Return GetLegItemsByCad(EntityProperties.CadObjectType.DT_Insert, entPrp, Nothing, entRef, String.Empty, String.Empty)
+        Return GetLegItemsByCad(EntityProperties.CadObjectType.BlockRef, entPrp, Nothing, entRef, String.Empty, String.Empty)
     End Function
 
 
     Public Function GetLegItemsByCad(entPrp As EntityProperties, entRef As String, givenKey As String, additiveKey As String) As Boolean
-        Return GetLegItemsByCad(EntityProperties.CadObjectType.DT_Insert, entPrp, Nothing, entRef, givenKey, additiveKey)
+        Return GetLegItemsByCad(EntityProperties.CadObjectType.BlockRef, entPrp, Nothing, entRef, givenKey, additiveKey)
     End Function
 
 

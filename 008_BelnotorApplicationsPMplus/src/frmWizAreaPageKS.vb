@@ -150,14 +150,14 @@ Public Class frmWizAreaPageKS
             End If
         Catch Exc As Exception
         End Try
-        Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.other
+        Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action
         Me.m_mapWizard.WizAction = CMapWizard.ObjectAction.corner
         Me.Close()
     End Sub
 
     Private Sub cmdPolyine_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPolyine.Click
         basMain.AcadObj.SetActiveSpace(True)
-        Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.other
+        Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action
         Me.m_mapWizard.WizAction = CMapWizard.ObjectAction.polygon
         Me.chkPoly.Checked = True
         Me.Close()

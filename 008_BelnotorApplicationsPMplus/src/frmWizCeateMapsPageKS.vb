@@ -127,7 +127,7 @@ Public Partial Class frmWizCeateMapsPageKS
                 ' stays open for correction.
                 e.Cancel = True
                 WizardControl.ButtonValue = 0
-                Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.WizardpageCloseCancel
+                Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Cancel
                 Wizard.WizardBase.FormReturnValue = 0
             End If
         End If

@@ -27,7 +27,7 @@ Public Class frmWizLayoutAttribPage
         ' Werte speichern
         SaveFormsettings(Me)
 
-        Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.UserHasToConfirm
+        Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Message
         Wizard.WizardBase.CloseQuestionTextTag = "1501"
 
         ' Seite zurück

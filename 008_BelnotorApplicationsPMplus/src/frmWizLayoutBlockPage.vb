@@ -67,10 +67,10 @@ Public Class frmWizLayoutBlockPage
     Private Sub frmWizLayoutObjPage_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Call SaveFormsettings(Me)
 
-        ' Cancel asks for confirmation, except when a position button set Forced to close the page
+        ' Cancel asks for confirmation, except when a position button set Action to close the page
         ' for placement.
-        If WizardControl.ButtonValue = PageButtons.Abbrechen And WizardBase.CloseMode <> WizardBase.PageCloseMode.Forced Then
-            WizardBase.CloseMode = WizardBase.PageCloseMode.AskBeforeClose
+        If WizardControl.ButtonValue = PageButtons.Abbrechen And WizardBase.CloseMode <> WizardBase.PageCloseMode.Action Then
+            WizardBase.CloseMode = WizardBase.PageCloseMode.Message
             WizardBase.CloseQuestionTextTag = "1501" 'wirklich abbrechen
         End If
 
@@ -420,14 +420,14 @@ Err:
                 CadLayout.JigWizadPage = 6
                 CadLayout.JigPrompt = lblMove.Text
                 CadLayout.JigObjectHandle = CadLayout.Stempel.Handle
-                ' Forced stops FormClosing from asking whether to cancel.
-                WizardBase.CloseMode = WizardBase.PageCloseMode.Forced
+                ' Action stops FormClosing from asking whether to cancel.
+                WizardBase.CloseMode = WizardBase.PageCloseMode.Action
                 CadLayout.JigAction = CLayout.ObjectAction.Move
                 EnabledNavItems(True)
             End If
         Catch ex As System.Exception
             ' An error also closes without the cancel question.
-            WizardBase.CloseMode = WizardBase.PageCloseMode.Forced
+            WizardBase.CloseMode = WizardBase.PageCloseMode.Action
         End Try
 
         ' Closes only when a move target was set, so a failed validation keeps the page open.
@@ -457,11 +457,11 @@ Err:
                 CadLayout.JigPrompt = lblMove.Text
                 ' Same flow as the title block, with the north arrow handle as move target.
                 CadLayout.JigObjectHandle = CadLayout.Nordpfeil.Handle
-                WizardBase.CloseMode = WizardBase.PageCloseMode.Forced
+                WizardBase.CloseMode = WizardBase.PageCloseMode.Action
                 CadLayout.JigAction = CLayout.ObjectAction.Move
             End If
         Catch ex As System.Exception
-            WizardBase.CloseMode = WizardBase.PageCloseMode.Forced
+            WizardBase.CloseMode = WizardBase.PageCloseMode.Action
         End Try
 
         If CadLayout.JigObjectHandle <> String.Empty Then Me.Close()

@@ -22,7 +22,7 @@ Public Class frmWizLayoutObjPage
     ''' Holds the close mode saved before a corner pick. Load restores it when the page reopens
     ''' after the pick.
     ''' </summary>
-    Private m_currentCloseMode As PMplus.Wizard.WizardBase.PageCloseMode = WizardBase.PageCloseMode.Abbrechen
+    Private m_currentCloseMode As PMplus.Wizard.WizardBase.PageCloseMode = WizardBase.PageCloseMode.Message
 
     Private Sub frmWizLayoutObjPage_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         GetFormResStrings(Me, 1)
@@ -60,11 +60,11 @@ Public Class frmWizLayoutObjPage
 
     Private Sub frmWizLayoutObjPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         SaveFormsettings(Me)
-        ' A close for a corner pick uses AbbrechenEckpunkte, so the cancel question is not asked
+        ' A close for a corner pick uses Action, so the cancel question is not asked
         ' for it.
-        If WizardControl.ButtonValue = PageButtons.Abbrechen And Not (WizardBase.CloseMode = WizardBase.PageCloseMode.AbbrechenEckpunkte) Then
+        If WizardControl.ButtonValue = PageButtons.Abbrechen And Not (WizardBase.CloseMode = WizardBase.PageCloseMode.Action) Then
             'Drückt der Benutzer den Button X (schließen), so muss die Frage vor dem Schließen des Formulars gestellt werden
-            WizardBase.CloseMode = WizardBase.PageCloseMode.Abbrechen
+            WizardBase.CloseMode = WizardBase.PageCloseMode.Message
             WizardBase.CloseQuestionTextTag = "1501"
         End If
         If WizardControl.ButtonValue = PageButtons.Weiter Then
@@ -375,10 +375,10 @@ Public Class frmWizLayoutObjPage
             m_currentCloseMode = WizardBase.CloseMode
             ' Set before the form closes so FormClosing skips the cancel question. The catch sets
             ' it too, so a failed JigAction still closes without the question.
-            WizardBase.CloseMode = WizardBase.PageCloseMode.AbbrechenEckpunkte
+            WizardBase.CloseMode = WizardBase.PageCloseMode.Action
             basWizard.CadLayout.JigAction = CAD.CLayout.ObjectAction.Rectangle
         Catch Ex As Exception
-            WizardBase.CloseMode = WizardBase.PageCloseMode.AbbrechenEckpunkte
+            WizardBase.CloseMode = WizardBase.PageCloseMode.Action
         End Try
         ' The page closes so the corner can be picked in the drawing. Load reads JigCorner when
         ' the page opens again.

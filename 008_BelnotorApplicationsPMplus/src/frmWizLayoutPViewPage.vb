@@ -70,9 +70,9 @@ Public Class frmWizLayoutPViewPage
     ''' </summary>
     Private Sub frmWizLayoutObjPage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         SaveFormsettings(Me)
-        ' A close started by btnEckpunkte carries JigOnly and must not be turned into a cancel
+        ' A close started by btnEckpunkte carries Action and must not be turned into a cancel
         ' with a confirmation question.
-        If (WizardControl.ButtonValue = PageButtons.Abbrechen And Not Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.JigOnly) Then
+        If (WizardControl.ButtonValue = PageButtons.Abbrechen And Not Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action) Then
             Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Cancel
             Wizard.WizardBase.CloseQuestionTextTag = "1501"
         End If
@@ -188,7 +188,7 @@ Public Class frmWizLayoutPViewPage
                 ' wizard the step did not complete.
                 e.Cancel = True
                 WizardControl.ButtonValue = PageButtons.Abbrechen
-                Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Abort
+                Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Cancel
                 Wizard.WizardBase.FormReturnValue = 0
             End If
         End If
@@ -615,11 +615,11 @@ Public Class frmWizLayoutPViewPage
         Try
             'Possible Exception in MultiPage while changing Designstate
             m_currentCloseMode = Wizard.WizardBase.CloseMode
-            Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.JigOnly
+            Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action
             CadLayout.JigAction = CAD.CLayout.ObjectAction.JigBorderCorner
         Catch ex As Exception
             ' Even on failure, the close must not count as a cancel.
-            Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.JigOnly
+            Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action
         End Try
         Me.Close()
     End Sub

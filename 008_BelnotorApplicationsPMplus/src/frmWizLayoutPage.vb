@@ -417,7 +417,7 @@ Public Class frmWizLayoutPage
 
     Private Function LayoutChangeByClose() As Boolean
         Try
-            WizardBase.CloseMode = WizardBase.PageCloseMode.None
+            WizardBase.CloseMode = WizardBase.PageCloseMode.Close
             WizardBase.CloseQuestionTextTag = "1501"
         Catch ex As Exception
         End Try
@@ -436,7 +436,7 @@ Public Class frmWizLayoutPage
 
             ' Every layout change arms the close question; LayoutChangeByClose sets it back to
             ' None when the form closes.
-            WizardBase.CloseMode = WizardBase.PageCloseMode.AllQuestion
+            WizardBase.CloseMode = WizardBase.PageCloseMode.Save
 
             backupfail = False
 

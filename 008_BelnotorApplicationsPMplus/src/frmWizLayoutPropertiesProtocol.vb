@@ -249,7 +249,7 @@ Public Class frmWizLayoutPropertiesProtocol
                 ' Together with FormClosing this keeps the page open. Only Cancel and Help stay
                 ' enabled.
                 wizPageCtl.ButtonValue = 0
-                Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Button
+                Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Cancel
                 Wizard.WizardBase.FormReturnValue = 0
             Else
                 myrch.AddFormatedTextLine(lblOk.Text, True, True)

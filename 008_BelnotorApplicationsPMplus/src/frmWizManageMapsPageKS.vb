@@ -354,7 +354,7 @@ Public Class frmWizManageMapsPageKS
 				m_mapWizard.SetActionState(3, False)
 				Wizard.WizardBase.CurrentPage = 3
 				WizardControl.ButtonValue = 0
-				Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.NextByAction
+				Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action
 				Wizard.WizardBase.FormReturnValue = -1
 				Me.Close()
 			Else

@@ -142,7 +142,7 @@ Public Class frmWizTemplatePageKS
                     ' viewport.
                     GetViewportByLayout(CadLayout.Bezeichnung, CadLayout.ActiveViewport)
                     WizardControl.ButtonValue = PageButtons.Weiter
-                    WizardBase.CloseMode = WizardBase.PageCloseMode.Standard
+                    WizardBase.CloseMode = WizardBase.PageCloseMode.Message
                     WizardBase.FormReturnValue = FormButtons.SaveButton
                 End If
             Else

@@ -327,21 +327,21 @@ Public Class CCadObject
             m_propertyValues = New Dictionary(Of EntityPropertyType, Object)
             ' Type and Handle are taken from the fields before GetProperties refreshes them, so
             ' they reflect the previous read.
-            m_propertyValues.Add(EntityPropertyType.Type, m_entObjType)
+            m_propertyValues.Add(EntityPropertyType.CadObjType, m_entObjType)
             If IsNothing(ObjTypeDisplays) = False Then
                 If ObjTypeDisplays.ContainsKey(m_entObjType) = True Then
-                    m_propertyValues.Add(EntityPropertyType.TypeDisplay, ObjTypeDisplays.Item(m_entObjType))
+                    m_propertyValues.Add(EntityPropertyType.ObjTypeDisplay, ObjTypeDisplays.Item(m_entObjType))
                 Else
                     ' Drops the first four characters, so "AcDbCircle" is shown as "Circle". A
                     ' type shorter than four characters, such as the empty default, throws and
                     ' ends in the error path.
-                    m_propertyValues.Add(EntityPropertyType.TypeDisplay, m_entObjType.Substring(4))
+                    m_propertyValues.Add(EntityPropertyType.ObjTypeDisplay, m_entObjType.Substring(4))
                 End If
             Else
-                m_propertyValues.Add(EntityPropertyType.TypeDisplay, m_entObjType.Substring(4))
+                m_propertyValues.Add(EntityPropertyType.ObjTypeDisplay, m_entObjType.Substring(4))
             End If
-            m_propertyValues.Add(EntityPropertyType.Handle, m_entObjHandle)
-            m_propertyValues.Add(EntityPropertyType.Drawing, AcadDoc.FullName)
+            m_propertyValues.Add(EntityPropertyType.CadObjHandle, m_entObjHandle)
+            m_propertyValues.Add(EntityPropertyType.Document, AcadDoc.FullName)
 
             ' Display settings are listed only when the read succeeds. The type-specific values
             ' below are collected either way.
@@ -359,13 +359,13 @@ Public Class CCadObject
                         ' Negative values are lineweight codes rather than widths. Any other value
                         ' is shown as its plain number.
                         Case -3
-                            m_propertyValues.Add(EntityPropertyType.LineweightText, "ByLwDefault")
+                            m_propertyValues.Add(EntityPropertyType.LineweightDisplay, "ByLwDefault")
                         Case -2
-                            m_propertyValues.Add(EntityPropertyType.LineweightText, "ByBlock")
+                            m_propertyValues.Add(EntityPropertyType.LineweightDisplay, "ByBlock")
                         Case -1
-                            m_propertyValues.Add(EntityPropertyType.LineweightText, "ByLayer")
+                            m_propertyValues.Add(EntityPropertyType.LineweightDisplay, "ByLayer")
                         Case Else
-                            m_propertyValues.Add(EntityPropertyType.LineweightText, m_linesWeight.ToString)
+                            m_propertyValues.Add(EntityPropertyType.LineweightDisplay, m_linesWeight.ToString)
                     End Select
                 End If
             End If
@@ -445,7 +445,7 @@ Public Class CCadObject
             End Select
 
             ' TextAngle is derived only when an Angle was collected and is kept out of the key.
-            If m_propertyValues.ContainsKey(EntityPropertyType.Angle) = True Then m_propertyValues.Add(EntityPropertyType.TextAngle, VbConvertToAngle(CType(m_propertyValues.Item(EntityPropertyType.Angle), Double)))
+            If m_propertyValues.ContainsKey(EntityPropertyType.Angle) = True Then m_propertyValues.Add(EntityPropertyType.AngleDisplay, VbConvertToAngle(CType(m_propertyValues.Item(EntityPropertyType.Angle), Double)))
 
             GetEntityPropertyValues = GetEntityPropertyKey()
         Catch ex As Exception
@@ -509,7 +509,7 @@ Public Class CCadObject
             If m_givenKey <> String.Empty Then
                 GetEntityPropertyKey = m_givenKey
             Else
-                GetEntityPropertyKey = m_propertyValues.Item(EntityPropertyType.Type)
+                GetEntityPropertyKey = m_propertyValues.Item(EntityPropertyType.CadObjType)
                 For Each keyValuePair As KeyValuePair(Of EntityPropertyType, Object) In m_propertyValues
                     Select Case keyValuePair.Key
                         Case EntityPropertyType.Layer, EntityPropertyType.Color, EntityPropertyType.Transparency, EntityPropertyType.Linetype, EntityPropertyType.Designation
@@ -521,7 +521,7 @@ Public Class CCadObject
                         ' Handle, display name, lineweight text and angle text are left out so
                         ' that entities differing only in identity or in derived text still share
                         ' a key.
-                        Case EntityPropertyType.Type, EntityPropertyType.TypeDisplay, EntityPropertyType.Handle, EntityPropertyType.LineweightText, EntityPropertyType.TextAngle
+                        Case EntityPropertyType.CadObjType, EntityPropertyType.ObjTypeDisplay, EntityPropertyType.CadObjHandle, EntityPropertyType.LineweightDisplay, EntityPropertyType.AngleDisplay
                         Case Else
                             ' Every other entry must convert with CDbl. Rounding to four places
                             ' groups near-equal values, so 1.23456 and 1.234649 both give 1.2346.

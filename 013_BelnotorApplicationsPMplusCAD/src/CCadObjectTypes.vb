@@ -45,8 +45,8 @@ Public Class CCadObjectTypes
 
 
     ''' <summary>
-    ''' Returns an empty string for a kind not in the table, including the groups
-    ''' CNC_None_Polylines and CNC_None_Lines.
+    ''' Returns an empty string for a kind not in the table. The groups GroupPolyline and GroupLine
+    ''' give the patterns "*POLYLINE" and "*LINE".
     ''' </summary>
     Public Function GetElementTypeName(ByVal entPrpType As CadObjectType) As String
 
@@ -73,35 +73,35 @@ Public Class CCadObjectTypes
 
             m_elementTypeNames = New Dictionary(Of CadObjectType, String)
 
-            m_elementTypeNames.Add(CadObjectType.CNC_None, "*")
+            m_elementTypeNames.Add(CadObjectType.None, "*")
 
-            m_elementTypeNames.Add(CadObjectType.CNC_INSERT, "INSERT")
-            m_elementTypeNames.Add(CadObjectType.CNC_Line, "LINE")
-            m_elementTypeNames.Add(CadObjectType.CNC_Polyline, "POLYLINE")
-            m_elementTypeNames.Add(CadObjectType.CNC_LWPolyline, "LWPOLYLINE")
-            m_elementTypeNames.Add(CadObjectType.CNC_Polyline3d, "POLYLINE")            ' AcDb3dPolyline
-            m_elementTypeNames.Add(CadObjectType.CNC_Mline, "MLINE")                    ' AcDbMline
+            m_elementTypeNames.Add(CadObjectType.BlockRef, "INSERT")
+            m_elementTypeNames.Add(CadObjectType.Line, "LINE")
+            m_elementTypeNames.Add(CadObjectType.Polyline2D, "POLYLINE")
+            m_elementTypeNames.Add(CadObjectType.Polyline, "LWPOLYLINE")
+            m_elementTypeNames.Add(CadObjectType.Polyline3D, "POLYLINE")            ' AcDb3dPolyline
+            m_elementTypeNames.Add(CadObjectType.Multiline, "MLINE")                    ' AcDbMline
 
             ' These values are wildcard patterns or comma lists rather than single element
             ' names, and several kinds share one name ("POLYLINE"), so this table cannot be
             ' inverted.
-            m_elementTypeNames.Add(CadObjectType.CNC_AcDb_Abstract_Polyline, "*POLYLINE")
-            m_elementTypeNames.Add(CadObjectType.CNC_AcDb_Abstract_Line, "*LINE")
+            m_elementTypeNames.Add(CadObjectType.GroupPolyline, "*POLYLINE")
+            m_elementTypeNames.Add(CadObjectType.GroupLine, "*LINE")
 
-            m_elementTypeNames.Add(CadObjectType.CNC_Hatch, "HATCH")                    ' AcDbHatch
+            m_elementTypeNames.Add(CadObjectType.Hatch, "HATCH")                    ' AcDbHatch
 
-            m_elementTypeNames.Add(CadObjectType.CNC_Point, "POINT")                    ' AcDbPoint
-            m_elementTypeNames.Add(CadObjectType.CNC_Circle, "CIRCLE")                  ' AcDbCircle
-            m_elementTypeNames.Add(CadObjectType.CNC_Ellipse, "ELLIPSE")                ' AcDbEllipse
-            m_elementTypeNames.Add(CadObjectType.CNC_Arc, "ARC")                        ' AcDbArc
+            m_elementTypeNames.Add(CadObjectType.Point, "POINT")                    ' AcDbPoint
+            m_elementTypeNames.Add(CadObjectType.Circle, "CIRCLE")                  ' AcDbCircle
+            m_elementTypeNames.Add(CadObjectType.Ellipse, "ELLIPSE")                ' AcDbEllipse
+            m_elementTypeNames.Add(CadObjectType.Arc, "ARC")                        ' AcDbArc
 
-            m_elementTypeNames.Add(CadObjectType.CNC_None_CircleArcEllipse, "CIRCLE,ARC,ELLIPSE,POINT")
+            m_elementTypeNames.Add(CadObjectType.GroupCircle, "CIRCLE,ARC,ELLIPSE,POINT")
 
-            m_elementTypeNames.Add(CadObjectType.CNC_Text, "TEXT")                      ' AcDbText
-            m_elementTypeNames.Add(CadObjectType.CNC_MText, "MTEXT")                    ' AcDbMText
+            m_elementTypeNames.Add(CadObjectType.Text, "TEXT")                      ' AcDbText
+            m_elementTypeNames.Add(CadObjectType.MText, "MTEXT")                    ' AcDbMText
 
-            m_elementTypeNames.Add(CadObjectType.CNC_None_Texts, "*TEXT")
-            m_elementTypeNames.Add(CadObjectType.CNC_None_Dimensions, "*DIMENSION")
+            m_elementTypeNames.Add(CadObjectType.GroupText, "*TEXT")
+            m_elementTypeNames.Add(CadObjectType.GroupBem, "*DIMENSION")
 
         End If
 
@@ -111,7 +111,7 @@ Public Class CCadObjectTypes
 
 
     ''' <summary>
-    ''' Returns an empty string for kinds not listed, CNC_None among them.
+    ''' Returns an empty string for kinds not listed, None among them.
     ''' </summary>
     Public Function GetEntityTypeName(ByVal entPrpType As CadObjectType) As String
 
@@ -133,41 +133,41 @@ Public Class CCadObjectTypes
 
             m_entityTypeNames = New Dictionary(Of CadObjectType, String)
 
-            m_entityTypeNames.Add(CadObjectType.CNC_INSERT, "AcDbBlockReference")
-            m_entityTypeNames.Add(CadObjectType.CNC_Line, "AcDbLine")
-            m_entityTypeNames.Add(CadObjectType.CNC_Polyline, "AcDbPolyline")           ' 3 / 4 dimesional
-            m_entityTypeNames.Add(CadObjectType.CNC_LWPolyline, "AcDb2dPolyline")       ' 2 dimesional
-            m_entityTypeNames.Add(CadObjectType.CNC_Polyline3d, "AcDb3dPolyline")       ' 3 dimesional
-            m_entityTypeNames.Add(CadObjectType.CNC_Mline, "AcDbMLine")
+            m_entityTypeNames.Add(CadObjectType.BlockRef, "AcDbBlockReference")
+            m_entityTypeNames.Add(CadObjectType.Line, "AcDbLine")
+            m_entityTypeNames.Add(CadObjectType.Polyline2D, "AcDbPolyline")           ' 3 / 4 dimesional
+            m_entityTypeNames.Add(CadObjectType.Polyline, "AcDb2dPolyline")       ' 2 dimesional
+            m_entityTypeNames.Add(CadObjectType.Polyline3D, "AcDb3dPolyline")       ' 3 dimesional
+            m_entityTypeNames.Add(CadObjectType.Multiline, "AcDbMLine")
 
             ' Pattern entries for the abstract kinds; they have no counterpart in the reverse
             ' table, so only concrete class names round-trip.
-            m_entityTypeNames.Add(CadObjectType.CNC_AcDb_Abstract_Line, "AcDb*line")
-            m_entityTypeNames.Add(CadObjectType.CNC_AcDb_Abstract_Polyline, "AcDb*Polyline")
+            m_entityTypeNames.Add(CadObjectType.GroupLine, "AcDb*line")
+            m_entityTypeNames.Add(CadObjectType.GroupPolyline, "AcDb*Polyline")
 
-            m_entityTypeNames.Add(CadObjectType.CNC_Hatch, "AcDbHatch")
+            m_entityTypeNames.Add(CadObjectType.Hatch, "AcDbHatch")
 
-            m_entityTypeNames.Add(CadObjectType.CNC_Point, "AcDbPoint")
-            m_entityTypeNames.Add(CadObjectType.CNC_Circle, "AcDbCircle")
-            m_entityTypeNames.Add(CadObjectType.CNC_Ellipse, "AcDbEllipse")
-            m_entityTypeNames.Add(CadObjectType.CNC_Arc, "AcDbArc")
+            m_entityTypeNames.Add(CadObjectType.Point, "AcDbPoint")
+            m_entityTypeNames.Add(CadObjectType.Circle, "AcDbCircle")
+            m_entityTypeNames.Add(CadObjectType.Ellipse, "AcDbEllipse")
+            m_entityTypeNames.Add(CadObjectType.Arc, "AcDbArc")
 
-            m_entityTypeNames.Add(CadObjectType.CNC_Text, "AcDbText")
-            m_entityTypeNames.Add(CadObjectType.CNC_MText, "AcDbMText")
+            m_entityTypeNames.Add(CadObjectType.Text, "AcDbText")
+            m_entityTypeNames.Add(CadObjectType.MText, "AcDbMText")
 
-            m_entityTypeNames.Add(CadObjectType.CNC_AcDb_Abstract_Texts, "AcDb*Text")
+            m_entityTypeNames.Add(CadObjectType.GroupText, "AcDb*Text")
 
-            m_entityTypeNames.Add(CadObjectType.CNC_None_Dimensions, "AcDb*Dimension*")
+            m_entityTypeNames.Add(CadObjectType.GroupBem, "AcDb*Dimension*")
 
-            m_entityTypeNames.Add(CadObjectType.CNC_RadialDimension, "AcDbRadialDimension")
-            m_entityTypeNames.Add(CadObjectType.CNC_DiametricDimension, "AcDbDiametricDimension")
-            m_entityTypeNames.Add(CadObjectType.CNC_RadialDimensionLarge, "AcDbRadialDimensionLarge")
-            m_entityTypeNames.Add(CadObjectType.CNC_ArcDimension, "AcDbArcDimension")
-            m_entityTypeNames.Add(CadObjectType.CNC_RotatedDimension, "AcDbRotatedDimension")
-            m_entityTypeNames.Add(CadObjectType.CNC_OrdinateDimension, "AcDbOrdinateDimension")
-            m_entityTypeNames.Add(CadObjectType.CNC_AlignedDimension, "AcDbAlignedDimension")
-            m_entityTypeNames.Add(CadObjectType.CNC_2LineAngularDimension, "AcDb2LineAngularDimension")
-            m_entityTypeNames.Add(CadObjectType.CNC_3LineAngularDimension, "AcDb3LineAngularDimension")
+            m_entityTypeNames.Add(CadObjectType.BemRadial, "AcDbRadialDimension")
+            m_entityTypeNames.Add(CadObjectType.BemDiametric, "AcDbDiametricDimension")
+            m_entityTypeNames.Add(CadObjectType.BemRadialLarge, "AcDbRadialDimensionLarge")
+            m_entityTypeNames.Add(CadObjectType.BemArc, "AcDbArcDimension")
+            m_entityTypeNames.Add(CadObjectType.BemRotated, "AcDbRotatedDimension")
+            m_entityTypeNames.Add(CadObjectType.BemOrdinate, "AcDbOrdinateDimension")
+            m_entityTypeNames.Add(CadObjectType.BemAligned, "AcDbAlignedDimension")
+            m_entityTypeNames.Add(CadObjectType.BemLineAngular, "AcDb2LineAngularDimension")
+            m_entityTypeNames.Add(CadObjectType.BemArcAngular, "AcDb3LineAngularDimension")
 
         End If
 
@@ -177,12 +177,12 @@ Public Class CCadObjectTypes
 
     ''' <summary>
     ''' The match is exact and case-sensitive, so "AcDbMLine" matches but "AcDbMline" does not.
-    ''' Unknown names, including the patterns, give CNC_None. A name of Nothing throws, since
+    ''' Unknown names, including the patterns, give None. A name of Nothing throws, since
     ''' the dictionary does not accept a null key.
     ''' </summary>
     Public Function GetEntityNameType(ByVal entName As String) As CadObjectType
 
-        Dim entType As CadObjectType = CadObjectType.CNC_None
+        Dim entType As CadObjectType = CadObjectType.None
 
         Call SetEntityNameTypes()
 
@@ -204,34 +204,34 @@ Public Class CCadObjectTypes
 
             m_entityNameTypes = New Dictionary(Of String, CadObjectType)
 
-            m_entityNameTypes.Add("AcDbBlockReference", CadObjectType.CNC_INSERT)
-            m_entityNameTypes.Add("AcDbLine", CadObjectType.CNC_Line)
+            m_entityNameTypes.Add("AcDbBlockReference", CadObjectType.BlockRef)
+            m_entityNameTypes.Add("AcDbLine", CadObjectType.Line)
 
-            m_entityNameTypes.Add("AcDbPolyline", CadObjectType.CNC_Polyline)
-            m_entityNameTypes.Add("AcDb2dPolyline", CadObjectType.CNC_LWPolyline)
-            m_entityNameTypes.Add("AcDb3dPolyline", CadObjectType.CNC_Polyline3d)
+            m_entityNameTypes.Add("AcDbPolyline", CadObjectType.Polyline2D)
+            m_entityNameTypes.Add("AcDb2dPolyline", CadObjectType.Polyline)
+            m_entityNameTypes.Add("AcDb3dPolyline", CadObjectType.Polyline3D)
 
-            m_entityNameTypes.Add("AcDbMLine", CadObjectType.CNC_Mline)
+            m_entityNameTypes.Add("AcDbMLine", CadObjectType.Multiline)
 
-            m_entityNameTypes.Add("AcDbHatch", CadObjectType.CNC_Hatch)
+            m_entityNameTypes.Add("AcDbHatch", CadObjectType.Hatch)
 
-            m_entityNameTypes.Add("AcDbPoint", CadObjectType.CNC_Point)
-            m_entityNameTypes.Add("AcDbCircle", CadObjectType.CNC_Circle)
-            m_entityNameTypes.Add("AcDbEllipse", CadObjectType.CNC_Ellipse)
-            m_entityNameTypes.Add("AcDbArc", CadObjectType.CNC_Arc)
+            m_entityNameTypes.Add("AcDbPoint", CadObjectType.Point)
+            m_entityNameTypes.Add("AcDbCircle", CadObjectType.Circle)
+            m_entityNameTypes.Add("AcDbEllipse", CadObjectType.Ellipse)
+            m_entityNameTypes.Add("AcDbArc", CadObjectType.Arc)
 
-            m_entityNameTypes.Add("AcDbText", CadObjectType.CNC_Text)
-            m_entityNameTypes.Add("AcDbMText", CadObjectType.CNC_MText)
+            m_entityNameTypes.Add("AcDbText", CadObjectType.Text)
+            m_entityNameTypes.Add("AcDbMText", CadObjectType.MText)
 
-            m_entityNameTypes.Add("AcDbRadialDimension", CadObjectType.CNC_RadialDimension)
-            m_entityNameTypes.Add("AcDbDiametricDimension", CadObjectType.CNC_DiametricDimension)
-            m_entityNameTypes.Add("AcDbRadialDimensionLarge", CadObjectType.CNC_RadialDimensionLarge)
-            m_entityNameTypes.Add("AcDbArcDimension", CadObjectType.CNC_ArcDimension)
-            m_entityNameTypes.Add("AcDbRotatedDimension", CadObjectType.CNC_RotatedDimension)
-            m_entityNameTypes.Add("AcDbOrdinateDimension", CadObjectType.CNC_OrdinateDimension)
-            m_entityNameTypes.Add("AcDbAlignedDimension", CadObjectType.CNC_AlignedDimension)
-            m_entityNameTypes.Add("AcDb2LineAngularDimension", CadObjectType.CNC_2LineAngularDimension)
-            m_entityNameTypes.Add("AcDb3LineAngularDimension", CadObjectType.CNC_3LineAngularDimension)
+            m_entityNameTypes.Add("AcDbRadialDimension", CadObjectType.BemRadial)
+            m_entityNameTypes.Add("AcDbDiametricDimension", CadObjectType.BemDiametric)
+            m_entityNameTypes.Add("AcDbRadialDimensionLarge", CadObjectType.BemRadialLarge)
+            m_entityNameTypes.Add("AcDbArcDimension", CadObjectType.BemArc)
+            m_entityNameTypes.Add("AcDbRotatedDimension", CadObjectType.BemRotated)
+            m_entityNameTypes.Add("AcDbOrdinateDimension", CadObjectType.BemOrdinate)
+            m_entityNameTypes.Add("AcDbAlignedDimension", CadObjectType.BemAligned)
+            m_entityNameTypes.Add("AcDb2LineAngularDimension", CadObjectType.BemLineAngular)
+            m_entityNameTypes.Add("AcDb3LineAngularDimension", CadObjectType.BemArcAngular)
 
         End If
 
@@ -315,7 +315,7 @@ Public Class CCadObjectTypes
     ''' <summary>
     ''' Picks the kind to sort an object under: the kind itself if entTypes lists it, otherwise
     ''' the first enumerated group key that entTypes lists and whose members include the kind.
-    ''' Example: CNC_Line with entTypes {CNC_None_Lines, CNC_Text} gives CNC_None_Lines. If
+    ''' Example: Line with entTypes {GroupLine, Text} gives GroupLine. If
     ''' nothing matches, the default value of CadObjectType is returned. entTypes must not be
     ''' Nothing.
     ''' </summary>
@@ -335,7 +335,7 @@ Public Class CCadObjectTypes
                 myObjType = myTypeGroup.Key
 
                 ' groupFound keeps the first match; later groups that also fit, such as
-                ' CNC_None_Lines after CNC_None_Polylines for a polyline, do not replace it.
+                ' GroupLine after GroupPolyline for a polyline, do not replace it.
                 If (Not groupFound AndAlso entTypes.Contains(myObjType) AndAlso myTypeGroup.Value.Contains(entType)) Then
                     entTypeGroup = myObjType
                     groupFound = True
@@ -350,8 +350,8 @@ Public Class CCadObjectTypes
     End Function
 
     ''' <summary>
-    ''' Groups overlap: the three polyline kinds sit in both CNC_None_Polylines and
-    ''' CNC_None_Lines. Each group gets its own list instance, so the same kind is listed twice
+    ''' Groups overlap: the three polyline kinds sit in both GroupPolyline and
+    ''' GroupLine. Each group gets its own list instance, so the same kind is listed twice
     ''' rather than shared.
     ''' </summary>
     Private Function SetEntityTypeGroups() As Boolean                   ' TP ST 3
@@ -363,57 +363,57 @@ Public Class CCadObjectTypes
             Dim entTypesOfGroup As List(Of CadObjectType) = Nothing
 
 
-            entTypesOfGroup = New List(Of CadObjectType)        ' NC_None_Polylines
-            entTypesOfGroup.Add(CadObjectType.CNC_Polyline)
-            entTypesOfGroup.Add(CadObjectType.CNC_LWPolyline)
-            entTypesOfGroup.Add(CadObjectType.CNC_Polyline3d)
+            entTypesOfGroup = New List(Of CadObjectType)        ' GroupPolyline
+            entTypesOfGroup.Add(CadObjectType.Polyline2D)
+            entTypesOfGroup.Add(CadObjectType.Polyline)
+            entTypesOfGroup.Add(CadObjectType.Polyline3D)
 
-            m_entityTypeGroups.Add(CadObjectType.CNC_None_Polylines, entTypesOfGroup)
-
-
-            entTypesOfGroup = New List(Of CadObjectType)        ' NC_None_Lines
-            entTypesOfGroup.Add(CadObjectType.CNC_Polyline)
-            entTypesOfGroup.Add(CadObjectType.CNC_LWPolyline)
-            entTypesOfGroup.Add(CadObjectType.CNC_Polyline3d)
-            entTypesOfGroup.Add(CadObjectType.CNC_Line)
-            entTypesOfGroup.Add(CadObjectType.CNC_Mline)
-
-            m_entityTypeGroups.Add(CadObjectType.CNC_None_Lines, entTypesOfGroup)
+            m_entityTypeGroups.Add(CadObjectType.GroupPolyline, entTypesOfGroup)
 
 
-            entTypesOfGroup = New List(Of CadObjectType)        ' NC_None_Texts
-            entTypesOfGroup.Add(CadObjectType.CNC_Text)
-            entTypesOfGroup.Add(CadObjectType.CNC_MText)
+            entTypesOfGroup = New List(Of CadObjectType)        ' GroupLine
+            entTypesOfGroup.Add(CadObjectType.Polyline2D)
+            entTypesOfGroup.Add(CadObjectType.Polyline)
+            entTypesOfGroup.Add(CadObjectType.Polyline3D)
+            entTypesOfGroup.Add(CadObjectType.Line)
+            entTypesOfGroup.Add(CadObjectType.Multiline)
 
-            m_entityTypeGroups.Add(CadObjectType.CNC_None_Texts, entTypesOfGroup)
+            m_entityTypeGroups.Add(CadObjectType.GroupLine, entTypesOfGroup)
 
 
-            ' CNC_Point is part of this group although the key names only circles, arcs and
+            entTypesOfGroup = New List(Of CadObjectType)        ' GroupText
+            entTypesOfGroup.Add(CadObjectType.Text)
+            entTypesOfGroup.Add(CadObjectType.MText)
+
+            m_entityTypeGroups.Add(CadObjectType.GroupText, entTypesOfGroup)
+
+
+            ' Point is part of this group although the key names only circles, arcs and
             ' ellipses; the element pattern for this key lists POINT as well.
-            entTypesOfGroup = New List(Of CadObjectType)        ' NC_None_CircleArcEllipse
+            entTypesOfGroup = New List(Of CadObjectType)        ' GroupCircle
 
-            entTypesOfGroup.Add(CadObjectType.CNC_Circle)
-            entTypesOfGroup.Add(CadObjectType.CNC_Arc)
-            entTypesOfGroup.Add(CadObjectType.CNC_Ellipse)
-            entTypesOfGroup.Add(CadObjectType.CNC_Point)
+            entTypesOfGroup.Add(CadObjectType.Circle)
+            entTypesOfGroup.Add(CadObjectType.Arc)
+            entTypesOfGroup.Add(CadObjectType.Ellipse)
+            entTypesOfGroup.Add(CadObjectType.Point)
 
-            m_entityTypeGroups.Add(CadObjectType.CNC_None_CircleArcEllipse, entTypesOfGroup)
+            m_entityTypeGroups.Add(CadObjectType.GroupCircle, entTypesOfGroup)
 
 
-            entTypesOfGroup = New List(Of CadObjectType)        ' NC_None_Dimensions
-            entTypesOfGroup.Add(CadObjectType.CNC_RadialDimension)
-            entTypesOfGroup.Add(CadObjectType.CNC_DiametricDimension)
-            entTypesOfGroup.Add(CadObjectType.CNC_RadialDimensionLarge)
-            entTypesOfGroup.Add(CadObjectType.CNC_ArcDimension)
+            entTypesOfGroup = New List(Of CadObjectType)        ' GroupBem
+            entTypesOfGroup.Add(CadObjectType.BemRadial)
+            entTypesOfGroup.Add(CadObjectType.BemDiametric)
+            entTypesOfGroup.Add(CadObjectType.BemRadialLarge)
+            entTypesOfGroup.Add(CadObjectType.BemArc)
 
-            entTypesOfGroup.Add(CadObjectType.CNC_RotatedDimension)
-            entTypesOfGroup.Add(CadObjectType.CNC_OrdinateDimension)
-            entTypesOfGroup.Add(CadObjectType.CNC_AlignedDimension)
+            entTypesOfGroup.Add(CadObjectType.BemRotated)
+            entTypesOfGroup.Add(CadObjectType.BemOrdinate)
+            entTypesOfGroup.Add(CadObjectType.BemAligned)
 
-            entTypesOfGroup.Add(CadObjectType.CNC_2LineAngularDimension)
-            entTypesOfGroup.Add(CadObjectType.CNC_3LineAngularDimension)
+            entTypesOfGroup.Add(CadObjectType.BemLineAngular)
+            entTypesOfGroup.Add(CadObjectType.BemArcAngular)
 
-            m_entityTypeGroups.Add(CadObjectType.CNC_None_Dimensions, entTypesOfGroup)
+            m_entityTypeGroups.Add(CadObjectType.GroupBem, entTypesOfGroup)
 
         End If
 

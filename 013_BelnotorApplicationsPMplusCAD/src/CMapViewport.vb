@@ -62,9 +62,12 @@ Partial Public Class CLayout
     Legenden_einzeln = 10
   End Enum
 
+  ''' <summary>
+  ''' The layout wizard's viewport pages, by page number (4 viewports, 5 overview viewports).
+  ''' </summary>
   Public Enum PageViewType
-    PageView = 0
-    PageOverView = 1
+    PageView = 4
+    PageOverView = 5
   End Enum
 
   ''' <summary>

@@ -81,7 +81,7 @@ Partial Module basCommon
                             'is valid selection
                             Dim validEntity As Boolean = False
                             'xref or block
-                            If kvp.Key = CadObjectType.INSERT Then
+                            If kvp.Key = CadObjectType.BlockRef Then
                                 ' Inserts of an xref are not analysed as entities; they only mark
                                 ' the xref for the xref pass below, unless it is listed in
                                 ' inValidXRefs.
@@ -142,7 +142,7 @@ Partial Module basCommon
                 ' Xrefs are only analysed when an exclusion list is given. With automatic
                 ' selection and no INSERT type requested, every xref not excluded is taken, not
                 ' only those met through inserts.
-                If autoSelection And Not entPrpCadObjTypes.ContainsKey(EntityProperties.CadObjectType.INSERT) Then
+                If autoSelection And Not entPrpCadObjTypes.ContainsKey(EntityProperties.CadObjectType.BlockRef) Then
                     For Each blkRef As AcadBlock In AcadDoc.Blocks
                         'search all xref-blocks
                         If blkRef.IsXRef Then
@@ -177,7 +177,7 @@ Partial Module basCommon
                                     Else
                                         Dim validEntity As Boolean = False
                                         'xref or block
-                                        If xRef = CadObjectType.INSERT Then
+                                        If xRef = CadObjectType.BlockRef Then
                                             Dim objRef As AcadBlockReference = CType(ssRef, AcadBlockReference)
                                             ' Nested xref inserts are skipped as in the main
                                             ' drawing.
@@ -488,7 +488,7 @@ Partial Module basCommon
 
             ' The xref list is only needed to leave out xref inserts, so it is read only for the
             ' INSERT type.
-            If entPrp.CadObjectKey = CadObjectType.INSERT Then
+            If entPrp.CadObjectKey = CadObjectType.BlockRef Then
                 xrefList = VbXRefListe()
                 If IsNothing(xrefList) Then
                     xrefList = New List(Of String)
@@ -530,7 +530,7 @@ Partial Module basCommon
                             Dim validEntity As Boolean = True
 
                             'handle the objects of type xref
-                            If entPrp.CadObjectKey = CadObjectType.INSERT Then
+                            If entPrp.CadObjectKey = CadObjectType.BlockRef Then
                                 Dim objRef As AcadBlockReference = CType(VbHandleToObject(ent.Handle), AcadBlockReference)
                                 If xrefList.Contains(objRef.Name) Then
                                     validEntity = False

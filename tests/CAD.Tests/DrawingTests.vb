@@ -54,12 +54,12 @@ Public Class DrawingTests
         Doc().ModelSpace.AddLine(New Double() {0, 5, 0}, New Double() {10, 5, 0}).Layer = "Aus"
 
         Dim types As New Dictionary(Of EntityProperties.CadObjectType, EntityProperties)
-        types.Add(EntityProperties.CadObjectType.CNC_Line, New EntityProperties(EntityProperties.CadObjectType.CNC_Line))
+        types.Add(EntityProperties.CadObjectType.Line, New EntityProperties(EntityProperties.CadObjectType.Line))
         Dim found = Cad().SelectDrawingEntitiesByFilter(types, New List(Of String) From {"Aus"}, Nothing, True)
 
         Dim lines = found("|").EntityItems.Values.ToList()
         Assert.Single(lines)
-        Assert.Equal("AcDbLine", lines(0)(EntityProperties.EntityPropertyType.Type))
+        Assert.Equal("AcDbLine", lines(0)(EntityProperties.EntityPropertyType.CadObjType))
     End Sub
 
     <Fact>

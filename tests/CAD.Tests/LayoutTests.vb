@@ -50,6 +50,11 @@ Public Class LayoutTests
         Assert.False(lay.UpdateByName(vpRef, "Nordteil"))
         Assert.False(Cad().UpdateAllModelTexts())
         Assert.Contains("Nordteil", ModelTexts())
+
+        ' The user picks the text on the command line; its string comes back.
+        Dim text As AcadText = Doc().ModelSpace.Cast(Of AcadEntity)().OfType(Of AcadText)().First(Function(t) t.TextString = "Nordteil")
+        Answer(text.Handle)
+        Assert.Equal("Nordteil", lay.GetTextByEntity(True))
     End Sub
 
     Private Function ModelTexts() As List(Of String)

@@ -23,13 +23,18 @@ Public Class RuleTests
         Assert.False(lay.AddLayoutByName("Namen", True, True))
         lay.ShowLayout(False)
         Dim pos As New CPosition("20", "180", "10", "10", "0", "0")
-        lay.AddViewport("Detail", pos, "0", 500, False)
-        lay.AddViewport("Detail 1", pos, "0", 500, False)
+        Dim first As String = lay.AddViewport("Detail", pos, "0", 500, False)
+        Dim second As String = lay.AddViewport("Detail 1", pos, "0", 500, False)
 
         Assert.Equal("Detail 2", lay.Parent.GetDefaultViewportName("Detail", 0))
         Assert.Equal("Neu", lay.Parent.GetDefaultViewportName("Neu", 0))
         lay.UnknownName = "Detail"
         Assert.Equal("Detail 2", lay.GetDefaultViewportName())
+
+        ' Viewports of a name elsewhere in the drawing, with the handle of the layout each lies in.
+        Dim same = lay.GetViewportsByName(second, "DETAIL", "0")
+        Assert.Equal(lay.Handle, same(first))
+        Assert.Single(same)
     End Sub
 
     <Fact>
