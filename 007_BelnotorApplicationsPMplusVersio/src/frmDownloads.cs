@@ -155,7 +155,7 @@ namespace Belnotor.Applications.PMplus.Versions
                 {
                     string htmFile = Path.Combine(Path.GetTempPath(), "PMplusDownloads.htm");
                     File.WriteAllText(htmFile, this.m_htmDoc, System.Text.Encoding.UTF8);
-                    System.Diagnostics.Process.Start(htmFile);
+                    Versions.StartDocument(htmFile);
                 }
             }
             catch (Exception e)
@@ -210,7 +210,7 @@ namespace Belnotor.Applications.PMplus.Versions
         private void lblInternet_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
         {
             // Opens the homepage in the default browser.
-            System.Diagnostics.Process.Start("http://www.downloads.example");
+            Versions.StartDocument("http://www.downloads.example");
         }
 
         protected override void Dispose(bool disposing)

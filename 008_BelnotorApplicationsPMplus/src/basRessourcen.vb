@@ -594,13 +594,15 @@ Err_:
 
         Dim blnFormFound As Boolean = False
         Dim blnCtlFound As Boolean = False
+        ' The Add* calls report through it whether the entry was already there; the lookups above decide that here.
+        Dim exists As Boolean = False
 
         'Position und Größe der Form in den Einstellungen suchen
         basMain.CtlSetting.SelectFormulareByName(frmObj.Name)
 
         'Daten anlegen, falls nicht vorhanden
         If basMain.CtlSetting.Formular Is Nothing Then
-            basMain.CtlSetting.AddFormulare(frmObj.Name)
+            basMain.CtlSetting.AddFormulare(frmObj.Name, exists)
             ' Despite its name, blnFormFound is True when the form entry was just created. Then no
             ' control rows can exist, so the lookup is skipped and every list control is added as
             ' new.
@@ -633,7 +635,7 @@ Err_:
                     End If
 
                     If basMain.CtlSetting.Steuerelement Is Nothing Then
-                        basMain.CtlSetting.AddSteuerelemente(objControl.Name)
+                        basMain.CtlSetting.AddSteuerelemente(objControl.Name, exists)
                         blnCtlFound = True
                     End If
             End Select
@@ -680,7 +682,7 @@ Err_:
                                     basMain.CtlSetting.Spalte.Reihenfolge = objColumn.DisplayIndex
                                     basMain.CtlSetting.Spalte.Spaltenbreite = objColumn.Width
                                 End If
-                                basMain.CtlSetting.AddSpalte()
+                                basMain.CtlSetting.AddSpalte(exists)
                             Next
                         Else
                             'Spaltenbreiten speichern bei schon vorhandenem Control
@@ -701,7 +703,7 @@ Err_:
                                         basMain.CtlSetting.Spalte.Reihenfolge = objColumn.DisplayIndex
                                         basMain.CtlSetting.Spalte.Spaltenbreite = objColumn.Width
                                     End If
-                                    basMain.CtlSetting.AddSpalte()
+                                    basMain.CtlSetting.AddSpalte(exists)
                                 End If
 
                             Next
@@ -740,7 +742,7 @@ Err_:
                                     basMain.CtlSetting.Spalte.Reihenfolge = objColumn.DisplayIndex
                                     basMain.CtlSetting.Spalte.Spaltenbreite = objColumn.Width
                                 End If
-                                basMain.CtlSetting.AddSpalte()
+                                basMain.CtlSetting.AddSpalte(exists)
                             Next
                         Else
                             'Spaltenbreiten speichern bei schon vorhandenem Control
@@ -758,7 +760,7 @@ Err_:
                                         basMain.CtlSetting.Spalte.Reihenfolge = objColumn.DisplayIndex
                                         basMain.CtlSetting.Spalte.Spaltenbreite = objColumn.Width
                                     End If
-                                    basMain.CtlSetting.AddSpalte()
+                                    basMain.CtlSetting.AddSpalte(exists)
                                 End If
                             Next
                         End If

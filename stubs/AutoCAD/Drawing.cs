@@ -177,11 +177,12 @@ namespace Autodesk.AutoCAD.Interop.Common
         internal static void SavePlot(AcadDocumentClass doc, AcadLayoutClass layout, string file, string device)
         {
             layout.GetPaperSize(out double w, out double h);
+            layout.GetCustomScale(out double num, out double den);
             using (var wr = new StreamWriter(file, false, new UTF8Encoding(false)))
             {
                 wr.WriteLine("PMCAD-PLOT 1");
                 wr.WriteLine("LAYOUT\t" + layout.Name + "\tDEVICE\t" + (device ?? layout.ConfigName) + "\tMEDIA\t" + layout.CanonicalMediaName +
-                    "\tSIZE\t" + Geo.Num(w) + "x" + Geo.Num(h) + "\tSTYLESHEET\t" + layout.StyleSheet + "\tCOPIES\t" + new AcadPlotClass(doc).NumberOfCopies);
+                    "\tSIZE\t" + Geo.Num(w) + "x" + Geo.Num(h) + "\tSCALE\t" + Geo.Num(num) + ":" + Geo.Num(den) + "\tSTYLESHEET\t" + layout.StyleSheet + "\tCOPIES\t" + new AcadPlotClass(doc).NumberOfCopies);
                 foreach (var e in ((AcadBlockClass)layout.Block).Children) Write(wr, e, layout.Block.Handle);
             }
         }

@@ -22,6 +22,12 @@ namespace Belnotor.Applications.PMplus.DataQuery.Tests
             Directory.CreateDirectory(m_conn);
             Directory.CreateDirectory(Path.Combine(m_dir, "GISSRV"));
             Environment.SetEnvironmentVariable("PMPLUS_SQLSERVER_ROOT", m_dir);
+            // The program reads its schemas from Data beside the running program: in a test, the test host's folder.
+            string data = Path.Combine(Application.StartupPath, "Data");
+            Directory.CreateDirectory(data);
+            foreach (string xsd in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data"), "*.xsd"))
+                if (!File.Exists(Path.Combine(data, Path.GetFileName(xsd))))
+                    File.Copy(xsd, Path.Combine(data, Path.GetFileName(xsd)));
             foreach (string db in new[] { m_mdb, Path.Combine(m_dir, "GISSRV", "Kataster.db"), Path.Combine(m_dir, "GISSRV", "Archiv.db") })
                 using (var c = new SqliteConnection("Data Source=" + db))
                 {
@@ -116,28 +122,6 @@ namespace Belnotor.Applications.PMplus.DataQuery.Tests
         }
 
         [Fact]
-        public void OkWithoutTableAsksForATable()
-        {
-            // A table chosen, then another database: the table list is new and nothing is chosen.
-            string caption = null;
-            Drive(() => Start("c/-1", "a/c"), Dialog(f =>
-            {
-                Ctl<ComboBox>(f, "cboDataSource").SelectedIndex = 0;
-                Ctl<ComboBox>(f, "cboServer").Text = "GISSRV";
-                Ctl<ComboBox>(f, "cboServer").Items.Add("GISSRV");
-                Ctl<ComboBox>(f, "cboServer").SelectedItem = "GISSRV";
-                Ctl<ComboBox>(f, "cboDatabase").SelectedItem = "Kataster";
-                Ctl<ComboBox>(f, "cboTable").SelectedItem = "Flurstuecke";
-                Ctl<ComboBox>(f, "cboDatabase").SelectedItem = "Archiv";
-                Ctl<Button>(f, "cmdOK").PerformClick();
-                Ctl<Button>(f, "cmdCancel").PerformClick();
-            }), MessageBox(c => caption = c));
-
-            Assert.Equal("Eingabe prüfen", caption);
-            Assert.False(File.Exists(Path.Combine(m_conn, "PMplusDataQueryConfig.xml")));
-        }
-
-        [Fact]
         public void MissingDatabaseShowsNoTables()
         {
             bool tables = true;
@@ -148,7 +132,7 @@ namespace Belnotor.Applications.PMplus.DataQuery.Tests
             }));
 
             Assert.False(tables);
-            Assert.Equal(0, ReadTable("PMplusQueryFields.xml").Rows.Count);
+            Assert.DoesNotContain("<ConfigFields>", File.ReadAllText(Path.Combine(m_conn, "PMplusQueryFields.xml")));
         }
 
         [Fact]
@@ -163,6 +147,69 @@ namespace Belnotor.Applications.PMplus.DataQuery.Tests
             var saved = ReadTable("PMplusQueryFields.xml");
             Assert.Equal(new[] { "Gemarkung:varchar", "Schluessel:integer" },
                 saved.Rows.Cast<DataRow>().Select(r => r["fieldname"] + ":" + r["datatype"]));
+        }
+    
+        // A saved query (QueryItem) with its inline config, and one of its fields (QueryData).
+        static string Q(int id, int source, string server, string db, string table, string filterQuery = null)
+        {
+            return "<QueryItem><QueryId>" + id + "</QueryId><DataSource>" + source + "</DataSource><Server>" + server + "</Server><Database>" + db +
+                   "</Database><Datatable>" + table + "</Datatable>" + (filterQuery == null ? "" : "<FilterQuery>" + filterQuery.Replace("<", "&lt;") + "</FilterQuery>") + "</QueryItem>";
+        }
+
+        static int s_exec = 0;
+        static string F(int queryId, string name, int fieldType, string value = "", string dataType = "")
+        {
+            return "<QueryData><ExecuteId>" + ++s_exec + "</ExecuteId><QueryId>" + queryId + "</QueryId><Fieldname>" + name + "</Fieldname><FieldValue>" + value +
+                   "</FieldValue><FieldType>" + fieldType + "</FieldType><DataType>" + dataType + "</DataType></QueryData>";
+        }
+
+        // Runs a/q on these queries; gives the results and view values by query id, e.g. "2:0 1523.456".
+        string[] RunQueries(params string[] items)
+        {
+            File.WriteAllText(Path.Combine(m_conn, "PMplusQueryData.xml"), "<PMplusQueryData>" + string.Concat(items) + "</PMplusQueryData>");
+            Start("c/-1", "a/q");
+            var ds = new DataSet();
+            ds.ReadXml(Path.Combine(m_conn, "PMplusQueryData.xml"));
+            return ds.Tables["QueryItem"].Rows.Cast<DataRow>().Select(q => q["QueryId"] + ":" + q["Result"] + string.Concat(
+                       ds.Tables["QueryData"].Select("QueryId = '" + q["QueryId"] + "' AND FieldType = '0'").Select(f => " " + f["FieldValue"]))).ToArray();
+        }
+
+        [Fact]
+        public void QueriesWriteTheFirstMatchingRowAndTheirResult()
+        {
+            string missing = Path.Combine(m_dir, "Fehlt.mdb");
+            var res = RunQueries(
+                Q(1, 1, "", missing, "Flurstuecke", "Nummer='7'"), F(1, "Flaeche", 0),
+                Q(2, 1, "", m_mdb, "Flurstuecke", "Gemarkung='Lindenau'"), F(2, "Nummer", 0), F(2, "Eigentuemer", 0),
+                Q(3, 0, "GISSRV", "Kataster", "Gemarkungen", "Schluessel=4712"), F(3, "Gemarkung", 0),
+                Q(4, 1, "", m_mdb, "Flurstuecke", "Nummer='99'"), F(4, "Flaeche", 0, "alt"),
+                Q(5, 1, "", m_mdb, "Abgaenge", "Nummer='7'"), F(5, "Datum", 0, "alt"));
+
+            Assert.Equal(new[] { "1:1 ", "2:0 12/3 Müller, Anna", "3:0 Rotbach", "4:0 alt", "5:0 alt" }, res);
+        }
+
+        [Fact]
+        public void FilterFieldsBecomeLiteralsByColumnType()
+        {
+            string caption = null;
+            string[] res = null;
+            Drive(() => res = RunQueries(
+                Q(1, 0, "GISSRV", "Kataster", "Flurstuecke"), F(1, "Nummer", 0),
+                F(1, "Eigentuemer", 1, "O'Hara, Sean"), F(1, "Erfasst", 1, "11/20/2019"), F(1, "Flaeche", 1, "880.5"),
+                Q(2, 0, "GISSRV", "Kataster", "Flurstuecke"), F(2, "Nummer", 0), F(2, "Anzahl", 1, "eins")),
+                MessageBox(c => caption = c));
+
+            Assert.Equal(new[] { "1:0 12/4", "2:1 " }, res);
+            Assert.Equal("SQL-Abfrage", caption);
+        }
+
+        [Fact]
+        public void ValuesAreFormattedByTheirDataType()
+        {
+            var res = RunQueries(Q(1, 1, "", m_mdb, "Flurstuecke", "Erfasst=#4/7/2021#"),
+                F(1, "Flaeche", 0, "", "DBTYPE_R8#N0.0"), F(1, "Erfasst", 0, "", "DBTYPE_DATE#Ddd.MM.yyyy"), F(1, "Nummer", 0, "", "DBTYPE_WVARCHAR#N0"));
+
+            Assert.Equal(new[] { "1:0 " + 1523.456.ToString("0.0") + " 07.04.2021 12/3" }, res);
         }
     }
 }

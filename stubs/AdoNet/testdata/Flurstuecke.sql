@@ -6,3 +6,4 @@ INSERT INTO Flurstuecke VALUES ('7', 'Rotbach', 'Stadtwerke Rotbach', 12000, '20
 CREATE TABLE Gemarkungen (Gemarkung VARCHAR(40), Schluessel INTEGER);
 INSERT INTO Gemarkungen VALUES ('Lindenau', 4711);
 INSERT INTO Gemarkungen VALUES ('Rotbach', 4712);
+CREATE TABLE Abgaenge (Nummer VARCHAR(20), Datum DATETIME);
