@@ -108,7 +108,7 @@ namespace Belnotor.Applications.PMplus.Data
                 if (m_dt != null)
                 {
                     GetInfoDataFilename();
-                    m_dt.WriteXml(m_infoDataFile);
+                    m_dt.WriteXml(m_infoDataFile, XmlWriteMode.WriteSchema);
                 }
             }
             catch

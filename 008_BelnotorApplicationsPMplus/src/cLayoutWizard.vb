@@ -164,10 +164,11 @@ Public Class CLayoutWizard
                             CadLayout.RestoreBackupLayout()
                         End If
                     Case WizardBase.PageCloseMode.Action
-                        ' CreateBy asks for a corner and reopens the wizard, and MoveInto ends the
-                        ' loop with Layout. Any other action reopens the wizard unchanged.
+                        ' CreateBy and the corner picks of the frame and viewport pages ask for a corner
+                        ' and reopen the wizard, and MoveInto ends the loop with Layout. Any other
+                        ' action reopens the wizard unchanged.
                         Select Case CadLayout.JigAction
-                            Case CAD.CLayout.ObjectAction.CreateBy
+                            Case CAD.CLayout.ObjectAction.CreateBy, CAD.CLayout.ObjectAction.Rectangle, CAD.CLayout.ObjectAction.JigBorderCorner
                                 ' Neuanlage des Layouts
                                 CadLayout.JigCorner = basMain.AcadObj.GetCorner(WizardBase.Res.GetResStringValue(4105), WizardBase.Res.GetResStringValue(4106), True)
                                 ' Continue Do re-tests the loop condition while returnVal is still

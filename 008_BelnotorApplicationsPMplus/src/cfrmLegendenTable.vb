@@ -1226,7 +1226,7 @@ Public Class CfrmLegendenTable
         Try
             ' The data tables are updated before the XML file is written, so the file contains
             ' the edits just made.
-            m_prpData.UpdatePropertyDataTables(PropertyData.PropertyTable.LegendTableSettings)
+            m_prpData.UpdatePropertyDataTables(PropertyData.PropertyTable.Table)
             m_prpData.WriteDefXml(basMain.Config.LegendSettingsFile)
 
         Catch ex As Exception

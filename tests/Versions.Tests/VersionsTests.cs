@@ -216,9 +216,13 @@ namespace Belnotor.Applications.PMplus.Versions.Tests
         [Fact]
         public void OnlyInformationNewerThanTheStoredOneIsShown()
         {
+            // Written with its schema, as InfoData.ReadSettingsXml can read it.
             var stored = new InfoData { Id = "7", InfoDate = new DateTime(2026, 10, 1) };
             stored.AddInfoDateToDataTable(true);
-            stored.WriteSettingsXml();
+            Version data = typeof(InfoData).Assembly.GetName().Version;
+            string folder = Path.Combine(m_dir, "config", "PM+", data.Major + "." + data.Minor);
+            Directory.CreateDirectory(folder);
+            stored.Dt.WriteXml(Path.Combine(folder, "PMplusInfoSetting.xml"), System.Data.XmlWriteMode.WriteSchema);
             // 6 is older than the stored one, 8 an update to a version already installed.
             ServeInformation(new[] { "6", "2026-09-01", "News", "" }, new[] { "8", "2026-10-15", "Update", "3.0" }, new[] { "9", "2026-11-01", "News", "" });
             var versions = new Versions();
