@@ -888,6 +888,10 @@ namespace Belnotor.Applications.PMplus.Data {
             
             private global::System.Data.DataColumn columnSortierungsfolge;
             
+            private global::System.Data.DataColumn columnAnsicht;
+            
+            private global::System.Data.DataColumn columnGruppierung;
+            
             internal SteuerelementeDataTable() {
                 this.TableName = "Steuerelemente";
                 this.InitClass();
@@ -951,6 +955,18 @@ namespace Belnotor.Applications.PMplus.Data {
                 }
             }
             
+            public global::System.Data.DataColumn AnsichtColumn {
+                get {
+                    return this.columnAnsicht;
+                }
+            }
+            
+            public global::System.Data.DataColumn GruppierungColumn {
+                get {
+                    return this.columnGruppierung;
+                }
+            }
+            
             public SteuerelementeRow this[int index] {
                 get {
                     return ((SteuerelementeRow)(this.Rows[index]));
@@ -969,14 +985,16 @@ namespace Belnotor.Applications.PMplus.Data {
                 this.Rows.Add(row);
             }
             
-            public SteuerelementeRow AddSteuerelementeRow(FormulareRow parentFormulareRowByFormulareSteuerelemente, string Steuerelement, int Sortierungsspalte, short Sortierungsfolge) {
+            public SteuerelementeRow AddSteuerelementeRow(FormulareRow parentFormulareRowByFormulareSteuerelemente, string Steuerelement, int Sortierungsspalte, short Sortierungsfolge, int Ansicht, bool Gruppierung) {
                 SteuerelementeRow rowSteuerelementeRow = ((SteuerelementeRow)(this.NewRow()));
                 rowSteuerelementeRow.ItemArray = new object[] {
                         null,
                         parentFormulareRowByFormulareSteuerelemente[0],
                         Steuerelement,
                         Sortierungsspalte,
-                        Sortierungsfolge};
+                        Sortierungsfolge,
+                        Ansicht,
+                        Gruppierung};
                 this.Rows.Add(rowSteuerelementeRow);
                 return rowSteuerelementeRow;
             }
@@ -1002,6 +1020,8 @@ namespace Belnotor.Applications.PMplus.Data {
                 this.columnSteuerelement = this.Columns["Steuerelement"];
                 this.columnSortierungsspalte = this.Columns["Sortierungsspalte"];
                 this.columnSortierungsfolge = this.Columns["Sortierungsfolge"];
+                this.columnAnsicht = this.Columns["Ansicht"];
+                this.columnGruppierung = this.Columns["Gruppierung"];
             }
             
             private void InitClass() {
@@ -1015,6 +1035,10 @@ namespace Belnotor.Applications.PMplus.Data {
                 this.Columns.Add(this.columnSortierungsspalte);
                 this.columnSortierungsfolge = new global::System.Data.DataColumn("Sortierungsfolge", typeof(short), null, global::System.Data.MappingType.Element);
                 this.Columns.Add(this.columnSortierungsfolge);
+                this.columnAnsicht = new global::System.Data.DataColumn("Ansicht", typeof(int), null, global::System.Data.MappingType.Element);
+                this.Columns.Add(this.columnAnsicht);
+                this.columnGruppierung = new global::System.Data.DataColumn("Gruppierung", typeof(bool), null, global::System.Data.MappingType.Element);
+                this.Columns.Add(this.columnGruppierung);
                 this.Constraints.Add(new global::System.Data.UniqueConstraint("Steuerelemente_Key", new global::System.Data.DataColumn[] {
                                 this.columnSteuerelementId}, true));
                 this.columnSteuerelementId.AutoIncrement = true;
@@ -1143,6 +1167,34 @@ namespace Belnotor.Applications.PMplus.Data {
                 }
             }
             
+            public int Ansicht {
+                get {
+                    try {
+                        return ((int)(this[this.tableSteuerelemente.AnsichtColumn]));
+                    }
+                    catch (global::System.InvalidCastException e) {
+                        throw new global::System.Data.StrongTypingException("StrongTyping_CananotAccessDBNull", e);
+                    }
+                }
+                set {
+                    this[this.tableSteuerelemente.AnsichtColumn] = value;
+                }
+            }
+            
+            public bool Gruppierung {
+                get {
+                    try {
+                        return ((bool)(this[this.tableSteuerelemente.GruppierungColumn]));
+                    }
+                    catch (global::System.InvalidCastException e) {
+                        throw new global::System.Data.StrongTypingException("StrongTyping_CananotAccessDBNull", e);
+                    }
+                }
+                set {
+                    this[this.tableSteuerelemente.GruppierungColumn] = value;
+                }
+            }
+            
             public FormulareRow FormulareRow {
                 get {
                     return ((FormulareRow)(this.GetParentRow(this.Table.ParentRelations["FormulareSteuerelemente"])));
@@ -1182,6 +1234,22 @@ namespace Belnotor.Applications.PMplus.Data {
             
             public void SetSortierungsfolgeNull() {
                 this[this.tableSteuerelemente.SortierungsfolgeColumn] = global::System.Convert.DBNull;
+            }
+            
+            public bool IsAnsichtNull() {
+                return this.IsNull(this.tableSteuerelemente.AnsichtColumn);
+            }
+            
+            public void SetAnsichtNull() {
+                this[this.tableSteuerelemente.AnsichtColumn] = global::System.Convert.DBNull;
+            }
+            
+            public bool IsGruppierungNull() {
+                return this.IsNull(this.tableSteuerelemente.GruppierungColumn);
+            }
+            
+            public void SetGruppierungNull() {
+                this[this.tableSteuerelemente.GruppierungColumn] = global::System.Convert.DBNull;
             }
             
             public SpaltenRow[] GetSpaltenRows() {

@@ -43,6 +43,13 @@ namespace Belnotor.Applications.PMplus.Data
             LegItemsAction = 1,
         }
         /// <summary>
+        /// Auswahl der Objekttypen eines Kontexts (SelectObjectType, Index der Auswahlliste)
+        /// </summary>
+        public enum ObjectTypesSelection
+        {
+            Objects = 0,
+        }
+        /// <summary>
         /// Enumerationswert der PropertySourcesTable
         /// </summary>
         public enum PropertySourceType

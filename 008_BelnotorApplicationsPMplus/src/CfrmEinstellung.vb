@@ -48,6 +48,7 @@ TrapError:
     Public Function OpenForm(tabPageNr As Integer) As Boolean
         On Error GoTo TrapError
         'gesamte Form öffnen
+        If tabPageNr > -1 Then mfrmEinstellung.tabOpt.SelectedIndex = tabPageNr
         mfrmEinstellung.ShowDialog()
         Exit Function
 TrapError:

@@ -139,10 +139,11 @@ Fehler:
         setupForm.OpenForm(tabPageNr)
 
         If Not currDB = Config.DefDB Then
+            ReadDefData()
             SetCurrentOption()
         End If
 
-        ' With an invalid option id, the option list is not offered.
+        ' With a valid option id, the option list is not offered.
         If Not ValidateCurrentOptionId() Then
             Exit Function
         End If
@@ -308,8 +309,8 @@ Fehler:
     Public Function PM_Workflow() As Boolean
         On Error GoTo Fehler
 
-        ' The help page opens in whatever program Windows has associated with .htm files.
-        System.Diagnostics.Process.Start(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location) & "\Help\PMplusWork.htm")
+        ' The help page opens in the desktop's program for .htm files (018 Helper; xdg-open under Mono).
+        Helper.StartDocument(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "Help", "PMplusWork.htm"))
 
         Exit Function
 Fehler:

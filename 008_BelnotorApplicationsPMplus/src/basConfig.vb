@@ -66,8 +66,8 @@ Module basConfig
 
     ''' <summary>
     ''' With questionDlg, the dialog has two buttons with ButtonB focused and returns ButtonBValue.
-    ''' Otherwise it shows one button and returns False. An exception also returns True, so True
-    ''' does not always come from the dialog.
+    ''' Otherwise it shows one button (OK) and returns True when it was confirmed. An exception also
+    ''' returns True, so True does not always come from the dialog.
     ''' </summary>
     Public Function DialogInCorrectOptionId(ByVal questionDlg As Boolean) As Boolean
 
@@ -90,6 +90,8 @@ Module basConfig
             Else
                 dlg.SetDialogTags(1403, 1405, 1404, 1402)
                 dlg.ShowDialogForm(Controls.ExtendedDialog.DialogType.Warning, Controls.ExtendedDialog.ButtonsType.OK, False, m_res.StrResManager)
+                ' The single OK is ButtonB: confirming the warning lets the caller offer the list.
+                DialogInCorrectOptionId = dlg.ButtonBValue
             End If
             dlg = Nothing
 

@@ -34,11 +34,37 @@ Public Class frmWizMapsEndPageKS
     Private Sub frmWizMapsEndPageKS_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         basRessourcen.GetFormResStrings(Me, 1)
         GenerateProtocol()
+        CreateMapLayouts()
     End Sub
 
     Private Sub frmWizMapsEndPageKS_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         basRessourcen.SaveFormsettings(Me)
     End Sub
+
+    ''' <summary>
+    ''' One layout per map sheet: a copy of the template layout under the sheet's name, its viewport set on the
+    ''' sheet's frame with the sheet's view name, overlap and number (CLayout.ProcessMapLayout); the temporary
+    ''' frames in the model are removed afterwards. Returns True on error.
+    ''' </summary>
+    Private Function CreateMapLayouts() As Boolean
+        Try
+            Dim layout As CAD.CLayout = basWizard.CadLayout
+            ' Per sheet: MapNr, MapName, Bezeichnung, ParentRef, ViewportRef.
+            Dim maps As Dictionary(Of String, List(Of String)) = layout.GetTempMapsList
+            If maps Is Nothing OrElse maps.Count = 0 Then Return False
+            Dim template As String = layout.Bezeichnung
+            For Each mapRef As String In maps.Keys
+                Dim map As List(Of String) = maps(mapRef)
+                If Not AcadObj.CopyLayout(template, map(1)) Then
+                    layout.ProcessMapLayout(map(1), map(2), map(4), mapRef, layout.MapLapValues(0), layout.MapLapValues(1), map(0))
+                End If
+            Next
+            layout.DeleteAllTempMaps()
+            Return False
+        Catch ex As Exception
+            Return True
+        End Try
+    End Function
 
     ''' <summary>
     ''' Template layout and the number of map sheets of the area. Returns True on error.

@@ -138,7 +138,9 @@ namespace Belnotor.Applications.PMplus.Common
             Map = 32,
             StaticEntities = 33,
             Symbol = 34,
-            TimeLine = 35
+            TimeLine = 35,
+            LegDataKdSym = 36,
+            LegDataKdShp = 37
         }
 
         /* ***********************

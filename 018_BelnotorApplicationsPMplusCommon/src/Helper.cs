@@ -181,7 +181,7 @@ namespace Belnotor.Applications.PMplus.Common
         /// Dokument (Datei oder URI) mit dem Programm des Desktops öffnen.
         /// Mono öffnet Dateien nicht selbst, dort übernimmt xdg-open.
         /// </summary>
-        internal static void StartDocument(string docFile)
+        public static void StartDocument(string docFile)
         {
             try
             {
@@ -231,9 +231,7 @@ namespace Belnotor.Applications.PMplus.Common
                 }
                 else
                 {
-                    Process html = new Process();
-                    html.StartInfo.FileName = htmFile;
-                    html.Start();
+                    StartDocument(htmFile);
                 }
             }
             catch (Exception ex)
