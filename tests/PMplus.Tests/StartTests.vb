@@ -53,7 +53,7 @@ Public Class StartTests
 
         ' The licence stand-ins refuse; the start tutorial (AssistentStart "1" on a first start) was shown.
         Assert.True(basMain.ActiveLicense < 0)
-        Assert.Contains(m_shown, Function(n) n = "frmStartTutorial" OrElse n.Contains("StartTutorial"))
+        Assert.Contains("frmStartTutorial", m_shown)
         Assert.True(File.Exists(basMain.m_dataApp.ConfigUserDataFile))
         Assert.StartsWith(m_home, basMain.m_dataApp.ConfigUserDataFile)
         Assert.True(File.Exists(basMain.m_dataApp.DefDataFile))
