@@ -455,12 +455,12 @@ namespace Belnotor.Applications.PMplus.Versions
                             // no new version is required
                             List<string> param = new List<string>();
                             param.Add(m_installVersion);
-                            Msg.MsgBox(Msg.MessageType.Information, "6009", param);
+                            Msg.MsgBox(Msg.MessageType.Info, "6009", param);
                         }
                         else
                         {
                             // web xml-file not reachable
-                            Msg.MsgBox(Msg.MessageType.Information, "6007");
+                            Msg.MsgBox(Msg.MessageType.Info, "6007");
                         }
                     }
                 }

@@ -198,7 +198,7 @@ namespace Belnotor.Applications.PMplus.Versions
                 }
                 else
                 {
-                    Common.Msg.MsgBox(Belnotor.Applications.PMplus.Common.Msg.MessageType.Information, "6001");
+                    Common.Msg.MsgBox(Belnotor.Applications.PMplus.Common.Msg.MessageType.Info, "6001");
                 }
             } 
         }

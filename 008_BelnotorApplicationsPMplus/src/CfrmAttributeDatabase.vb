@@ -66,7 +66,7 @@ ErrorHandler:
     End Function
 
     Public Function ShowHLP() As Boolean
-        ShowHelp(frmPdfViewer.DocItem.fsSecurity)
+        ShowHelp(frmPdfViewer.DocItem.attribdb)
     End Function
 
     Public Function SetContextMnuTexte() As Boolean

@@ -343,7 +343,7 @@ ErrExit:
                If IO.File.Exists(blockDwgFile) = False Then
                   Dim paramList As List(Of String) = New List(Of String)
                   paramList.Add(blockDwgFile)
-                  Call Common.Msg.MsgBox(Common.Msg.MessageType.Exclamation, "5120", paramList)
+                  Call Common.Msg.MsgBox(Common.Msg.MessageType.Warning, "5120", paramList)
                   paramList = Nothing
                   ' When the drawing is missing, Open is replaced by Select so a file can be
                   ' copied in under this block's name (see SelectFile).
@@ -407,7 +407,7 @@ ErrExit:
          If mfrmBibliothek.trvBlocks.SelectedNode.Name.Length > 2 Then
             Dim paramList As List(Of String) = New List(Of String)
             paramList.Add(mfrmBibliothek.trvBlocks.SelectedNode.Text)
-            Dim dlgResult As DialogResult = Common.Msg.MsgBox(Common.Msg.MessageType.YesNo, "5122", paramList)
+            Dim dlgResult As DialogResult = Common.Msg.MsgBox(Common.Msg.MessageType.Question, "5122", paramList)
             paramList = Nothing
             If dlgResult = DialogResult.Yes Then
                ' The path is built before EnabledControls(False) because that call empties
@@ -423,7 +423,7 @@ ErrExit:
                   If deleteOK Then
                      paramList = New List(Of String)
                      paramList.Add(mfrmBibliothek.trvBlocks.SelectedNode.Text)
-                     Common.Msg.MsgBox(Common.Msg.MessageType.Information, "5128", paramList)
+                     Common.Msg.MsgBox(Common.Msg.MessageType.Info, "5128", paramList)
                      paramList = Nothing
                   End If
                End If
@@ -459,7 +459,7 @@ ErrExit:
             Else
                Dim paramList As List(Of String) = New List(Of String)
                paramList.Add(folderName)
-               Common.Msg.MsgBox(Common.Msg.MessageType.Exclamation, "5123", paramList)
+               Common.Msg.MsgBox(Common.Msg.MessageType.Warning, "5123", paramList)
                paramList = Nothing
             End If
          End If
@@ -476,7 +476,7 @@ ErrExit:
             Else
                Dim paramList As List(Of String) = New List(Of String)
                paramList.Add(blockDwgFile)
-               Common.Msg.MsgBox(Common.Msg.MessageType.Exclamation, "5124", paramList)
+               Common.Msg.MsgBox(Common.Msg.MessageType.Warning, "5124", paramList)
                paramList = Nothing
             End If
          End If
@@ -498,7 +498,7 @@ ErrExit:
          For Each blockRow As PMplusDefDs.BloeckeRow In basMain.Def.DefDs.Bloecke
             If m_block IsNot Nothing Then
                If blockRow.BlockId <> m_block.BlockId And UCase(newValue) = UCase(blockRow.Bezeichnung) Then
-                  Common.Msg.MsgBox(Common.Msg.MessageType.Information, "5125", Nothing)
+                  Common.Msg.MsgBox(Common.Msg.MessageType.Info, "5125", Nothing)
                   cancelValue = True
                End If
             End If
@@ -551,7 +551,7 @@ ErrExit:
             ' A missing file only shows message 5124; the result stays False.
             Dim paramList As List(Of String) = New List(Of String)
             paramList.Add(fileName)
-            Common.Msg.MsgBox(Common.Msg.MessageType.Exclamation, "5124", paramList)
+            Common.Msg.MsgBox(Common.Msg.MessageType.Warning, "5124", paramList)
             paramList = Nothing
          End If
       Catch ex As Exception

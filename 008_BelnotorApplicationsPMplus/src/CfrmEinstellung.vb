@@ -76,7 +76,7 @@ TrapError:
     'Fragezeichen angeklickt
     '***********************
     Public Function ShowHLP() As Boolean
-        ShowHelp(frmPdfViewer.DocItem.Einstellungen)
+        ShowHelp(frmPdfViewer.DocItem.settings)
 
     End Function
 

@@ -72,7 +72,7 @@ CloseForm_Error:
     ''' Anzeige Help
     ''' </summary>
     Public Function ShowHLP() As Boolean
-        Call basHelp.ShowHelp(Common.frmPdfViewer.DocItem.KonfigListeCloseSolid)
+        Call basHelp.ShowHelp(Common.frmPdfViewer.DocItem.configlist)
     End Function
     ''' <summary>
     ''' Builds one row per configuration keyed by OptionsId, with the columns name, description,

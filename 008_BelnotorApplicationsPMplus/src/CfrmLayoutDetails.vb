@@ -230,7 +230,7 @@ L0:
         SaveData = success
     End Function
     Public Function ShowHLP() As Boolean
-        ShowHelp(DocItem.LAY)
+        ShowHelp(DocItem.layoutdetails)
     End Function
     Public Function UpdateStempelValues() As Boolean
         UpdateStempelValues = False

@@ -156,7 +156,7 @@ L0:
     End Function
 
     Public Function ShowHLP() As Boolean
-        ShowHelp(Common.frmPdfViewer.DocItem.CHM_Optionen)
+        ShowHelp(Common.frmPdfViewer.DocItem.options)
     End Function
 
     Public Function ShowViewportOptions() As Boolean

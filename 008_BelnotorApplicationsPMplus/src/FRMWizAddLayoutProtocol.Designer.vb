@@ -100,7 +100,7 @@ Partial Class frmWizAddLayoutProtocol
         Me.WizardpageControlProto.FormReturnValue = 0
         Me.WizardpageControlProto.HelpButtonTag = "4000"
         Me.WizardpageControlProto.HelpButtonText = "&Hilfe"
-        Me.WizardpageControlProto.HelpDocItem = Common.frmPdfViewer.DocItem.Abschlussprotokoll
+        Me.WizardpageControlProto.HelpDocItem = Common.frmPdfViewer.DocItem.wizaddlayoutproto
         Me.WizardpageControlProto.HelpKey = 0
         Me.WizardpageControlProto.InfoTag = Nothing
         Me.WizardpageControlProto.InfoText = "Zusammenfassung"

@@ -117,6 +117,6 @@ Public Class frmAttributeDataField
     End Sub
 
     Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
-        basHelp.ShowHelp(frmPdfViewer.DocItem.SVASymbols)
+        basHelp.ShowHelp(frmPdfViewer.DocItem.attribfields)
     End Sub
 End Class

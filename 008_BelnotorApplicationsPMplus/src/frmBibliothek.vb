@@ -177,7 +177,7 @@ Public Class frmBibliothek
 
 	Private Sub cmdHelp_Click(sender As Object, e As EventArgs) Handles cmdHelp.Click
 
-		ShowHelp(Common.frmPdfViewer.DocItem.Bibliothek)
+		ShowHelp(Common.frmPdfViewer.DocItem.library)
 
 	End Sub
 

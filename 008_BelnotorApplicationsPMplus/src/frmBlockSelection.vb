@@ -109,7 +109,7 @@ Public Class frmBlockSelection
 	''' <remarks></remarks>
 	Private Sub cmdHilfe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHilfe.Click
 
-		Call ShowHelp(Common.frmPdfViewer.DocItem.Blockverwaltung)
+		Call ShowHelp(Common.frmPdfViewer.DocItem.blockselect)
 
 	End Sub
 

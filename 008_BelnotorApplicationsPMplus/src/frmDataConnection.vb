@@ -46,6 +46,6 @@ Public Class frmDataConnection
     End Sub
 
     Private Sub cmdHilfe_Click(sender As System.Object, e As System.EventArgs) Handles cmdHilfe.Click
-        ShowHelp(PMplus.Common.frmPdfViewer.DocItem.DataSetting)
+        ShowHelp(PMplus.Common.frmPdfViewer.DocItem.dataconnection)
     End Sub
 End Class

@@ -32,7 +32,7 @@ Public Class frmDataTest
     End Sub
 
     Private Sub cmdHilfe_Click(sender As Object, e As EventArgs) Handles cmdHilfe.Click
-        ShowHelp(frmPdfViewer.DocItem.DialogeCfrmAttributeDatabase)
+        ShowHelp(frmPdfViewer.DocItem.datatest)
     End Sub
 
 End Class

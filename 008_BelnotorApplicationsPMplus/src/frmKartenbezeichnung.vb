@@ -136,7 +136,7 @@ Public Class frmKartenbezeichnung
     End Sub
 
     Private Sub cmdHilfe_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdHilfe.Click
-        ShowHelp(Common.frmPdfViewer.DocItem.Kartenbezeichnung)
+        ShowHelp(Common.frmPdfViewer.DocItem.mapnames)
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click

@@ -166,7 +166,7 @@ Public Class frmKoordinatenModel
     End Sub
 
     Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
-        basHelp.ShowHelp(Common.frmPdfViewer.DocItem.CoordinateMasterModelHelpID)
+        basHelp.ShowHelp(Common.frmPdfViewer.DocItem.coordinatesmodel)
     End Sub
 
     Private Sub frmKoordinatenModel_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

@@ -3268,11 +3268,11 @@ Public Property PrpData() As PropertyData
                 If figCount > 0 Then
                     If figCount < selItms Then
                         'Fehlermeldung 6092    'Es wurden nur %totalDocs Bilder (von %1 Gesamtdokumenten) gezeichnet
-                        Msg.MsgBox(Msg.MessageType.Information, 6092, figCount.ToString)
+                        Msg.MsgBox(Msg.MessageType.Info, 6092, figCount.ToString)
                     End If
                 Else
                     'Fehlermeldung 6093     'Es wurden keine Bilder gezeichnet.
-                    Msg.MsgBox(Msg.MessageType.Information, "6093")
+                    Msg.MsgBox(Msg.MessageType.Info, "6093")
                 End If
             End If
         Catch ex As Exception

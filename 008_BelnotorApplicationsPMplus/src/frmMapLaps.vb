@@ -87,6 +87,6 @@ Public Class frmMapLaps
     End Sub
 
     Private Sub cmdHilfe_Click(sender As System.Object, e As System.EventArgs) Handles cmdHilfe.Click
-        ShowHelp(Common.frmPdfViewer.DocItem.AddMapLaps)
+        ShowHelp(Common.frmPdfViewer.DocItem.maplaps)
     End Sub
 End Class

@@ -57,7 +57,7 @@ Public Class frmPlotten
 
     Private Sub cmdHilfe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHilfe.Click
         'Hilfe
-        Call basHelp.ShowHelp(Common.frmPdfViewer.DocItem.Drucken)
+        Call basHelp.ShowHelp(Common.frmPdfViewer.DocItem.plotten)
     End Sub
 
     ''' <summary>

@@ -258,7 +258,7 @@ Partial Class frmWizAddLayouts
         Me.WizardControl.FormReturnValue = 0
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.ZuschnitteoptimierungEinfuehrung
+        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizaddlayout
         Me.WizardControl.HelpKey = 0
         Me.WizardControl.InfoTag = "5202"
         Me.WizardControl.InfoText = "Zusammenfassung"

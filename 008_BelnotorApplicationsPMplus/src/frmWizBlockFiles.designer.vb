@@ -48,7 +48,7 @@ Partial Class frmWizBlockFiles
         Me.WizardpageControl.FormReturnValue = 0
         Me.WizardpageControl.HelpButtonTag = "4000"
         Me.WizardpageControl.HelpButtonText = "&Hilfe"
-        Me.WizardpageControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.RefWizBlockFiles
+        Me.WizardpageControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizblockfiles
         Me.WizardpageControl.HelpKey = 0
         Me.WizardpageControl.InfoTag = Nothing
         Me.WizardpageControl.InfoText = "Zusammenfassung"

@@ -435,7 +435,7 @@ Partial Class frmWizCeateMapsPageKS
         Me.WizardControl.FormReturnValue = 0
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = PMplus.Common.frmPdfViewer.DocItem.ParameterKartenerstellung
+        Me.WizardControl.HelpDocItem = PMplus.Common.frmPdfViewer.DocItem.wizcreatemaps
         Me.WizardControl.HelpKey = 0
         Me.WizardControl.InfoTag = Nothing
         Me.WizardControl.InfoText = "Zusammenfassung"

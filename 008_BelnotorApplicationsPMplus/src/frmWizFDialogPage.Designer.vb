@@ -111,7 +111,7 @@ Partial Class frmWizFDialogPage
         Me.WizardControl.FormReturnValue = 0
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.hgsV
+        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizfiledialog
         Me.WizardControl.HelpKey = 0
         Me.WizardControl.InfoTag = Nothing
         Me.WizardControl.InfoText = "Zusammenfassung"

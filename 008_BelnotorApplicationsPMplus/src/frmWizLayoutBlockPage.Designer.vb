@@ -212,7 +212,7 @@ Partial Class frmWizLayoutBlockPage
         Me.WizardControl.FormReturnValue = CType(0, Short)
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = PMplus.Common.frmPdfViewer.DocItem.Wizard
+        Me.WizardControl.HelpDocItem = PMplus.Common.frmPdfViewer.DocItem.wizlayoutblock
         Me.WizardControl.HelpKey = Nothing
         Me.WizardControl.InfoTag = Nothing
         Me.WizardControl.InfoText = "Zusammenfassung"

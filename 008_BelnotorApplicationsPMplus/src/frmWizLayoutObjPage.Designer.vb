@@ -537,7 +537,7 @@ Partial Class frmWizLayoutObjPage
         Me.WizardControl.FormReturnValue = 0
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.Hilfe
+        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizlayoutobj
         Me.WizardControl.HelpKey = 0
         Me.WizardControl.InfoTag = Nothing
         Me.WizardControl.InfoText = "Zusammenfassung"

@@ -475,7 +475,7 @@ Partial Class frmWizLayoutPage
         Me.WizardControl.FormReturnValue = System.Windows.Forms.DialogResult.None
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.UserHelf
+        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.layoutwiz
         Me.WizardControl.HelpKey = 0
         Me.WizardControl.InfoTag = Nothing
         Me.WizardControl.InfoText = "Zusammenfassung"

@@ -65,7 +65,7 @@ Partial Class frmWizLayoutProperties
         Me.wizPageCtl.FormReturnValue = 0
         Me.wizPageCtl.HelpButtonTag = "4000"
         Me.wizPageCtl.HelpButtonText = "&Hilfe"
-        Me.wizPageCtl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.CAD
+        Me.wizPageCtl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizlayoutproperties
         Me.wizPageCtl.HelpKey = 0
         Me.wizPageCtl.InfoTag = Nothing
         Me.wizPageCtl.InfoText = "Zusammenfassung"

@@ -53,7 +53,7 @@ Partial Class frmWizLayoutPropertiesProtocol
         Me.wizPageCtl.FormReturnValue = 0
         Me.wizPageCtl.HelpButtonTag = "4000"
         Me.wizPageCtl.HelpButtonText = "&Hilfe"
-        Me.wizPageCtl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.Installation
+        Me.wizPageCtl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizlayoutpropertiesproto
         Me.wizPageCtl.HelpKey = 0
         Me.wizPageCtl.InfoTag = Nothing
         Me.wizPageCtl.InfoText = "Zusammenfassung"

@@ -215,7 +215,7 @@ Partial Class frmWizManageMapsPageKS
 		Me.WizardControl.FormReturnValue = 0
 		Me.WizardControl.HelpButtonTag = "4000"
 		Me.WizardControl.HelpButtonText = "&Hilfe"
-		Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.Layouts
+		Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizmanagemaps
 		Me.WizardControl.HelpKey = 0
 		Me.WizardControl.InfoTag = Nothing
 		Me.WizardControl.InfoText = "Zusammenfassung"

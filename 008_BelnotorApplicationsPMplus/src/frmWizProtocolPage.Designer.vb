@@ -48,7 +48,7 @@ Partial Class frmWizProtocolPage
         Me.WizardControl.FormReturnValue = CType(0, Short)
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.Wizard_Protokoll
+        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizproto
         Me.WizardControl.HelpKey = 0
         Me.WizardControl.InfoTag = Nothing
         Me.WizardControl.InfoText = "Zusammenfassung"

@@ -48,7 +48,7 @@ Partial Class frmWizStartpage
         Me.WizardControl.HeadingText = "Willkommen ..."
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.Wizard_StartseiteWillkommen
+        Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizstartpage
         Me.WizardControl.HelpKey = 0
         Me.WizardControl.InfoTag = "4902"
         Me.WizardControl.InfoText = "Allgemeine Informationen"

@@ -45,7 +45,7 @@ Partial Class frmWizStartpageKS
     Me.WizardControl.HeadingText = "Willkommen ..."
     Me.WizardControl.HelpButtonTag = "4000"
     Me.WizardControl.HelpButtonText = "&Hilfe"
-    Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.Wiz_Startpage
+    Me.WizardControl.HelpDocItem = Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wizstartpageks
     Me.WizardControl.HelpKey = 0
     Me.WizardControl.InfoTag = "4303"
     Me.WizardControl.InfoText = "Allgemeine Informationen"

@@ -81,7 +81,7 @@ Partial Class frmWizToolsLayoutSelectionPage
         Me.WizardControl.FormReturnValue = 0
         Me.WizardControl.HelpButtonTag = "4000"
         Me.WizardControl.HelpButtonText = "&Hilfe"
-        Me.WizardControl.HelpDocItem = Global.Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.ToolsAndCAMSetting
+        Me.WizardControl.HelpDocItem = Global.Belnotor.Applications.PMplus.Common.frmPdfViewer.DocItem.wiztoolslayoutselection
         Me.WizardControl.HelpKey = 0
         Me.WizardControl.InfoTag = Nothing
         Me.WizardControl.InfoText = "Zusammenfassung"

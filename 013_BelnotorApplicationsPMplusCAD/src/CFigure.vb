@@ -149,12 +149,12 @@ Public Class CFigure
             Dim hatchObj As AcadEntity = Nothing
             If pItem.IsReferenceNull Then
                 bError = True
-                Msg.MsgBox(Msg.MessageType.Critical, "6070")
+                Msg.MsgBox(Msg.MessageType.Error, "6070")
             Else
                 hatchObj = CType(VbHandleToObject(figureItem.MainReference), AcadEntity)
                 If IsNothing(hatchObj) Then
                     bError = True
-                    Msg.MsgBox(Msg.MessageType.Critical, "6071")
+                    Msg.MsgBox(Msg.MessageType.Error, "6071")
                 End If
             End If
 

@@ -89,7 +89,7 @@ ErrHandler:
           'Drucke Exemplarsumme.
           '
           Msg.LanguageKey = basMain.Config.Language
-          If Msg.MsgBox(Msg.MessageType.YesNo, "5152", Nothing) <> Windows.Forms.DialogResult.Yes Then
+          If Msg.MsgBox(Msg.MessageType.Question, "5152", Nothing) <> Windows.Forms.DialogResult.Yes Then
             failed = StartPlotByLayouts(cad_layouts, True)
           End If
         Else
@@ -144,7 +144,7 @@ ErrHandler:
       acPlt.PlotToDevice()
       Msg.LanguageKey = basMain.Config.Language
       If acPlt.BatchPlotProgress Then
-        If Msg.MsgBox(Msg.MessageType.YesNo, "5150", Nothing) = DialogResult.Yes Then acPlt.BatchPlotProgress = False
+        If Msg.MsgBox(Msg.MessageType.Question, "5150", Nothing) = DialogResult.Yes Then acPlt.BatchPlotProgress = False
       Else
         If retMessage Then Msg.MsgBox(Msg.MessageType.Info, 5151)
       End If

@@ -53,15 +53,7 @@ namespace Belnotor.Applications.PMplus.Common
             /// <summary>
             /// Cancel, Fragezeichen
             /// </summary>
-            Cancel,
-
-            /// <summary>
-            /// Namen der Aufrufer: Information = Info, Exclamation = Warning, YesNo = Question, Critical = Error
-            /// </summary>
-            Information = Info,
-            Exclamation = Warning,
-            YesNo = Question,
-            Critical = Error
+            Cancel
         }
 
         #region public Funktionen zum Ausgeben der Meldungen

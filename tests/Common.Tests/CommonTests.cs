@@ -96,13 +96,13 @@ namespace Belnotor.Applications.PMplus.Common.Tests
             Msg.LanguageKey = "DE";
             var titles = new List<string>();
             DialogResult result = DialogResult.None;
-            Drive(() => result = Msg.MsgBox(Msg.MessageType.YesNo, "5122", new List<string> { "Block A" }),
+            Drive(() => result = Msg.MsgBox(Msg.MessageType.Question, "5122", new List<string> { "Block A" }),
                 ClickAnswer(DialogResult.Yes, titles));
             Assert.Equal(DialogResult.Yes, result);
             Assert.Equal("PM+: Bibliothek", titles.Single());
 
             // An information box returns no answer.
-            Drive(() => result = Msg.MsgBox(Msg.MessageType.Information, "6093", null), ClickAnswer(DialogResult.OK, titles));
+            Drive(() => result = Msg.MsgBox(Msg.MessageType.Info, "6093", null), ClickAnswer(DialogResult.OK, titles));
             Assert.Equal(DialogResult.None, result);
         }
 
@@ -149,7 +149,7 @@ namespace Belnotor.Applications.PMplus.Common.Tests
                 var pages = new Dictionary<int, int> { { (int)frmPdfViewer.DocItem.plotten, 12 } };
                 bool error = true;
                 // Mono's web control has no engine, so the viewer hands the page to the desktop.
-                string opened = Opened(() => error = viewer.SetPdfUrlByDocItem(frmPdfViewer.DocItem.Drucken, pages));
+                string opened = Opened(() => error = viewer.SetPdfUrlByDocItem(frmPdfViewer.DocItem.plotten, pages));
                 Assert.False(error);
                 Assert.Equal(new Uri(pdf + "#page=12").AbsoluteUri, opened);
             }
