@@ -19,4 +19,6 @@ mkdir -p out
 gcc -shared -fPIC -o out/libESGO.dll.so stubs/ESGO/esgo.c
 gcc -shared -fPIC -o out/libHLVDD.DLL.so stubs/HLVDD/hlvdd.c
 dotnet build PMplus.sln -nologo -v:q -clp:ErrorsOnly
-xvfb-run -a dotnet test PMplus.sln --no-build -nologo
+# a display number of its own, so that runs beside it (other xvfb-run calls) do not take the same one;
+# the test projects one after another (their forms all share the one X server)
+xvfb-run -a -n $((100 + RANDOM % 800)) dotnet test PMplus.sln --no-build -nologo -m:1
