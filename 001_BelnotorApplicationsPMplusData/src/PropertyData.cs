@@ -1646,6 +1646,10 @@ namespace Belnotor.Applications.PMplus.Data
                         ctxRow.Context = newContext;
                         ctxRow.DocumentId = docId;
                         ctxRow.Document = docName;
+                        // The editor reads these as flags and numbers: no manual filter, no action.
+                        ctxRow.ManuFilter = false.ToString();
+                        ctxRow.LegItemsAction = "0";
+                        ctxRow.SelectObjectType = "0";
 
                         this.PropertyDs.PropertyContexts.AddPropertyContextsRow(ctxRow);
                         contextId = ctxRow.ContextId;

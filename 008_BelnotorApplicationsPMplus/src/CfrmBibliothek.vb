@@ -80,6 +80,9 @@ ErrExit:
          If saveDataValues = True Then
             CloseForm = SaveData()
          End If
+         ' Mono refuses Close while any box (even a disabled, emptied one) fails validation; a
+         ' DialogResult ends the modal dialog all the same.
+         mfrmBibliothek.DialogResult = If(saveDataValues, DialogResult.OK, DialogResult.Cancel)
          mfrmBibliothek.Close()
       Catch ex As Exception
          CloseForm = True
@@ -431,7 +434,7 @@ ErrExit:
                ' its file path is queued in m_deleteItems, which also happens when no row is
                ' selected.
                If deleteOK = False Then
-                  mfrmBibliothek.trvBlocks.Nodes.Remove(mfrmBibliothek.trvBlocks.SelectedNode)
+                  mfrmBibliothek.trvBlocks.SelectedNode.Remove()
                   m_deleteItems.Add(blockFile)
                End If
             End If

@@ -352,11 +352,11 @@ Public Class CfrmLegendenPosition
       ' Text id: 3003
       ' Text id: 3005           Mtext
       ' #############################################################
-      AddDisplayItemIntoCbo(EntityProperties.DisplayType.Rectangle)
-      AddDisplayItemIntoCbo(EntityProperties.DisplayType.Userdefined)
-      AddDisplayItemIntoCbo(EntityProperties.DisplayType.Line)
-      AddDisplayItemIntoCbo(EntityProperties.DisplayType.Standard)
-      AddDisplayItemIntoCbo(EntityProperties.DisplayType.Mtext)
+      AddDisplayItemIntoCbo(EntityProperties.DisplayType.ItemLimits)
+      AddDisplayItemIntoCbo(EntityProperties.DisplayType.Figure)
+      AddDisplayItemIntoCbo(EntityProperties.DisplayType.ItemCaption)
+      AddDisplayItemIntoCbo(EntityProperties.DisplayType.Description)
+      AddDisplayItemIntoCbo(EntityProperties.DisplayType.Textfield)
 
       ' fill layers
       lstLayerNames = basMain.AcadObj.LayerList()
@@ -590,8 +590,8 @@ Public Class CfrmLegendenPosition
     Dim bError As Boolean = False
 
     Try
-      Dim intFiguresTp As Integer = EntityProperties.DisplayType.Userdefined
-      Dim intRectangleTp As Integer = EntityProperties.DisplayType.Rectangle
+      Dim intFiguresTp As Integer = EntityProperties.DisplayType.Figure
+      Dim intRectangleTp As Integer = EntityProperties.DisplayType.ItemLimits
       Dim extPnt As CKoordinate = Nothing
       ' The rectangle always has its first corner at the origin. Only the opposite corner is
       ' picked, and the same start point is used when the frame is created below.

@@ -536,6 +536,11 @@ Public Class CfrmLegendenOptionen
     Public Function SavePropertiesintoDb() As Boolean
         Dim retValue As Boolean = False
         Try
+            ' The selected ids are read before AcceptChanges: accepting a newly added row resets the
+            ' combo's binding, which drops its selection. A combo without a selection throws here.
+            Dim secId As String = m_frmLegOpt.cboLegSection.SelectedValue.ToString
+            Dim optId As String = m_frmLegOpt.cboDesignation.SelectedValue.ToString
+
             ' Speichern LegTemplates in Grunddaten
             If m_frmLegOpt.ctlLegTemplates.EditValue Then
                 ' Template control edits go into the dataset first so they are saved too.
@@ -555,10 +560,9 @@ Public Class CfrmLegendenOptionen
             m_prpData.WriteDefXml(basMain.Config.LegendSettingsFile)
 
             ' config.dat aktualisieren
-            basMain.AcadObj.CustomConfigId("PMplusMapSectionId", m_frmLegOpt.cboLegSection.SelectedValue.ToString)
-            ' Written after the file. A combo without a selection throws here and the error is
-            ' reported.
-            basMain.AcadObj.CustomConfigId("PMplusMapOptionId", m_frmLegOpt.cboDesignation.SelectedValue.ToString)
+            basMain.AcadObj.CustomConfigId("PMplusMapSectionId", secId)
+            ' Written after the file.
+            basMain.AcadObj.CustomConfigId("PMplusMapOptionId", optId)
 
         Catch ex As Exception
             retValue = True

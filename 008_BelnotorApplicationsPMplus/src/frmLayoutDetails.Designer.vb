@@ -801,7 +801,7 @@ Partial Class frmLayoutDetails
         '
         'txtAngle
         '
-        Me.txtAngle.AllowedBlank = False
+        Me.txtAngle.AllowedBlank = True
         Me.txtAngle.AllowedNull = True
         Me.txtAngle.AutoTextAlign = False
         Me.txtAngle.ButtonAnchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)

@@ -1,0 +1,293 @@
+Imports Autodesk.AutoCAD.Interop
+Imports Autodesk.AutoCAD.Interop.Common
+Imports Belnotor.Applications.PMplus.Common
+Imports Belnotor.Applications.PMplus.Data
+Imports Xunit
+
+''' <summary>
+''' Issue 16, the legend jobs: each command is called on IApplication as the CAD program calls it, after a licensed
+''' start (ActiveLicense set as GetPMplusLicenses grants it). Dialogs are driven from a timer inside their modal loop;
+''' results are read back from the CAD stand-in's drawing and from PMplusLegendSettings.xml.
+''' </summary>
+Public Class LegendJobsTests
+    Implements IDisposable
+
+    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmleg" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    ' The CAD program of the test run (StartTests' one), as the add-in's CAD link (013) attaches once per process.
+    Private ReadOnly m_cad As AcadApplication = CType(GetType(StartTests).GetField("m_cad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), AcadApplication)
+    Private ReadOnly m_shown As New List(Of String)
+    Private ReadOnly m_answers As New Queue(Of Func(Of Form, Boolean))
+    Private ReadOnly m_seen As New HashSet(Of Form)
+    Private WithEvents m_timer As New Timer With {.Interval = 50}
+    Private m_addin As IApplication
+
+    Public Sub New()
+        Directory.CreateDirectory(m_home)
+        Environment.SetEnvironmentVariable("HOME", m_home)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
+        Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = m_cad
+        m_timer.Start()
+        m_addin = New IApplication()
+        basMain.ActiveLicense = 1
+        m_shown.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_timer.Stop()
+        Environment.SetEnvironmentVariable("HOME", m_oldHome)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
+        Directory.Delete(m_home, True)
+    End Sub
+
+    ''' <summary>The next open dialog goes to the first queued answer (True when it took it); others are cancelled.</summary>
+    Private Sub m_timer_Tick(sender As Object, e As EventArgs) Handles m_timer.Tick
+        Dim dlg As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        If dlg Is Nothing OrElse Not m_seen.Add(dlg) Then Return
+        m_shown.Add(dlg.Name & ": " & dlg.Text)
+        If m_answers.Count > 0 AndAlso m_answers.Peek()(dlg) Then
+            m_answers.Dequeue()
+        Else
+            dlg.BeginInvoke(Sub()
+                                dlg.DialogResult = DialogResult.Cancel
+                                dlg.Close()
+                                m_seen.Remove(dlg)
+                            End Sub)
+        End If
+    End Sub
+
+    ''' <summary>Queues an answer for the next dialog of type T: act runs from its message loop.</summary>
+    Private Sub Answer(Of T As Form)(act As Action(Of T))
+        m_answers.Enqueue(Function(dlg)
+                              If Not TypeOf dlg Is T Then Return False
+                              dlg.BeginInvoke(Sub()
+                                                  act(CType(dlg, T))
+                                                  m_seen.Remove(dlg)
+                                              End Sub)
+                              Return True
+                          End Function)
+    End Sub
+
+    Private Shared Function Typed(lines As String, run As Func(Of Object)) As Object
+        Dim oldIn As TextReader = Console.In
+        Console.SetIn(New StringReader(lines))
+        Try
+            Return run()
+        Finally
+            Console.SetIn(oldIn)
+        End Try
+    End Function
+
+    ''' <summary>A new drawing: a road (layer Strasse) and a forest edge (layer Wald), both polylines in model space.</summary>
+    Private Function NewDrawing() As AcadDocument
+        Dim docs As Object = m_cad.Documents
+        Dim doc As AcadDocument = docs.Add()
+        doc.Layers.Add("Strasse")
+        doc.Layers.Add("Wald")
+        doc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 100, 0}).Layer = "Strasse"
+        doc.ModelSpace.AddLightWeightPolyline(New Double() {0, 50, 100, 60}).Layer = "Wald"
+        Return doc
+    End Function
+
+    Private Function DocId(doc As AcadDocument) As String
+        Dim key As String = String.Empty, value As String = String.Empty
+        For i As Integer = 0 To doc.SummaryInfo.NumCustomInfo - 1
+            doc.SummaryInfo.GetCustomByIndex(i, key, value)
+            If key = "PMplusDocId" Then Return value
+        Next
+        Return String.Empty
+    End Function
+
+    Private Shared Function Settings() As PropertyData
+        Dim prp As New PropertyData
+        prp.ReadDefXml(basMain.Config.LegendSettingsFile)
+        Return prp
+    End Function
+
+    ' ---- jobs ----
+
+    <Fact>
+    Public Sub LegendItems_StepWise_RunsTheChosenSelection_AndKeepsTheContextForTheDrawing()
+        Dim doc As AcadDocument = NewDrawing()
+        ' First use in this drawing: the legend options are confirmed, then the user asks for the automatic selection.
+        Answer(Of frmLegendenOptionen)(Sub(f) f.cmdOK.PerformClick())
+        Answer(Of frmLegendenItems)(Sub(f) f.cmdAnalyzeSelect.PerformClick())
+        Answer(Of frmSaveQuestion)(Sub(f) f.cmdSave.PerformClick())
+        Assert.Equal(CfrmLegenden.LegItemsAction.AutoSelection, m_addin.PM_LegendItems())
+        Assert.EndsWith("LegendPreviews", m_addin.PM_LegendPreviewPath())
+        Assert.Empty(m_addin.PM_LegendItemsFigures())
+        m_addin.PM_ClearLegendFigureRefs()
+        ' The CAD program runs the selection, then shows the editor again; OK closes it.
+        Assert.NotNull(m_addin.PM_LegendItemsAction())
+        Answer(Of frmLegendenItems)(Sub(f) f.cmdOK.PerformClick())
+        Assert.Equal(CfrmLegenden.LegItemsAction.None, m_addin.PM_LegendItems())
+        Assert.Null(m_addin.PM_LegendItemsAction())
+
+        Dim ctx As PMplusPropertiesDs.PropertyContextsRow = Assert.Single(Settings().GetPropertyContextRowsByDocId(DocId(doc)))
+        Assert.Equal(doc.FullName, ctx.Document)
+    End Sub
+
+    <Fact>
+    Public Sub LegendItems_WithPropertyData_TakesTheDrawingsOwnContext()
+        Dim doc As AcadDocument = NewDrawing()
+        doc.SummaryInfo.AddCustomInfo("PMplusDocId", "doc-1")
+        ' The drawing names a context of another drawing as its last one; the editor takes the drawing's own.
+        Dim prp As PropertyData = Settings()
+        Dim other As Integer = -1, own As Integer = -1
+        prp.AddPropertyContext("Fremd", "doc-2", "/x/b.dwg", other)
+        prp.AddPropertyContext("Eigen", "doc-1", "/x/a.dwg", own)
+        prp.WriteDefXml(basMain.Config.LegendSettingsFile)
+        doc.SummaryInfo.AddCustomInfo("PMplusContextId", other.ToString)
+        Dim shownContext As Object = Nothing
+        Answer(Of frmLegendenOptionen)(Sub(f) f.cmdOK.PerformClick())
+        Answer(Of frmLegendenItems)(Sub(f)
+                                        shownContext = f.cboContext.SelectedValue
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+
+        Dim data As PropertyData = Nothing
+        m_addin.PM_LegendItems(data)
+
+        Assert.Equal(own, CInt(shownContext))
+        Assert.NotNull(data)
+        Assert.NotNull(data.GetPropertyContextRowById(other))
+    End Sub
+
+    <Fact>
+    Public Sub LegendTable_PickedCorner_InsertsTheTableWithAnAddedColumn()
+        Dim doc As AcadDocument = NewDrawing()
+        Dim columns As Integer = 0
+        Answer(Of frmLegendenTable)(Sub(f) f.cmdLocation.PerformClick())
+        Answer(Of frmLegendenTable)(Sub(f)
+                                        f.tabRows.SelectedIndex = 1
+                                        f.lsbColumns.SelectedIndex = 0
+                                        f.cmdAddDataCol.PerformClick()
+                                        columns = f.lsbColumns.Items.Count
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+
+        Typed("200,100" & vbLf & "260,60" & vbLf, Function() m_addin.PM_LegendTable())
+
+        Dim table As Object = doc.ModelSpace.Cast(Of AcadEntity)().Last()
+        Assert.Equal("AcDbTable", table.ObjectName)
+        Assert.True(columns = 5, columns & ": " & String.Join("; ", m_shown))
+        Assert.Equal(columns, CInt(table.Columns))
+        Assert.Equal(200.0, CType(table.InsertionPoint, Double())(0))
+        Assert.Equal(100.0, CType(table.InsertionPoint, Double())(1))
+    End Sub
+
+    <Fact>
+    Public Sub LegendPosition_Figure_InsertsTheTemplateBlockInTheLayout()
+        ' The figure templates as an installation lays them beside the add-in (008's src/Support/Figures).
+        Dim repo As String = Path.GetDirectoryName(GetType(IApplication).Assembly.Location)
+        Do Until File.Exists(Path.Combine(repo, "PMplus.sln")) : repo = Path.GetDirectoryName(repo) : Loop
+        Dim figures As String = Path.Combine(Path.GetDirectoryName(GetType(IApplication).Assembly.Location), "Support", "Figures")
+        Directory.CreateDirectory(figures)
+        For Each f As String In Directory.GetFiles(Path.Combine(repo, "008_BelnotorApplicationsPMplus", "src", "Support", "Figures"))
+            File.Copy(f, Path.Combine(figures, Path.GetFileName(f)), True)
+        Next
+        Dim doc As AcadDocument = NewDrawing()
+        doc.ActiveLayout = doc.Layouts.Item("Layout1")
+        Answer(Of frmLegendenPosition)(Sub(f)
+                                           f.cboDisplayType.SelectedValue = CInt(EntityProperties.DisplayType.Figure)
+                                           f.cmdInsert.PerformClick()
+                                       End Sub)
+
+        Typed("150,40" & vbLf, Function() m_addin.PM_LegendPosition())
+
+        Assert.True(doc.PaperSpace.Count > 0, String.Join("; ", m_shown))
+        Dim fig As Object = doc.PaperSpace.Cast(Of AcadEntity)().Last()
+        Assert.Equal("AcDbBlockReference", fig.ObjectName)
+        Assert.Equal("PM_Figure_MC", fig.Name)
+        Assert.Equal(New Double() {150, 40, 0}, CType(fig.InsertionPoint, Double()))
+    End Sub
+
+    <Fact>
+    Public Sub LegendOptionen_AddedSection_IsSavedAndBecomesTheDrawingsSection()
+        Dim doc As AcadDocument = NewDrawing()
+        Answer(Of frmLegendenOptionen)(Sub(f)
+                                           f.cmdAddLayout.PerformClick()
+                                           f.txtLegSection.Text = "Blatt A"
+                                           f.m_cfrmLegOpt.FinishDesignationEditor(True)
+                                           f.cmdOK.PerformClick()
+                                       End Sub)
+
+        m_addin.PM_LegendOptionen()
+
+        Dim section As PMplusPropertiesDs.PropertySectionsRow = Settings().GetPropertySectionRowByDesignation("Blatt A")
+        Assert.NotNull(section)
+        Dim stored As String = String.Empty
+        basMain.AcadObj.CustomConfigId("PMplusMapSectionId", stored)
+        Assert.Equal(section.SectionId.ToString, stored)
+    End Sub
+
+    <Fact>
+    Public Sub LegendContextCleanup_RemovesContextsOfMissingDrawings()
+        Dim kept As String = Path.Combine(m_home, "plan.dwg")
+        File.WriteAllText(kept, "")
+        Dim prp As PropertyData = Settings()
+        Dim id As Integer = -1
+        Dim gone As Integer = -1
+        prp.AddPropertyContext("Vorhanden", "doc-1", kept, id)
+        prp.AddPropertyContext("Verwaist", "doc-2", Path.Combine(m_home, "weg.dwg"), gone)
+        prp.WriteDefXml(basMain.Config.LegendSettingsFile)
+        Dim listed As Integer = 0
+        Answer(Of frmLegendenContextCleanup)(Sub(f)
+                                                 listed = f.lstContexts.Items.Count
+                                                 f.cmdCleanup.PerformClick()
+                                             End Sub)
+
+        m_addin.PM_LegendContextCleanup()
+
+        Assert.Equal(1, listed)
+        Assert.NotNull(Settings().GetPropertyContextRowById(id))
+        Assert.Null(Settings().GetPropertyContextRowById(gone))
+    End Sub
+
+    <Fact>
+    Public Sub LegendUpdateDocNamen_DrawingSavedUnderANewName_ContextFollows()
+        Dim doc As AcadDocument = NewDrawing()
+        doc.SummaryInfo.AddCustomInfo("PMplusDocId", "doc-1")
+        Dim prp As PropertyData = Settings()
+        Dim id As Integer = -1
+        prp.AddPropertyContext("Elemente", "doc-1", Path.Combine(m_home, "alt.dwg"), id)
+        prp.WriteDefXml(basMain.Config.LegendSettingsFile)
+        Dim newName As String = Path.Combine(m_home, "neu.dwg")
+        doc.SaveAs(newName)
+
+        m_addin.PM_LegendUpdateDocNamen()
+
+        Assert.Equal(newName, Settings().GetPropertyContextRowById(id).Document)
+    End Sub
+
+    <Fact>
+    Public Sub IsConfigValueValid_UnknownSection_Warns6091_KnownSection_GivesItsRow()
+        Dim doc As AcadDocument = NewDrawing()
+        Dim prp As PropertyData = Settings()
+        Dim sectionId As Integer = -1
+        prp.AddPropertySectionRow("Blatt 1", 1, sectionId)
+        prp.WriteDefXml(basMain.Config.LegendSettingsFile)
+
+        doc.SummaryInfo.AddCustomInfo("PMplusMapSectionId", (sectionId + 10).ToString)
+        Assert.Null(m_addin.IsConfigValueValid(True))
+        Assert.Contains(m_shown, Function(s) s.Contains(New Resource(basMain.Config.Language).GetResStringValue("msg6091").Split("|"c)(1)))
+
+        doc.SummaryInfo.SetCustomByKey("PMplusMapSectionId", sectionId.ToString)
+        Assert.Equal("Blatt 1", m_addin.IsConfigValueValid(True).Designation)
+    End Sub
+
+    ' ---- rules ----
+
+    <Fact>
+    Public Sub SelectionByFilter_LeavesOutExcludedLayersAndOtherTypes()
+        Dim doc As AcadDocument = NewDrawing()
+        doc.ModelSpace.AddCircle(New Double() {10, 10, 0}, 5).Layer = "Strasse"
+        Dim types As New Dictionary(Of EntityProperties.CadObjectType, EntityProperties) From {
+            {EntityProperties.CadObjectType.Polyline, New EntityProperties(EntityProperties.CadObjectType.Polyline)}}
+
+        Dim found As Dictionary(Of String, DocEntityItems) = basMain.AcadObj.SelectDrawingEntitiesByFilter(types, New List(Of String) From {"wald"}, New List(Of String), True)
+
+        Dim road As AcadEntity = doc.ModelSpace.Item(0)
+        Assert.Equal(New String() {road.Handle}, found("|").EntityItems.Keys.ToArray())
+    End Sub
+End Class
