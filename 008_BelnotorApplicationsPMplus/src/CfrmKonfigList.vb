@@ -204,6 +204,9 @@ DefinitionMDB_Error:
             DialogInCorrectOptionId(False)
             Exit Function
         End If
+        ' Def.DeleteOptionen refuses the row held in Def.Optionen; adding or editing in this list moves
+        ' it there, so it is set back to the current configuration first.
+        Def.SelectOptionen(Config.AktKonfigId)
 
 
         ' A single selection is checked before the confirmation so the user is not asked to

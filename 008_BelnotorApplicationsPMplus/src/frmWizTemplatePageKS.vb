@@ -126,13 +126,13 @@ Public Class frmWizTemplatePageKS
     Private Sub frmWizTemplatePageKS_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         SaveFormsettings(Me)
 
-        If WizardControl.ButtonValue = PageButtons.Abbrechen Then
-            ' On cancel, this checks whether the chosen layout or viewport differs from the one
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
+            ' On Next, this checks whether the chosen layout or viewport differs from the one
             ' active in CadLayout. It reads the selected viewport before checking that one is
             ' selected.
             If (cboLayout.Text <> CadLayout.Bezeichnung) Or (CadLayout.ActiveViewport <> lstViewports.SelectedItems(0).Name) Then
                 ' False keeps the new choice and writes it to CadLayout. True restores the earlier
-                ' choice, and the cancel is turned into Next with a save result.
+                ' choice, and the page goes on with a save result.
                 If Not (ChangeTemplateSelection()) Then
                     CadLayout.SetActiveLayoutByName(cboLayout.Text)
                     If lstViewports.SelectedItems.Count > 0 Then CadLayout.ActiveViewport = lstViewports.SelectedItems(0).Name

@@ -337,6 +337,7 @@ namespace Autodesk.AutoCAD.Interop.Common
         public AcadLayoutsClass() : base("Layouts") { }
         public AcadLayout Add(string Name)
         {
+            if (string.IsNullOrWhiteSpace(Name)) throw Fail("Invalid layout name");
             if (Find(Name) != null) throw Fail("Duplicate layout name: " + Name);
             var block = new AcadPaperSpaceClass();
             string name = "*Paper_Space";

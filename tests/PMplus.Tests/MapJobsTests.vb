@@ -1,0 +1,151 @@
+Imports System.Reflection
+Imports Autodesk.AutoCAD.Interop
+Imports Autodesk.AutoCAD.Interop.Common
+Imports Belnotor.Applications.PMplus.CAD
+Imports Xunit
+
+''' <summary>
+''' Issue 15: map sheets and coordinates. The add-in is started as the CAD program starts it, behind a granted
+''' licence (ActiveLicense set as a licensed start sets it); dialogs are driven from a timer inside their modal
+''' loop, picks in the drawing are typed on the CAD stand-in's command line (Console.In), and the results are
+''' read back from the stand-in's drawing.
+''' </summary>
+Public Class MapJobsTests
+    Implements IDisposable
+
+    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_oldIn As TextReader = Console.In
+    Private ReadOnly m_shown As New List(Of String)
+    Private m_answer As Func(Of Form, Boolean)
+    Private ReadOnly m_handled As New HashSet(Of Form)
+    Private WithEvents m_timer As New Timer With {.Interval = 50}
+    Private m_addin As IApplication
+    Private m_doc As AcadDocument
+
+    Public Sub New()
+        Directory.CreateDirectory(m_home)
+        Environment.SetEnvironmentVariable("HOME", m_home)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
+        ' The CAD link of 013 attaches once per process: the tests share the CAD program StartTests runs.
+        Dim cad As Object = GetType(StartTests).GetField("m_cad", BindingFlags.NonPublic Or BindingFlags.Static)?.GetValue(Nothing)
+        If cad IsNot Nothing Then Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = cad
+        Dim app As AcadApplication = Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication
+        m_doc = CType(app.Documents, Object).Add()
+        m_timer.Start()
+        m_addin = New IApplication()
+        ' What GetPMplusLicenses answers for a granted licence.
+        basMain.ActiveLicense = 1
+        m_shown.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_timer.Stop()
+        Console.SetIn(m_oldIn)
+        Environment.SetEnvironmentVariable("HOME", m_oldHome)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
+        Directory.Delete(m_home, True)
+    End Sub
+
+    ''' <summary>
+    ''' Acts once on each dialog as it comes up (again after it was hidden), after the tick, so that a dialog the
+    ''' action opens is handled by the next tick; m_answer acts on it (True when done), else it is cancelled.
+    ''' </summary>
+    Private Sub m_timer_Tick(sender As Object, e As EventArgs) Handles m_timer.Tick
+        Dim dlg As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not m_handled.Contains(f))
+        If dlg Is Nothing Then Return
+        ' Hidden again (closed), the dialog is answered anew when it comes back.
+        If m_handled.Add(dlg) Then AddHandler dlg.VisibleChanged, Sub(o, ev) If Not dlg.Visible Then m_handled.Remove(dlg)
+        m_shown.Add(If(dlg.GetType().Name = "MessageBoxForm", "msg:" & MessageText(dlg), dlg.Name))
+        dlg.BeginInvoke(Sub()
+                            If m_answer Is Nothing OrElse Not m_answer(dlg) Then dlg.DialogResult = DialogResult.Cancel : dlg.Close()
+                        End Sub)
+    End Sub
+
+    ''' <summary>The text of a message box (Mono's MessageBoxForm keeps it in a field).</summary>
+    Private Shared Function MessageText(dlg As Form) As String
+        Dim f As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return If(f Is Nothing, dlg.Text, CStr(f.GetValue(dlg)))
+    End Function
+
+    ''' <summary>The lines the CAD stand-in's prompts read.</summary>
+    Private Sub Typed(ParamArray lines As String())
+        Console.SetIn(New StringReader(String.Join(vbLf, lines) & vbLf))
+    End Sub
+
+    Private Function Space(name As String) As IEnumerable(Of AcadEntity)
+        Return CType(m_doc.Layouts.Item(name).Block, IEnumerable).Cast(Of AcadEntity)()
+    End Function
+
+    ''' <summary>A template layout as the layout wizard leaves it: a PM+ viewport 100 x 50 at 1:1 (100 x 50 in the model).</summary>
+    Private Sub AddTemplateLayout(name As String)
+        Dim lay As AcadLayout = m_doc.Layouts.Add(name)
+        m_doc.ActiveLayout = lay
+        Dim vp As New CViewport()
+        vp.AddViewport(New List(Of CKoordinate) From {New CKoordinate(20, 20), New CKoordinate(120, 70)})
+        vp.CustomScale = 1
+        vp.ParentRef = lay.Handle
+        vp.PViewportName = "Plan"
+        Dim x As New CXData(vp)
+    End Sub
+
+    <Fact>
+    Public Sub MapWizard_CornerArea_CreatesOverlappingMapLayouts()
+        AddTemplateLayout("Vorlage")
+        Dim page As String = String.Empty
+        m_answer = Function(dlg)
+                       Select Case dlg.Name
+                           Case "frmWizTemplatePageKS"
+                               Dim f As frmWizTemplatePageKS = dlg
+                               f.lstViewports.Items(0).Selected = True
+                           Case "frmWizAreaPageKS"
+                               Dim f As frmWizAreaPageKS = dlg
+                               If Val(f.txtEP2X.Text) <> 250 Then f.cmdSelect.PerformClick() : Return True
+                           Case "frmWizCeateMapsPageKS"
+                               Dim f As frmWizCeateMapsPageKS = dlg
+                               f.txtLap.Text = "20"
+                               f.txtLayoutName.Text = "Blatt"
+                               f.txtPViewName.Text = "Ansicht"
+                           Case "frmWizStartpageKS", "frmWizManageMapsPageKS"
+                           Case "frmWizMapsEndPageKS"
+                               CType(dlg, frmWizMapsEndPageKS).WizardControl.CancelButton.PerformClick()
+                               Return True
+                           Case Else
+                               Return False
+                       End Select
+                       CType(dlg.Controls("WizardControl"), Object).NextButton.PerformClick()
+                       Return True
+                   End Function
+        ' The two corners of the area, typed when the area page asks for them.
+        Typed("0,0", "250,90")
+        m_addin.PM_MapWizard()
+
+        ' 250 x 90 with sheets of 100 x 50 overlapping by 20 (steps of 80 and 30): 3 columns and 3 rows, one layout each.
+        Dim sheets As String() = m_doc.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name).Where(Function(n) n.StartsWith("BLATT")).ToArray()
+        Assert.Equal(9, sheets.Length)
+    End Sub
+
+    <Fact>
+    Public Sub CoordinatesLayout_ShowsNotAvailable()
+        m_addin.PM_CoordinatesLayout()
+        Assert.Equal({"msg:Not available!"}, m_shown.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SheetDivision_FixedOverlap_NumberedByRowsOrByColumns()
+        AddTemplateLayout("Raster")
+        Dim lay As New CLayout("Raster", False)
+        Assert.NotEmpty(lay.ActiveViewport)
+        Dim area As New List(Of Double) From {0, 0, 0, 250, 90, 0}
+
+        ' Sheets 100 x 50 from the top left corner, 20 overlap: steps of 80 across and 30 down.
+        Assert.False(lay.GenerateTempMapsByDoubleValues(area, Nothing, 1, 20, True))
+        Assert.Equal(9, lay.MapPolygons.Count)
+        Dim second As CKoordinate = lay.MapPolygons(2).PointList(0)
+        Assert.Equal({80.0, 40.0}, {second.X, second.Y})
+
+        Assert.False(lay.GenerateTempMapsByDoubleValues(area, Nothing, 1, 20, False))
+        second = lay.MapPolygons(2).PointList(0)
+        Assert.Equal({0.0, 10.0}, {second.X, second.Y})
+    End Sub
+End Class
