@@ -106,7 +106,7 @@ ErrorHandler:
         Exit Function
 
 ErrorHandler:
-        MsgBox("Fehler beim Öffnen des Formulars!" & Err.Description & Err.GetException().StackTrace, MsgBoxStyle.Critical, AppTitle)
+        MsgBox("Fehler beim Öffnen des Formulars!", MsgBoxStyle.Critical, AppTitle)
 
     End Function
 
