@@ -12,8 +12,7 @@ Public Class LayoutChecksTests
     Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmchk" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
     ' The CAD program of StartTests: the add-in's CAD link (013) attaches to one per process.
-    Private Shared ReadOnly m_cad As AcadApplicationClass = CType(GetType(StartTests).GetField("m_cad",
-        Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), AcadApplicationClass)
+    Private Shared ReadOnly m_cad As AcadApplicationClass = StartTests.m_cad
     Private ReadOnly m_shown As New List(Of String)
     Private WithEvents m_timer As New Timer With {.Interval = 50}
     ' The user's answer to the code's questions.

@@ -14,8 +14,7 @@ Public Class LayoutJobsTests
     Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmlay" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
     ' The CAD program of StartTests: the add-in's CAD link (013) attaches to one per process.
-    Private Shared ReadOnly m_cad As AcadApplicationClass = CType(GetType(StartTests).GetField("m_cad",
-        Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), AcadApplicationClass)
+    Private Shared ReadOnly m_cad As AcadApplicationClass = StartTests.m_cad
     Private ReadOnly m_shown As New List(Of String)
     ''' <summary>What the user does on a dialog, by form name; True when done (else the dialog is cancelled).</summary>
     Private ReadOnly m_user As New Dictionary(Of String, Func(Of Form, Boolean))

@@ -15,7 +15,7 @@ Public Class LegendJobsTests
     Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmleg" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
     ' The CAD program of the test run (StartTests' one), as the add-in's CAD link (013) attaches once per process.
-    Private ReadOnly m_cad As AcadApplication = CType(GetType(StartTests).GetField("m_cad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), AcadApplication)
+    Private ReadOnly m_cad As AcadApplication = StartTests.m_cad
     Private ReadOnly m_shown As New List(Of String)
     Private ReadOnly m_answers As New Queue(Of Func(Of Form, Boolean))
     Private ReadOnly m_seen As New HashSet(Of Form)

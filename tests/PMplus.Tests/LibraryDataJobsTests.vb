@@ -31,7 +31,7 @@ Public Class LibraryDataJobsTests
         Environment.SetEnvironmentVariable("HOME", m_home)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         ' One CAD program for the test run (the add-in's CAD link attaches once per process): StartTests' one.
-        Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = GetType(StartTests).GetField("m_cad", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = StartTests.m_cad
         m_timer.Start()
     End Sub
 

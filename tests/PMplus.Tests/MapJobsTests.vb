@@ -28,8 +28,7 @@ Public Class MapJobsTests
         Environment.SetEnvironmentVariable("HOME", m_home)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         ' The CAD link of 013 attaches once per process: the tests share the CAD program StartTests runs.
-        Dim cad As Object = GetType(StartTests).GetField("m_cad", BindingFlags.NonPublic Or BindingFlags.Static)?.GetValue(Nothing)
-        If cad IsNot Nothing Then Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = cad
+        Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = StartTests.m_cad
         Dim app As AcadApplication = Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication
         m_doc = CType(app.Documents, Object).Add()
         m_timer.Start()

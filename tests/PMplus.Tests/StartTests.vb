@@ -13,7 +13,7 @@ Public Class StartTests
     Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
     ' One CAD program for the test run, as the add-in's CAD link (013) attaches once per process.
-    Private Shared ReadOnly m_cad As New AcadApplicationClass()
+    Friend Shared ReadOnly m_cad As New AcadApplicationClass()
     Private ReadOnly m_shown As New List(Of String)
     Private m_answer As Func(Of Form, Boolean)
     Private WithEvents m_timer As New Timer With {.Interval = 50}
