@@ -145,10 +145,23 @@ namespace CadHost
             for (int i = 0; i < ps.Length; i++)
             {
                 var t = ps[i].ParameterType.IsByRef ? ps[i].ParameterType.GetElementType() : ps[i].ParameterType;
-                try { values[i] = t == typeof(string) ? args[i] : Convert.ChangeType(args[i], t, CultureInfo.InvariantCulture); }
+                try { values[i] = Value(args[i], t); }
                 catch { return false; }
             }
             return true;
+        }
+
+        /// <summary>An argument as the parameter's type: a list or an array (or a point given as an Object) from "a,b,c".</summary>
+        static object Value(string arg, Type t)
+        {
+            // a point the CAD program hands as an Object: x,y,z as a Double()
+            if (t == typeof(object) && arg.Contains(",") && arg.Split(',').All(a => double.TryParse(a, NumberStyles.Float, CultureInfo.InvariantCulture, out _))) t = typeof(double[]);
+            var element = t.IsArray ? t.GetElementType() : t.IsGenericType && t.GetGenericTypeDefinition() == typeof(System.Collections.Generic.List<>) ? t.GetGenericArguments()[0] : null;
+            if (element == null) return t == typeof(string) ? arg : Convert.ChangeType(arg, t, CultureInfo.InvariantCulture);
+            var items = arg.Split(',').Select(a => Value(a, element)).ToArray();
+            var array = Array.CreateInstance(element, items.Length);
+            Array.Copy(items, array, items.Length);
+            return t.IsArray ? array : Activator.CreateInstance(t, array);
         }
 
         static string Show(object o) =>
@@ -175,23 +188,39 @@ namespace CadHost
             Console.WriteLine("Saved " + doc.FullName);
         }
 
+        static bool actionPending;
+        static readonly System.Collections.Generic.HashSet<Form> activated = new System.Collections.Generic.HashSet<Form>();
+
         /// <summary>
-        /// Runs inside the message loop of an open dialog: a "dialog" line acts on the top dialog; at the end of the input
-        /// the dialog is cancelled, as a user leaving would.
+        /// Runs inside the message loop of an open dialog: a new dialog is activated as a desktop does when it shows; a
+        /// "dialog" line is posted to the top dialog, so that a box its action opens gets the next lines; at the end of the
+        /// input the dialog is cancelled, as a user leaving would.
         /// </summary>
         static void DialogTick()
         {
             var form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible && f.Modal);
-            if (form == null) return;
+            if (form == null || actionPending) return;
+            if (activated.Add(form)) { activated.RemoveWhere(f => f.IsDisposed); Invoke(form, "OnActivated", EventArgs.Empty); }
             string line = input.TakeDialogLine();
             if (line == null)
             {
                 if (input.Drained) { Console.WriteLine("[dialog " + form.Text + ": end of input, cancelled]"); form.DialogResult = DialogResult.Cancel; form.Close(); }
                 return;
             }
-            var parts = Split(line).Skip(1).ToArray();
+            actionPending = true;
+            form.BeginInvoke((Action)(() =>
+            {
+                actionPending = false;
+                try { DialogAction(form, Split(line).Skip(1).ToArray()); }
+                catch (Exception ex) { Console.WriteLine("Error: " + (ex is TargetInvocationException && ex.InnerException != null ? ex.InnerException : ex).Message); }
+            }));
+        }
+
+        static void DialogAction(Form form, string[] parts)
+        {
             string verb = parts.Length > 0 ? parts[0].ToLowerInvariant() : "";
             Control ctl = parts.Length > 1 ? Find(form, parts[1]) : null;
+            string value = parts.Length > 2 ? parts[2] : "";
             switch (verb)
             {
                 case "close":
@@ -199,27 +228,77 @@ namespace CadHost
                     form.Close();
                     break;
                 case "click":
-                    if (ctl is IButtonControl b) b.PerformClick(); else Console.WriteLine("No button " + (parts.Length > 1 ? parts[1] : ""));
+                    if (ctl is IButtonControl b && ctl.Enabled) b.PerformClick(); else Console.WriteLine("No enabled button " + (parts.Length > 1 ? parts[1] : ""));
                     break;
                 case "set":
-                    if (ctl is CheckBox c) c.Checked = parts.Length > 2 && (parts[2] == "1" || parts[2].Equals("true", StringComparison.OrdinalIgnoreCase));
-                    else if (ctl != null) ctl.Text = parts.Length > 2 ? parts[2] : "";
-                    else Console.WriteLine("No control " + (parts.Length > 1 ? parts[1] : ""));
+                    if (ctl == null) { Console.WriteLine("No control " + (parts.Length > 1 ? parts[1] : "")); break; }
+                    if (ctl is CheckBox c) c.Checked = value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase);
+                    else if (ctl is RadioButton r) r.Checked = true;
+                    else if (ctl is ListControl lc && Index(lc is ComboBox cb ? cb.Items : ((ListBox)lc).Items, lc.GetItemText, value) is int i &&
+                             (i >= 0 || !(ctl is ComboBox box) || box.DropDownStyle == ComboBoxStyle.DropDownList)) lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
+                    else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; }
+                    else if (ctl is TabControl tc) tc.SelectedTab = tc.TabPages.Cast<TabPage>().First(t => t.Text.Replace("&", "") == value.Replace("&", ""));
+                    else if (ctl is DataGridView g) { SetCell(g, int.Parse(value), parts.Length > 3 ? parts[3] : "0", parts.Length > 4 ? parts[4] : null); break; }
+                    else ctl.Text = value;
+                    // as a user choosing or typing and leaving the field: Leave, Validating, Validated
+                    form.ActiveControl = ctl;
+                    Invoke(ctl, "OnLeave", EventArgs.Empty);
+                    var cancel = new System.ComponentModel.CancelEventArgs();
+                    Invoke(ctl, "OnValidating", cancel);
+                    if (!cancel.Cancel) Invoke(ctl, "OnValidated", EventArgs.Empty);
                     break;
                 default:
                     Console.WriteLine("Dialog \"" + form.Text + "\" (" + form.Name + "):");
-                    foreach (var c2 in All(form).Where(x => x.Visible && (x is ButtonBase || x is TextBoxBase || x is ComboBox || x is Label)))
-                        Console.WriteLine("  " + c2.Name + "  " + c2.GetType().Name + "  \"" + c2.Text + "\"");
+                    var message = form.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance);
+                    if (message != null) Console.WriteLine("  " + message.GetValue(form));
+                    foreach (var c2 in All(form).Where(x => x.Visible || x is TabPage))
+                        if (Describe(c2) is string d) Console.WriteLine("  " + c2.Name + "  " + c2.GetType().Name + "  " + d + (c2.Enabled ? "" : "  (disabled)"));
                     break;
             }
         }
 
+        /// <summary>The index of the item with that text, -1 for none (a combo box that can be typed into then takes the text).</summary>
+        static int Index(System.Collections.IList items, Func<object, string> text, string value)
+        {
+            for (int i = 0; i < items.Count; i++) if (text(items[i]) == value) return i;
+            return -1;
+        }
+
+        /// <summary>Chooses a grid cell (row index, column by name, header or index) and types a value into it.</summary>
+        static void SetCell(DataGridView g, int row, string column, string value)
+        {
+            var col = g.Columns.Cast<DataGridViewColumn>().FirstOrDefault(c => c.Name == column || c.HeaderText == column) ?? g.Columns[int.Parse(column)];
+            g.CurrentCell = g.Rows[row].Cells[col.Index];
+            if (value == null) return;
+            if (g.BeginEdit(true) && g.EditingControl != null) g.EditingControl.Text = value;
+            else g.CurrentCell.Value = g.CurrentCell is DataGridViewCheckBoxCell ? (object)(value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase)) : value;
+            g.EndEdit();
+        }
+
+        /// <summary>What the listing shows of a control: its text, and the items a user can choose; null for a control it leaves out.</summary>
+        static string Describe(Control c)
+        {
+            string items = null;
+            if (c is ComboBox cb) items = string.Join(" | ", cb.Items.Cast<object>().Select(cb.GetItemText));
+            else if (c is ListBox lb) items = string.Join(" | ", lb.Items.Cast<object>().Select(lb.GetItemText));
+            else if (c is ListView lv) items = string.Join(" | ", lv.Items.Cast<ListViewItem>().Select(i => (i.Selected ? "*" : "") + i.Text));
+            else if (c is TabControl tc) items = string.Join(" | ", tc.TabPages.Cast<TabPage>().Select(t => (t == tc.SelectedTab ? "*" : "") + t.Text));
+            else if (c is DataGridView g) items = string.Join(" | ", g.Columns.Cast<DataGridViewColumn>().Select(col => col.Name)) + string.Concat(
+                g.Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow).Select(r => "\n    " + r.Index + ": " + string.Join(" | ", r.Cells.Cast<DataGridViewCell>().Select(x => x.FormattedValue))));
+            else if (!(c is ButtonBase || c is TextBoxBase || c is Label || c is ListControl)) return null;
+            return "\"" + c.Text + "\"" + (items != null ? "  [" + items + "]" : "");
+        }
+
+        static void Invoke(Control c, string method, EventArgs e) =>
+            c.GetType().GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance, null, new[] { e.GetType() }, null).Invoke(c, new object[] { e });
+
         static System.Collections.Generic.IEnumerable<Control> All(Control c) =>
             c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
 
-        /// <summary>A control of the dialog by its name or its text (the &amp; of a mnemonic may be left out).</summary>
+        /// <summary>A control of the dialog by its name or its text (the &amp; of a mnemonic may be left out, and the end of the text: "Weiter").</summary>
         static Control Find(Form form, string key) =>
             All(form).FirstOrDefault(c => c.Name.Equals(key, StringComparison.OrdinalIgnoreCase)) ??
-            All(form).FirstOrDefault(c => c.Visible && c.Text.Replace("&", "").Equals(key.Replace("&", ""), StringComparison.OrdinalIgnoreCase));
+            All(form).FirstOrDefault(c => c.Visible && c.Text.Replace("&", "").Equals(key.Replace("&", ""), StringComparison.OrdinalIgnoreCase)) ??
+            All(form).FirstOrDefault(c => c.Visible && c is ButtonBase && c.Text.Replace("&", "").StartsWith(key.Replace("&", ""), StringComparison.OrdinalIgnoreCase));
     }
 }
