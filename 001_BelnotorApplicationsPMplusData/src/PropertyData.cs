@@ -1646,9 +1646,9 @@ namespace Belnotor.Applications.PMplus.Data
                         ctxRow.Context = newContext;
                         ctxRow.DocumentId = docId;
                         ctxRow.Document = docName;
-                        // The editor reads these as flags and numbers: no manual filter, no action.
+                        // The editor reads these as flags and numbers: no manual filter, automatic selection.
                         ctxRow.ManuFilter = false.ToString();
-                        ctxRow.LegItemsAction = "0";
+                        ctxRow.LegItemsAction = "1";
                         ctxRow.SelectObjectType = "0";
 
                         this.PropertyDs.PropertyContexts.AddPropertyContextsRow(ctxRow);

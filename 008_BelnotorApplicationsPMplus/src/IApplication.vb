@@ -615,14 +615,12 @@ Fehler:
 
             ' With While False the body runs exactly once.
             Do
-                MsgBox("xxx 4")
                 Dim showNewPrpSecDef As Boolean = True
 
                 If Not legItemsForm.SelectedItemAction = CfrmLegenden.LegItemsAction.None Then
                     showNewPrpSecDef = False
                 End If
 
-                MsgBox("xxx 5")
                 legItemsForm.ShowLegItemsForm(showNewPrpSecDef)
                 Select Case legItemsForm.SelectedItemAction
                     Case CfrmLegenden.LegItemsAction.None

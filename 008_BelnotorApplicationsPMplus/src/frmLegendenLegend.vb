@@ -886,8 +886,6 @@ Public Property PrpData() As PropertyData
             m_prpData.WriteDefXml(basMain.Config.LegendSettingsFile)
         End If
 
-        MsgBox(m_selMnuAction.ToString)
-
         'Modifikation
         m_selItemAction = m_selMnuAction
 
@@ -1363,9 +1361,8 @@ Public Property PrpData() As PropertyData
 
     ''' <summary>
     ''' Merges the stored layout into the defaults. Only visibility, width and position of
-    ''' columns not marked hidden are taken, and only for indices the stored layout knows. Every
-    ''' value of CadObjectGroup is looked up in m_colProps, so a new group value needs an entry
-    ''' in InitDgvColumnProperties.
+    ''' columns not marked hidden are taken, and only for indices the stored layout knows. The
+    ''' groups are those of InitDgvColumnProperties; a group the stored layout lacks keeps its defaults.
     ''' </summary>
     Private Function LoadGridLayoutFromDb() As Boolean
         Dim isError As Boolean = False
@@ -1374,8 +1371,9 @@ Public Property PrpData() As PropertyData
                 Dim cps As Dictionary(Of EntityProperties.CadObjectGroup, Dictionary(Of Integer, DataGridViewColumnItem)) = basMain.CtlSetting.ReadPropertyLayout(m_frmLegItems.Name, "dgvPropertyItems")
 
                 If Not IsNothing(cps) Then
-                    For Each plane As EntityProperties.CadObjectGroup In [Enum].GetValues(GetType(EntityProperties.CadObjectGroup))
-                        Dim cpsDb As Dictionary(Of Integer, DataGridViewColumnItem) = cps(plane)
+                    For Each plane As EntityProperties.CadObjectGroup In m_colProps.Keys
+                        Dim cpsDb As Dictionary(Of Integer, DataGridViewColumnItem) = Nothing
+                        cps.TryGetValue(plane, cpsDb)
                         Dim cpsIn As Dictionary(Of Integer, DataGridViewColumnItem) = m_colProps(plane)
 
                         If IsNothing(cpsDb) Then cpsDb = New Dictionary(Of Integer, DataGridViewColumnItem)
@@ -2733,12 +2731,8 @@ Public Property PrpData() As PropertyData
                 End If
             End If
 
-            MsgBox("***Zeichnen")
             If Not IsNothing(itmIds) Then
                 If itmIds.Count > 0 Then
-                    For Each iDavor In itmIds
-                        MsgBox("***ID: " & iDavor.ToString)
-                    Next
                     DrawFigures(itmIds, entPrp.GetCadObjectGroupByPropertyType)
                 End If
             End If
@@ -2992,7 +2986,6 @@ Public Property PrpData() As PropertyData
                 Dim pgType As EntityProperties.CadObjectGroup = SelectedPageType()
                 m_colProps(pgType)(col.Index).ColumnVisible = col.Visible
                 If col.Width > 0 Then
-                    MsgBox(col.HeaderText & ": " & col.Width.ToString)
                     m_colProps(pgType)(col.Index).ColumnWidth = col.Width
                 End If
             End If
