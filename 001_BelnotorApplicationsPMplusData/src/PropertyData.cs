@@ -1234,12 +1234,15 @@ namespace Belnotor.Applications.PMplus.Data
                                     {
                                         switch (prpValue.Key)
                                         {
+                                            // The CAD side reads the type as CadObjType and the handle as CadObjHandle.
+                                            case EntityProperties.EntityPropertyType.CadObjType:
                                             case EntityProperties.EntityPropertyType.ObjectType:
                                                 itemRow.ObjectType = prpValue.Value.ToString();
                                                 break;
                                             case EntityProperties.EntityPropertyType.ObjTypeDisplay:
                                                 itemRow.ObjectTypeDisplay = prpValue.Value.ToString();
                                                 break;
+                                            case EntityProperties.EntityPropertyType.CadObjHandle:
                                             case EntityProperties.EntityPropertyType.Reference:
                                                 itemRow.Reference = prpValue.Value.ToString();
                                                 break;

@@ -1696,6 +1696,13 @@ Public Property PrpData() As PropertyData
                 If m_frmLegItems.dgvItems.SelectedRows.Count > 0 Then
                     For Each dgvr As DataGridViewRow In m_frmLegItems.dgvItems.SelectedRows
                         Dim itmId As Integer = Convert.ToInt32(dgvr.Cells("colItemid").Value)
+                        Dim itmRow As PMplusPropertiesDs.PropertyItemsRow = m_prpData.PropertyDs.PropertyItems.FindByItemId(itmId)
+                        If IsNothing(itmRow) Then Continue For
+                        If Not itmRow.IsReferenceNull AndAlso itmRow.Reference <> String.Empty Then m_zoomObjs.Add(itmRow.Reference)
+                        'Verbundene Objekte (nicht die Abbildungen)
+                        For Each conRow As PMplusPropertiesDs.PropertyItemConnectionsRow In itmRow.GetPropertyItemConnectionsRows()
+                            If conRow.ReferenceType <> PropertyData.PropertyRefType.FigureItems Then m_zoomObjs.Add(conRow.Reference)
+                        Next
                     Next
                 End If
 
@@ -2448,6 +2455,7 @@ Public Property PrpData() As PropertyData
 
         For Each objType As EntityProperties.CadObjectType In objTypes
             Dim entProp As EntityProperties = m_prpData.GetPropertySpecificationData(m_optionRow.OptionId, objType)
+            If IsNothing(entProp) Then entProp = New EntityProperties(objType)     'ohne Spezifikation: Vorgaben des Typs
             objTypeEntProps.Add(objType, entProp)
         Next
 
@@ -2688,12 +2696,47 @@ Public Property PrpData() As PropertyData
         Return isError
     End Function
 
+    ''' <summary>
+    ''' Makes legend items of the entities the host selected (SelectedEntRefs: per document, "|" or
+    ''' an xref's name, the entities by handle). Per document the entities are grouped by the
+    ''' selected object types and stored under their property key with that type's properties
+    ''' (ValidObjectTypeEntityProperties). A group selection connects the first new item to all the
+    ''' document's entities. The selection is used once.
+    ''' </summary>
     Public Function GetLegItemsByCad() As Boolean
         Dim isError As Boolean = False
 
         Try
             If Not IsNothing(m_selectedEntItems) Then
-                Dim itmCount As Integer = m_selectedEntItems.Count
+                Dim objTypes As New CCadObjectTypes
+                Dim typePrps As Dictionary(Of EntityProperties.CadObjectType, EntityProperties) = ValidObjectTypeEntityProperties
+
+                For Each docItems As DocEntityItems In m_selectedEntItems.Values
+                    If IsNothing(docItems.EntityItems) OrElse docItems.EntityItems.Count = 0 Then Continue For
+
+                    If m_selMnuAction = LegItemsAction.GroupSelection Then
+                        m_groupedRefs = New List(Of String)(docItems.DocumentHandles)
+                    End If
+
+                    For Each typePrp As KeyValuePair(Of EntityProperties.CadObjectType, EntityProperties) In typePrps
+                        Dim typeNames As List(Of EntityProperties.CadObjectType) = objTypes.GetEntityTypesByGroup(typePrp.Key, True)
+                        Dim cadItems As New Dictionary(Of String, Dictionary(Of EntityProperties.EntityPropertyType, Object))
+                        For Each entValues As Dictionary(Of EntityProperties.EntityPropertyType, Object) In docItems.EntityItems.Values
+                            If typeNames.Contains(objTypes.GetEntityNameType(entValues(EntityProperties.EntityPropertyType.CadObjType).ToString)) Then
+                                Dim entKey As String = entValues(EntityProperties.EntityPropertyType.PmKlasse).ToString
+                                If Not cadItems.ContainsKey(entKey) Then cadItems.Add(entKey, entValues)
+                            End If
+                        Next
+
+                        If cadItems.Count > 0 Then
+                            isError = AddPropertyItemsToDb(typePrp.Value, cadItems) Or isError
+                        End If
+                    Next
+                    m_groupedRefs = Nothing
+                Next
+
+                m_frmLegItems.bscItems.ResetBindings(False)
+                ShowSelectedObjectFigures()
             End If
 
             m_selectedEntItems = Nothing

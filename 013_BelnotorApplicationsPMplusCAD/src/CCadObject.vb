@@ -512,16 +512,16 @@ Public Class CCadObject
                 GetEntityPropertyKey = m_propertyValues.Item(EntityPropertyType.CadObjType)
                 For Each keyValuePair As KeyValuePair(Of EntityPropertyType, Object) In m_propertyValues
                     Select Case keyValuePair.Key
-                        Case EntityPropertyType.Layer, EntityPropertyType.Color, EntityPropertyType.Transparency, EntityPropertyType.Linetype, EntityPropertyType.Designation
+                        Case EntityPropertyType.Layer, EntityPropertyType.Color, EntityPropertyType.Transparency, EntityPropertyType.Linetype, EntityPropertyType.Designation, EntityPropertyType.Content
                             ' Text values are upper-cased, so layer "Walls" and "WALLS" fall into
                             ' the same group.
                             GetEntityPropertyKey += "|" + keyValuePair.Value.ToString.ToUpper
                         Case EntityPropertyType.Visible, EntityPropertyType.Lineweight, EntityPropertyType.Closed
                             GetEntityPropertyKey += "|" + keyValuePair.Value.ToString
-                        ' Handle, display name, lineweight text and angle text are left out so
+                        ' Handle, drawing, display name, lineweight text and angle text are left out so
                         ' that entities differing only in identity or in derived text still share
                         ' a key.
-                        Case EntityPropertyType.CadObjType, EntityPropertyType.ObjTypeDisplay, EntityPropertyType.CadObjHandle, EntityPropertyType.LineweightDisplay, EntityPropertyType.AngleDisplay
+                        Case EntityPropertyType.CadObjType, EntityPropertyType.ObjTypeDisplay, EntityPropertyType.CadObjHandle, EntityPropertyType.Document, EntityPropertyType.LineweightDisplay, EntityPropertyType.AngleDisplay
                         Case Else
                             ' Every other entry must convert with CDbl. Rounding to four places
                             ' groups near-equal values, so 1.23456 and 1.234649 both give 1.2346.

@@ -135,8 +135,8 @@ Public Class CCadObjectTypes
 
             m_entityTypeNames.Add(CadObjectType.BlockRef, "AcDbBlockReference")
             m_entityTypeNames.Add(CadObjectType.Line, "AcDbLine")
-            m_entityTypeNames.Add(CadObjectType.Polyline2D, "AcDbPolyline")           ' 3 / 4 dimesional
-            m_entityTypeNames.Add(CadObjectType.Polyline, "AcDb2dPolyline")       ' 2 dimesional
+            m_entityTypeNames.Add(CadObjectType.Polyline2D, "AcDb2dPolyline")           ' 3 / 4 dimesional
+            m_entityTypeNames.Add(CadObjectType.Polyline, "AcDbPolyline")       ' 2 dimesional
             m_entityTypeNames.Add(CadObjectType.Polyline3D, "AcDb3dPolyline")       ' 3 dimesional
             m_entityTypeNames.Add(CadObjectType.Multiline, "AcDbMLine")
 
@@ -207,8 +207,8 @@ Public Class CCadObjectTypes
             m_entityNameTypes.Add("AcDbBlockReference", CadObjectType.BlockRef)
             m_entityNameTypes.Add("AcDbLine", CadObjectType.Line)
 
-            m_entityNameTypes.Add("AcDbPolyline", CadObjectType.Polyline2D)
-            m_entityNameTypes.Add("AcDb2dPolyline", CadObjectType.Polyline)
+            m_entityNameTypes.Add("AcDbPolyline", CadObjectType.Polyline)
+            m_entityNameTypes.Add("AcDb2dPolyline", CadObjectType.Polyline2D)
             m_entityNameTypes.Add("AcDb3dPolyline", CadObjectType.Polyline3D)
 
             m_entityNameTypes.Add("AcDbMLine", CadObjectType.Multiline)

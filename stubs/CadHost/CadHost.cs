@@ -192,15 +192,25 @@ namespace CadHost
         static readonly System.Collections.Generic.HashSet<Form> activated = new System.Collections.Generic.HashSet<Form>();
 
         /// <summary>
-        /// Runs inside the message loop of an open dialog: a new dialog is activated as a desktop does when it shows; a
+        /// Runs inside the message loop of an open dialog: a dialog is activated as a desktop does each time it shows; a
         /// "dialog" line is posted to the top dialog, so that a box its action opens gets the next lines; at the end of the
         /// input the dialog is cancelled, as a user leaving would.
         /// </summary>
+        /// <summary>A dialog that closes is activated again when it is shown again.</summary>
+        static void Hidden(object sender, EventArgs e) { if (!((Form)sender).Visible) activated.Remove((Form)sender); }
+
         static void DialogTick()
         {
             var form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible && f.Modal);
             if (form == null || actionPending) return;
-            if (activated.Add(form)) { activated.RemoveWhere(f => f.IsDisposed); Invoke(form, "OnActivated", EventArgs.Empty); }
+            if (activated.Add(form))
+            {
+                // posted like a dialog line, so that a box the activation opens gets the next lines
+                activated.RemoveWhere(f => f.IsDisposed); form.VisibleChanged -= Hidden; form.VisibleChanged += Hidden;
+                actionPending = true;
+                form.BeginInvoke((Action)(() => { actionPending = false; Invoke(form, "OnActivated", EventArgs.Empty); }));
+                return;
+            }
             string line = input.TakeDialogLine();
             if (line == null)
             {

@@ -17,6 +17,8 @@ Public Class LegendJobsTests
     ' The CAD program of the test run (StartTests' one), as the add-in's CAD link (013) attaches once per process.
     Private ReadOnly m_cad As AcadApplication = StartTests.m_cad
     Private ReadOnly m_shown As New List(Of String)
+    ' Document ids of this test: the legend settings file outlives a test, so ids must not meet another test's contexts.
+    Private ReadOnly m_doc1 As String = Guid.NewGuid().ToString(), m_doc2 As String = Guid.NewGuid().ToString()
     Private ReadOnly m_answers As New Queue(Of Func(Of Form, Boolean))
     Private ReadOnly m_seen As New HashSet(Of Form)
     Private WithEvents m_timer As New Timer With {.Interval = 50}
@@ -107,8 +109,10 @@ Public Class LegendJobsTests
     ' ---- jobs ----
 
     <Fact>
-    Public Sub LegendItems_StepWise_RunsTheChosenSelection_AndKeepsTheContextForTheDrawing()
+    Public Sub LegendItems_StepWise_MakesItemsOfTheSelectedEntities_AndKeepsTheContextForTheDrawing()
         Dim doc As AcadDocument = NewDrawing()
+        ' An installation's library holds the legend template folder the options list.
+        Directory.CreateDirectory(Path.Combine(basMain.Config.Daten, "Vorlage"))
         ' First use in this drawing: the legend options are confirmed, then the user asks for the automatic selection.
         Answer(Of frmLegendenOptionen)(Sub(f) f.cmdOK.PerformClick())
         Answer(Of frmLegendenItems)(Sub(f) f.cmdAnalyzeSelect.PerformClick())
@@ -117,25 +121,38 @@ Public Class LegendJobsTests
         Assert.EndsWith("LegendPreviews", m_addin.PM_LegendPreviewPath())
         Assert.Empty(m_addin.PM_LegendItemsFigures())
         m_addin.PM_ClearLegendFigureRefs()
-        ' The CAD program runs the selection, then shows the editor again; OK closes it.
+        ' The editor opened on the new drawing without an error box.
+        Assert.All(m_shown, Sub(s) Assert.StartsWith("frm", s))
+        ' The CAD program runs the selection, then shows the editor again (activated as it shows), which lists the
+        ' drawing's two polylines on the lines page; OK closes it.
         Assert.NotNull(m_addin.PM_LegendItemsAction())
-        Answer(Of frmLegendenItems)(Sub(f) f.cmdOK.PerformClick())
+        Dim listed As Integer = -1
+        Answer(Of frmLegendenItems)(Sub(f)
+                                        f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                                        f.optGrdLin.PerformClick()
+                                        listed = f.dgvItems.Rows.Count
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
         Assert.Equal(CfrmLegenden.LegItemsAction.None, m_addin.PM_LegendItems())
         Assert.Null(m_addin.PM_LegendItemsAction())
 
-        Dim ctx As PMplusPropertiesDs.PropertyContextsRow = Assert.Single(Settings().GetPropertyContextRowsByDocId(DocId(doc)))
+        Dim prp As PropertyData = Settings()
+        Dim ctx As PMplusPropertiesDs.PropertyContextsRow = Assert.Single(prp.GetPropertyContextRowsByDocId(DocId(doc)))
         Assert.Equal(doc.FullName, ctx.Document)
+        Dim lines As String() = doc.ModelSpace.Cast(Of AcadEntity)().Select(Function(e) e.Handle).ToArray()
+        Assert.Equal(lines, ctx.GetPropertyItemsRows().Select(Function(r) r.Reference).OrderBy(Function(h) Convert.ToInt32(h, 16)).ToArray())
+        Assert.Equal(2, listed)
     End Sub
 
     <Fact>
     Public Sub LegendItems_WithPropertyData_TakesTheDrawingsOwnContext()
         Dim doc As AcadDocument = NewDrawing()
-        doc.SummaryInfo.AddCustomInfo("PMplusDocId", "doc-1")
+        doc.SummaryInfo.AddCustomInfo("PMplusDocId", m_doc1)
         ' The drawing names a context of another drawing as its last one; the editor takes the drawing's own.
         Dim prp As PropertyData = Settings()
         Dim other As Integer = -1, own As Integer = -1
-        prp.AddPropertyContext("Fremd", "doc-2", "/x/b.dwg", other)
-        prp.AddPropertyContext("Eigen", "doc-1", "/x/a.dwg", own)
+        prp.AddPropertyContext("Fremd", m_doc2, "/x/b.dwg", other)
+        prp.AddPropertyContext("Eigen", m_doc1, "/x/a.dwg", own)
         prp.WriteDefXml(basMain.Config.LegendSettingsFile)
         doc.SummaryInfo.AddCustomInfo("PMplusContextId", other.ToString)
         Dim shownContext As Object = Nothing
@@ -228,8 +245,8 @@ Public Class LegendJobsTests
         Dim prp As PropertyData = Settings()
         Dim id As Integer = -1
         Dim gone As Integer = -1
-        prp.AddPropertyContext("Vorhanden", "doc-1", kept, id)
-        prp.AddPropertyContext("Verwaist", "doc-2", Path.Combine(m_home, "weg.dwg"), gone)
+        prp.AddPropertyContext("Vorhanden", m_doc1, kept, id)
+        prp.AddPropertyContext("Verwaist", m_doc2, Path.Combine(m_home, "weg.dwg"), gone)
         prp.WriteDefXml(basMain.Config.LegendSettingsFile)
         Dim listed As Integer = 0
         Answer(Of frmLegendenContextCleanup)(Sub(f)
@@ -247,10 +264,10 @@ Public Class LegendJobsTests
     <Fact>
     Public Sub LegendUpdateDocNamen_DrawingSavedUnderANewName_ContextFollows()
         Dim doc As AcadDocument = NewDrawing()
-        doc.SummaryInfo.AddCustomInfo("PMplusDocId", "doc-1")
+        doc.SummaryInfo.AddCustomInfo("PMplusDocId", m_doc1)
         Dim prp As PropertyData = Settings()
         Dim id As Integer = -1
-        prp.AddPropertyContext("Elemente", "doc-1", Path.Combine(m_home, "alt.dwg"), id)
+        prp.AddPropertyContext("Elemente", m_doc1, Path.Combine(m_home, "alt.dwg"), id)
         prp.WriteDefXml(basMain.Config.LegendSettingsFile)
         Dim newName As String = Path.Combine(m_home, "neu.dwg")
         doc.SaveAs(newName)
