@@ -5676,11 +5676,11 @@ namespace Belnotor.Applications.PMplus.Data {
                 this.Columns.Add(this.columnDataStyle);
                 this.columnDataDataType = new global::System.Data.DataColumn("DataDataType", typeof(int), null, global::System.Data.MappingType.Element);
                 this.Columns.Add(this.columnDataDataType);
-                this.columnHeaderAlignment.DefaultValue = 0;
+                this.columnHeaderAlignment.DefaultValue = 10;
                 this.columnHeaderColor.DefaultValue = "ByLayer";
                 this.columnHeaderHeight.DefaultValue = 2.5D;
                 this.columnHeaderStyle.DefaultValue = "Standard";
-                this.columnDataAlignment.DefaultValue = 0;
+                this.columnDataAlignment.DefaultValue = 7;
                 this.columnDataColor.DefaultValue = "ByLayer";
                 this.columnDataHeight.DefaultValue = 2.5D;
                 this.columnDataStyle.DefaultValue = "Standard";

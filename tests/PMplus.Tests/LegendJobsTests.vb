@@ -174,7 +174,12 @@ Public Class LegendJobsTests
     Public Sub LegendTable_PickedCorner_InsertsTheTableWithAnAddedColumn()
         Dim doc As AcadDocument = NewDrawing()
         Dim columns As Integer = 0
-        Answer(Of frmLegendenTable)(Sub(f) f.cmdLocation.PerformClick())
+        Dim titleAlignment As String = Nothing
+        ' A required alignment box left empty would refuse the click (its validation) on a desktop.
+        Answer(Of frmLegendenTable)(Sub(f)
+                                        titleAlignment = f.cboTitleAlig.Text
+                                        f.cmdLocation.PerformClick()
+                                    End Sub)
         Answer(Of frmLegendenTable)(Sub(f)
                                         f.tabRows.SelectedIndex = 1
                                         f.lsbColumns.SelectedIndex = 0
@@ -187,6 +192,7 @@ Public Class LegendJobsTests
 
         Dim table As Object = doc.ModelSpace.Cast(Of AcadEntity)().Last()
         Assert.Equal("AcDbTable", table.ObjectName)
+        Assert.NotEmpty(titleAlignment)
         Assert.True(columns = 5, columns & ": " & String.Join("; ", m_shown))
         Assert.Equal(columns, CInt(table.Columns))
         Assert.Equal(200.0, CType(table.InsertionPoint, Double())(0))
