@@ -126,11 +126,15 @@ Public Class LegendJobsTests
         ' The CAD program runs the selection, then shows the editor again (activated as it shows), which lists the
         ' drawing's two polylines on the lines page; OK closes it.
         Assert.NotNull(m_addin.PM_LegendItemsAction())
-        Dim listed As Integer = -1
+        Dim listed As Integer = -1, zoomed As Double() = Nothing
         Answer(Of frmLegendenItems)(Sub(f)
                                         f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
                                         f.optGrdLin.PerformClick()
                                         listed = f.dgvItems.Rows.Count
+                                        ' With a zoom option, the selected rows' entities are zoomed to.
+                                        f.cboZoom.SelectedIndex = 1
+                                        For Each r As DataGridViewRow In f.dgvItems.Rows : r.Selected = True : Next
+                                        zoomed = CType(m_cad.ActiveDocument.GetVariable("VIEWCTR"), Double())
                                         f.cmdOK.PerformClick()
                                     End Sub)
         Assert.Equal(CfrmLegenden.LegItemsAction.None, m_addin.PM_LegendItems())
@@ -142,6 +146,7 @@ Public Class LegendJobsTests
         Dim lines As String() = doc.ModelSpace.Cast(Of AcadEntity)().Select(Function(e) e.Handle).ToArray()
         Assert.Equal(lines, ctx.GetPropertyItemsRows().Select(Function(r) r.Reference).OrderBy(Function(h) Convert.ToInt32(h, 16)).ToArray())
         Assert.Equal(2, listed)
+        Assert.Equal(New Double() {50, 30, 0}, zoomed)
     End Sub
 
     <Fact>
