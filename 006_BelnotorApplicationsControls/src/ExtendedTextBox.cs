@@ -884,18 +884,7 @@ namespace Belnotor.Applications.Controls
                     // "1.5".
                     if (!e.Cancel)
                     {
-                        if (m_inputType == ValueType.Integer)
-                        {
-                            // Convert.ToInt64 uses the current culture and rejects a decimal
-                            // point, so an Integer entry like "3.0" that passed the parse above
-                            // throws here.
-                            this.Text = Convert.ToInt64(this.Text).ToString();
-                        }
-                        else
-                        {
-                            this.Text = value.ToString(System.Globalization.CultureInfo.InvariantCulture);
-                        }
-
+                        this.Text = value.ToString(System.Globalization.CultureInfo.InvariantCulture);
                     }
 
                 }

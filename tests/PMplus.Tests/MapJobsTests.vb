@@ -57,6 +57,8 @@ Public Class MapJobsTests
         If m_handled.Add(dlg) Then AddHandler dlg.VisibleChanged, Sub(o, ev) If Not dlg.Visible Then m_handled.Remove(dlg)
         m_shown.Add(If(dlg.GetType().Name = "MessageBoxForm", "msg:" & MessageText(dlg), dlg.Name))
         dlg.BeginInvoke(Sub()
+                            ' Activated as a window manager would (Xvfb has none): the forms set themselves up in it.
+                            GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg, {EventArgs.Empty})
                             If m_answer Is Nothing OrElse Not m_answer(dlg) Then dlg.DialogResult = DialogResult.Cancel : dlg.Close()
                         End Sub)
     End Sub
@@ -122,6 +124,24 @@ Public Class MapJobsTests
         ' 250 x 90 with sheets of 100 x 50 overlapping by 20 (steps of 80 and 30): 3 columns and 3 rows, one layout each.
         Dim sheets As String() = m_doc.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name).Where(Function(n) n.StartsWith("BLATT")).ToArray()
         Assert.Equal(9, sheets.Length)
+    End Sub
+
+    <Fact>
+    Public Sub MapNumbers_TwoInsertsInOneRun()
+        Dim adds As Integer = 0
+        m_answer = Function(dlg)
+                       If dlg.Name <> "frmKartenbezeichnung" OrElse adds = 2 Then Return False
+                       adds += 1
+                       CType(dlg, frmKartenbezeichnung).cmdAdd.PerformClick()
+                       Return True
+                   End Function
+        ' The insertion point of each number, typed when the CAD program asks for it.
+        Typed("10,10", "20,20")
+        Assert.False(m_addin.PM_MapNumbers())
+
+        Dim numbers As AcadAttribute() = Space("Model").OfType(Of AcadAttribute)().ToArray()
+        Assert.Equal({20.0, 2.5}, {CType(numbers(1).InsertionPoint, Double())(0), numbers(1).Height})
+        Assert.Equal(2, numbers.Length)
     End Sub
 
     <Fact>
