@@ -1522,8 +1522,8 @@ errh:
                 ' PM_Coordinate_Symbol.dwg under the expected name.
                 If Not File.Exists(fName) Then
                     'the file is not available
-
-                    FileCopy(IO.Path.Combine(IO.Path.Combine(IO.Path.Combine(Environment.CurrentDirectory, "Support"), "Templates"), _
+                    Directory.CreateDirectory(folderName)
+                    FileCopy(IO.Path.Combine(IO.Path.Combine(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CDrawing).Assembly.Location), "Support"), "Templates"), _
                                              "PM_Coordinate_Symbol.dwg"), _
                              fName)
                 End If

@@ -16,6 +16,7 @@ Public Class MapJobsTests
     Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
     Private ReadOnly m_oldIn As TextReader = Console.In
+    Private ReadOnly m_oldDir As String = Environment.CurrentDirectory
     Private ReadOnly m_shown As New List(Of String)
     Private m_answer As Func(Of Form, Boolean)
     Private ReadOnly m_handled As New HashSet(Of Form)
@@ -25,6 +26,8 @@ Public Class MapJobsTests
 
     Public Sub New()
         Directory.CreateDirectory(m_home)
+        ' The CAD program is started from elsewhere than the add-in's folder.
+        Environment.CurrentDirectory = m_home
         Environment.SetEnvironmentVariable("HOME", m_home)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         ' The CAD link of 013 attaches once per process: the tests share the CAD program StartTests runs.
@@ -41,6 +44,7 @@ Public Class MapJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
         Console.SetIn(m_oldIn)
+        Environment.CurrentDirectory = m_oldDir
         Environment.SetEnvironmentVariable("HOME", m_oldHome)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
         Directory.Delete(m_home, True)
@@ -142,6 +146,32 @@ Public Class MapJobsTests
         Dim numbers As AcadAttribute() = Space("Model").OfType(Of AcadAttribute)().ToArray()
         Assert.Equal({20.0, 2.5}, {CType(numbers(1).InsertionPoint, Double())(0), numbers(1).Height})
         Assert.Equal(2, numbers.Length)
+    End Sub
+
+    <Fact>
+    Public Sub CoordinatesModel_PickedCorners_BackInTheForm_SymbolsDrawn()
+        Dim corners As String = Nothing
+        m_answer = Function(dlg)
+                       If dlg.Name <> "frmKoordinatenModel" Then Return False
+                       Dim f As frmKoordinatenModel = dlg
+                       If corners IsNot Nothing Then
+                           corners = String.Join(" ", f.txtEP1X.Text, f.txtEP1Y.Text, f.txtEP2X.Text, f.txtEP2Y.Text)
+                           f.cboDistance.Text = "100"
+                           f.cmdOK.PerformClick()
+                       Else
+                           corners = ""
+                           f.cmdSelect.PerformClick()
+                       End If
+                       Return True
+                   End Function
+        ' A library folder not made yet: the symbol drawing is copied there from the add-in's folder.
+        basMain.Config.Daten = Path.Combine(m_home, "Library")
+        ' The two corners, typed when "Wählen" asks for them.
+        Typed("0,0", "200,100")
+        m_addin.PM_CoordinatesModel()
+
+        Assert.Equal("0.0000 0.0000 200.0000 100.0000", corners)
+        Assert.Equal(6, Space("Model").OfType(Of AcadBlockReference)().Count())
     End Sub
 
     <Fact>
