@@ -191,7 +191,7 @@ namespace Belnotor.Applications.Controls
                 {
                     if (System.IO.File.Exists(m_file))
                     {
-                        Process.Start(m_file);
+                        StartDocument(m_file);
                         m_fileError = ErrorType.None;
                     }
                     else
@@ -214,6 +214,22 @@ namespace Belnotor.Applications.Controls
                 // Any exception, for example from Process.Start, is recorded as Error and not
                 // passed on.
                 m_fileError = ErrorType.Error;
+            }
+        }
+
+        /// <summary>
+        /// Opens a document or link with the desktop's program. Mono opens none itself, there
+        /// xdg-open does it. Without xdg-open this throws too, and the caller reports the failure.
+        /// </summary>
+        public static void StartDocument(string docFile)
+        {
+            try
+            {
+                Process.Start(docFile);
+            }
+            catch (System.ComponentModel.Win32Exception)
+            {
+                Process.Start("xdg-open", "\"" + docFile + "\"");
             }
         }
 

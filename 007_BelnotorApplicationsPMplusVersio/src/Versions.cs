@@ -396,7 +396,7 @@ namespace Belnotor.Applications.PMplus.Versions
                     // display in browser
                     if (IsWebLink(webInfoData.Url))
                     {
-                        StartDocument(webInfoData.Url);
+                        Helper.StartDocument(webInfoData.Url);
                     }
                 }
             }
@@ -405,23 +405,6 @@ namespace Belnotor.Applications.PMplus.Versions
                 res = true;
             }
             return res;
-        }
-
-        /// <summary>
-        /// Opens a document or link with the desktop's program. Mono opens none itself, there
-        /// xdg-open does it (as 018's Helper.StartDocument).
-        /// </summary>
-        internal static void StartDocument(string docFile)
-        {
-            try
-            {
-                Process.Start(docFile);
-            }
-            catch (System.ComponentModel.Win32Exception)
-            {
-                // Without xdg-open this throws too, and the caller reports the failure.
-                Process.Start("xdg-open", "\"" + docFile + "\"");
-            }
         }
 
         private static bool IsWebLink(string url)

@@ -155,7 +155,7 @@ namespace Belnotor.Applications.PMplus.Versions
                 {
                     string htmFile = Path.Combine(Path.GetTempPath(), "PMplusDownloads.htm");
                     File.WriteAllText(htmFile, this.m_htmDoc, System.Text.Encoding.UTF8);
-                    Versions.StartDocument(htmFile);
+                    Common.Helper.StartDocument(htmFile);
                 }
             }
             catch (Exception e)
@@ -210,7 +210,7 @@ namespace Belnotor.Applications.PMplus.Versions
         private void lblInternet_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
         {
             // Opens the homepage in the default browser.
-            Versions.StartDocument("http://www.downloads.example");
+            Common.Helper.StartDocument("http://www.downloads.example");
         }
 
         protected override void Dispose(bool disposing)

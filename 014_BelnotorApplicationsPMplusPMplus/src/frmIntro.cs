@@ -285,8 +285,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
           String xFile = Path.Combine(Application.StartupPath, this.m_startDocFile);
           if (File.Exists(xFile))
           {
-            System.Diagnostics.Process myProcess;
-            myProcess = System.Diagnostics.Process.Start(xFile);
+            ExtendedLabelMenuItem.StartDocument(xFile);
           }
         }
 
@@ -301,8 +300,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
             DialogResult xRes = MessageBox.Show(lblVideoQuest.Text + Environment.NewLine + Environment.NewLine + lblVideoQuest1.Text, this.lblVideoTitle.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question);
             if (xRes == DialogResult.Yes)
             {
-              System.Diagnostics.Process myProcess;
-              myProcess = System.Diagnostics.Process.Start(xFile);
+              ExtendedLabelMenuItem.StartDocument(xFile);
             }
           }
         }
@@ -443,17 +441,17 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
 
     private void lblEMail_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
     {
-      System.Diagnostics.Process.Start("mailto:info@engineering-office.example");
+      ExtendedLabelMenuItem.StartDocument("mailto:info@engineering-office.example");
     }
 
     private void lblInternet_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
     {
-      System.Diagnostics.Process.Start("http://www.engineering-office.example");
+      ExtendedLabelMenuItem.StartDocument("http://www.engineering-office.example");
     }
 
     private void StartHomepage()
     {
-      System.Diagnostics.Process.Start("http://www.engineering-office.example");
+      ExtendedLabelMenuItem.StartDocument("http://www.engineering-office.example");
     }
 
     private void mnuDocLicense_Click(object sender, EventArgs e)
@@ -513,7 +511,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
 
 
     /// <summary>
-    /// Unlike OpenStartFiles, this has no try block, so an exception from Process.Start reaches the
+    /// Unlike OpenStartFiles, this has no try block, so an exception from StartDocument reaches the
     /// caller.
     /// </summary>
     private void OpenStartInfo()
@@ -523,8 +521,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
         String xFile = Path.Combine(Application.StartupPath, this.m_startDocFile);
         if (File.Exists(xFile))
         {
-          System.Diagnostics.Process myProcess;
-          myProcess = System.Diagnostics.Process.Start(xFile);
+          ExtendedLabelMenuItem.StartDocument(xFile);
         }
       }
 

@@ -3,6 +3,7 @@ using System.Drawing;
 using System.IO;
 using System.Resources;
 using System.Windows.Forms;
+using Belnotor.Applications.Controls;
 
 namespace Belnotor.Applications.PMplus.PMplusIntro
 {
@@ -78,12 +79,12 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
 
     private void cmdVideo_Click(object sender, EventArgs e)
     {
-      System.Diagnostics.Process.Start(m_videoFile);
+      ExtendedLabelMenuItem.StartDocument(m_videoFile);
     }
 
     private void lnkInfo_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
     {
-      System.Diagnostics.Process.Start(m_infoLink);
+      ExtendedLabelMenuItem.StartDocument(m_infoLink);
     }
   }
 }

@@ -179,21 +179,11 @@ namespace Belnotor.Applications.PMplus.Common
         /// --------------------------------------------------------
         /// <summary>
         /// Dokument (Datei oder URI) mit dem Programm des Desktops öffnen.
-        /// Mono öffnet Dateien nicht selbst, dort übernimmt xdg-open.
+        /// Mono öffnet Dateien nicht selbst, dort übernimmt xdg-open (006 ExtendedLabelMenuItem).
         /// </summary>
         public static void StartDocument(string docFile)
         {
-            try
-            {
-                Process docView = new Process();
-                docView.StartInfo.FileName = docFile;
-                docView.Start();
-            }
-            catch (System.ComponentModel.Win32Exception)
-            {
-                // Without xdg-open this throws too, and the caller reports the failure.
-                Process.Start("xdg-open", "\"" + docFile + "\"");
-            }
+            Belnotor.Applications.Controls.ExtendedLabelMenuItem.StartDocument(docFile);
         }
 
         /// --------------------------------------------------------

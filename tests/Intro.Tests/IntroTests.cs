@@ -14,16 +14,15 @@ namespace Belnotor.Applications.PMplus.PMplusIntro.Tests
         private readonly string m_oldDir = Environment.CurrentDirectory;
 
         // An installation folder as the start page reads it: IntroConfig.xml in the current
-        // directory, and the document and video it names. Both are small scripts that log their
-        // start, since there is no viewer here.
+        // directory, and the document and video it names. Mono opens neither itself, so the
+        // desktop's opener (xdg-open, on the PATH) is a script that logs the name it is given.
         public IntroTests()
         {
             Directory.CreateDirectory(m_dir);
-            foreach (var name in new[] { "Start.pdf", "Intro.mp4" })
-            {
-                File.WriteAllText(Path.Combine(m_dir, name), "#!/bin/sh\necho " + name + " >> \"" + Log + "\"\n");
-                System.Diagnostics.Process.Start("chmod", "+x " + Path.Combine(m_dir, name)).WaitForExit();
-            }
+            foreach (var name in new[] { "Start.pdf", "Intro.mp4" }) File.WriteAllText(Path.Combine(m_dir, name), name);
+            File.WriteAllText(Path.Combine(m_dir, "xdg-open"), "#!/bin/sh\nbasename \"$1\" >> \"" + Log + "\"\n");
+            System.Diagnostics.Process.Start("chmod", "+x " + Path.Combine(m_dir, "xdg-open")).WaitForExit();
+            Environment.SetEnvironmentVariable("PATH", m_dir + ":" + Environment.GetEnvironmentVariable("PATH"));
             File.WriteAllText(Path.Combine(m_dir, "IntroConfig.xml"),
                 "<intro><app name=\"BricsCAD\"/><version name=\"V1\" setupfile=\"" + m_dir + "/Setup.exe\" configfile=\"" + m_dir + "/Config.exe\"/>" +
                 "<item name=\"10101\" file=\"" + m_dir + "/Start.pdf\"/><item name=\"10104\" file=\"#\"/>" +
