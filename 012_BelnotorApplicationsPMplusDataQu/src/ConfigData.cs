@@ -456,39 +456,36 @@ namespace Belnotor.Applications.PMplus.DataQuery
         //L = ID to left
         private bool FormatTextValue(string dataFormat, ref string numStrValue)
         {
-            // The markers are searched for in the value itself, not in dataFormat. A match at
-            // index 0 is ignored because each test uses "> 0".
             bool err = false;
             try
             {
                 if (dataFormat.Length > 1)
                 {
-                    if(numStrValue.IndexOf("UC") > 0)
+                    if(dataFormat.IndexOf("UC") > 0)
                     {
                         numStrValue = numStrValue.ToUpper();
                     }
-                    if (numStrValue.IndexOf("LC") > 0)
+                    if (dataFormat.IndexOf("LC") > 0)
                     {
                         numStrValue = numStrValue.ToLower();
                     }
-                    // Only an "S" after position 0 starts the cut. The text before the first S is
-                    // dropped.
-                    int ndxStart = numStrValue.IndexOf("S");
+                    // An "S" after the type letter starts the cut: the text before its position in
+                    // the format is dropped.
+                    int ndxStart = dataFormat.IndexOf("S");
                     if ( ndxStart > 0)
                     {
-                        int ndxEnd = numStrValue.IndexOf("L");
+                        int ndxEnd = dataFormat.IndexOf("L");
                         if(ndxEnd > -1)
                         {
-                            if(numStrValue.IndexOf("LC") == ndxEnd)
+                            if(dataFormat.IndexOf("LC") == ndxEnd)
                             {
                                 ndxEnd = -1;
                             }
                             else
                             {
-                                // Searching from index 3 skips an "L" that is part of the leading
-                                // text. The end index is then applied to the already shortened
-                                // string.
-                                ndxEnd = numStrValue.IndexOf("L", 3);
+                                // Searching from index 3 skips an "L" in the format's first characters.
+                                // The end index is then applied to the already shortened string.
+                                ndxEnd = dataFormat.IndexOf("L", 3);
                             }
                         }
                         if(ndxStart > -1)

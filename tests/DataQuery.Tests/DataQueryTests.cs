@@ -207,9 +207,10 @@ namespace Belnotor.Applications.PMplus.DataQuery.Tests
         public void ValuesAreFormattedByTheirDataType()
         {
             var res = RunQueries(Q(1, 1, "", m_mdb, "Flurstuecke", "Erfasst=#4/7/2021#"),
-                F(1, "Flaeche", 0, "", "DBTYPE_R8#N0.0"), F(1, "Erfasst", 0, "", "DBTYPE_DATE#Ddd.MM.yyyy"), F(1, "Nummer", 0, "", "DBTYPE_WVARCHAR#N0"));
+                F(1, "Flaeche", 0, "", "DBTYPE_R8#N0.0"), F(1, "Erfasst", 0, "", "DBTYPE_DATE#Ddd.MM.yyyy"), F(1, "Nummer", 0, "", "DBTYPE_WVARCHAR#N0"),
+                Q(2, 1, "", m_mdb, "Flurstuecke", "Nummer='12/4'"), F(2, "Eigentuemer", 0, "", "DBTYPE_WVARCHAR#CUC"));
 
-            Assert.Equal(new[] { "1:0 " + 1523.456.ToString("0.0") + " 07.04.2021 12/3" }, res);
+            Assert.Equal(new[] { "1:0 " + 1523.456.ToString("0.0") + " 07.04.2021 12/3", "2:0 O'HARA, SEAN" }, res);
         }
     }
 }
