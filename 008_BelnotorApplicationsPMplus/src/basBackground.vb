@@ -9,6 +9,9 @@ Module basBackground
     ''' </summary>
     Public Function StartOptionWorker() As Boolean
         StartOptionWorker = False
+        ' Mono's Windows Forms and GDI+ are not safe for a form built on a second thread beside the
+        ' dialogs of the CAD thread (native crash): there the form is built when it is opened.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Return False
         Try
             ' NOTE: asynchronous call of optionen, because performance
             m_bgWorker = New System.ComponentModel.BackgroundWorker

@@ -268,11 +268,14 @@ namespace CadHost
         static void SetCell(DataGridView g, int row, string column, string value)
         {
             var col = g.Columns.Cast<DataGridViewColumn>().FirstOrDefault(c => c.Name == column || c.HeaderText == column) ?? g.Columns[int.Parse(column)];
-            g.CurrentCell = g.Rows[row].Cells[col.Index];
+            var cell = g.Rows[row].Cells[col.Index];
+            g.CurrentCell = cell;
             if (value == null) return;
-            if (g.BeginEdit(true) && g.EditingControl != null) g.EditingControl.Text = value;
-            else g.CurrentCell.Value = g.CurrentCell is DataGridViewCheckBoxCell ? (object)(value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase)) : value;
+            if (cell is DataGridViewCheckBoxCell) cell.Value = value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase);
+            else if (g.BeginEdit(true) && g.EditingControl != null) g.EditingControl.Text = value;
+            else cell.Value = value;
             g.EndEdit();
+            if (g.DataSource != null) g.BindingContext[g.DataSource, g.DataMember].EndCurrentEdit();
         }
 
         /// <summary>What the listing shows of a control: its text, and the items a user can choose; null for a control it leaves out.</summary>
