@@ -291,7 +291,7 @@ namespace Autodesk.AutoCAD.Interop.Common
     public class AcadLayersClass : AcadSymbolTableClass<AcadLayer>, AcadLayers
     {
         public AcadLayersClass() : base("Layers") { }
-        public AcadLayer Add(string Name) => AddNamed("AcDbLayerTableRecord", Name);
+        public AcadLayer Add(string Name) => string.IsNullOrEmpty(Name) ? throw Fail("Invalid input") : AddNamed("AcDbLayerTableRecord", Name);
     }
     public class AcadLineTypesClass : AcadSymbolTableClass<AcadLineType>, AcadLineTypes
     {

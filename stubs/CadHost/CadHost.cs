@@ -192,7 +192,7 @@ namespace CadHost
         static readonly System.Collections.Generic.HashSet<Form> activated = new System.Collections.Generic.HashSet<Form>();
 
         /// <summary>
-        /// Runs inside the message loop of an open dialog: a new dialog is activated as a desktop does when it shows; a
+        /// Runs inside the message loop of an open dialog: a dialog is activated each time it shows, as on a desktop; a
         /// "dialog" line is posted to the top dialog, so that a box its action opens gets the next lines; at the end of the
         /// input the dialog is cancelled, as a user leaving would.
         /// </summary>
@@ -200,7 +200,15 @@ namespace CadHost
         {
             var form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible && f.Modal);
             if (form == null || actionPending) return;
-            if (activated.Add(form)) { activated.RemoveWhere(f => f.IsDisposed); Invoke(form, "OnActivated", EventArgs.Empty); }
+            if (activated.Add(form))
+            {
+                activated.RemoveWhere(f => f.IsDisposed);
+                form.VisibleChanged += (s, e) => { if (!form.Visible) activated.Remove(form); };
+                // Posted, as the dialog lines are: a box that the activation opens gets its own loop and the next lines.
+                actionPending = true;
+                form.BeginInvoke((Action)(() => { actionPending = false; Invoke(form, "OnActivated", EventArgs.Empty); }));
+                return;
+            }
             string line = input.TakeDialogLine();
             if (line == null)
             {

@@ -149,7 +149,7 @@ Public Class MapJobsTests
     End Sub
 
     <Fact>
-    Public Sub CoordinatesModel_PickedCorners_BackInTheForm_SymbolsDrawn()
+    Public Sub CoordinatesModel_PickedCorners_BackInTheForm_SymbolsAndTextsDrawn()
         Dim corners As String = Nothing
         m_answer = Function(dlg)
                        If dlg.Name <> "frmKoordinatenModel" Then Return False
@@ -171,7 +171,26 @@ Public Class MapJobsTests
         m_addin.PM_CoordinatesModel()
 
         Assert.Equal("0.0000 0.0000 200.0000 100.0000", corners)
-        Assert.Equal(6, Space("Model").OfType(Of AcadBlockReference)().Count())
+        Assert.Equal(6, Space("Model").OfType(Of AcadBlockReference)().Count(Function(b) b.XScaleFactor > 0))
+
+        ' Texts over the symbols chosen in a window: east value (RW) right above, north value (HW) left below.
+        m_answer = Function(dlg)
+                       If dlg.Name <> "frmKoordinatenModel" OrElse corners Is Nothing Then Return False
+                       Dim f As frmKoordinatenModel = dlg
+                       f.optText.Checked = True
+                       f.chkRWRO.Checked = True
+                       f.chkHWLU.Checked = True
+                       f.cmdOK.PerformClick()
+                       corners = Nothing
+                       Return True
+                   End Function
+        Typed("-10,-10 150,150")
+        m_addin.PM_CoordinatesModel()
+
+        ' Four symbols in the window, each with its east (turned) and north value, of a height one can see.
+        Dim labels As String() = Space("Model").OfType(Of AcadText)().Where(Function(t) t.Height > 0).Select(Function(t) String.Join(",", CType(t.InsertionPoint, Double())) & If(t.Rotation = 0, " HW ", " RW ") & t.TextString).ToArray()
+        Assert.Equal(8, labels.Length)
+        Assert.Equal({"100,0,0 RW 100", "100,0,0 HW 0"}, labels.Where(Function(l) l.StartsWith("100,0,0 ")).OrderBy(Function(l) l.Contains("HW")))
     End Sub
 
     <Fact>
