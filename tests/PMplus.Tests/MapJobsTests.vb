@@ -194,6 +194,54 @@ Public Class MapJobsTests
     End Sub
 
     <Fact>
+    Public Sub MapWizard_PolygonArea_SheetsRenamedAndDeletedOnTheManagePage()
+        AddTemplateLayout("Vorlage")
+        ' An L-shaped area 260 x 110: of the 3 x 3 sheets (100 x 50, overlap 20) over its bounds the top right one lies outside it.
+        Dim area As AcadLWPolyline = m_doc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 260, 0, 260, 55, 120, 55, 120, 110, 0, 110})
+        area.Closed = True
+        m_answer = Function(dlg)
+                       Select Case dlg.Name
+                           Case "frmWizTemplatePageKS"
+                               CType(dlg, frmWizTemplatePageKS).lstViewports.Items(0).Selected = True
+                           Case "frmWizAreaPageKS"
+                               Dim f As frmWizAreaPageKS = dlg
+                               If Not f.chkPoly.Checked Then f.cmdPolyine.PerformClick() : Return True
+                           Case "frmWizCeateMapsPageKS"
+                               Dim f As frmWizCeateMapsPageKS = dlg
+                               f.txtLap.Text = "20"
+                               f.txtLayoutName.Text = "Blatt"
+                           Case "frmWizManageMapsPageKS"
+                               Dim grid As DataGridView = CType(dlg, frmWizManageMapsPageKS).dgvMaps
+                               ' The second sheet renamed in its cell, the first one deleted with the Delete key (and Yes).
+                               grid.CurrentCell = grid.Rows(1).Cells("maplayout")
+                               grid.BeginEdit(True)
+                               grid.EditingControl.Text = "Nord"
+                               grid.EndEdit()
+                               grid.CurrentCell = grid.Rows(0).Cells("maplayout")
+                               grid.Rows(0).Selected = True
+                               GetType(DataGridView).GetMethod("ProcessDataGridViewKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Delete)})
+                           Case "MessageBoxForm"
+                               dlg.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.Yes).PerformClick()
+                               Return True
+                           Case "frmWizStartpageKS"
+                           Case "frmWizMapsEndPageKS"
+                               CType(dlg, frmWizMapsEndPageKS).WizardControl.CancelButton.PerformClick()
+                               Return True
+                           Case Else
+                               Return False
+                       End Select
+                       CType(dlg.Controls("WizardControl"), Object).NextButton.PerformClick()
+                       Return True
+                   End Function
+        ' The area polyline, picked by its handle.
+        Typed(area.Handle)
+        m_addin.PM_MapWizard()
+
+        Dim sheets As String() = m_doc.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name).Where(Function(n) n.StartsWith("BLATT") OrElse n = "Nord").ToArray()
+        Assert.Equal({"Nord", "BLATT3", "BLATT4", "BLATT5", "BLATT6", "BLATT7", "BLATT8"}, sheets)
+    End Sub
+
+    <Fact>
     Public Sub CoordinatesLayout_ShowsNotAvailable()
         m_addin.PM_CoordinatesLayout()
         Assert.Equal({"msg:Not available!"}, m_shown.ToArray())
