@@ -189,18 +189,24 @@ namespace CadHost
         }
 
         static bool actionPending;
-        static readonly System.Collections.Generic.HashSet<Form> activated = new System.Collections.Generic.HashSet<Form>();
+        static Form active;
 
         /// <summary>
-        /// Runs inside the message loop of an open dialog: a new dialog is activated as a desktop does when it shows; a
-        /// "dialog" line is posted to the top dialog, so that a box its action opens gets the next lines; at the end of the
-        /// input the dialog is cancelled, as a user leaving would.
+        /// Runs inside the message loop of an open dialog: the top dialog is activated as on a desktop, each time it shows
+        /// and when a box over it closes; a "dialog" line is posted to it, so that a box its action opens gets the next
+        /// lines; at the end of the input the dialog is cancelled, as a user leaving would.
         /// </summary>
         static void DialogTick()
         {
             var form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible && f.Modal);
             if (form == null || actionPending) return;
-            if (activated.Add(form)) { activated.RemoveWhere(f => f.IsDisposed); Invoke(form, "OnActivated", EventArgs.Empty); }
+            if (form != active)
+            {
+                active = form;
+                form.VisibleChanged -= Hidden;
+                form.VisibleChanged += Hidden;
+                Invoke(form, "OnActivated", EventArgs.Empty);
+            }
             string line = input.TakeDialogLine();
             if (line == null)
             {
@@ -214,6 +220,11 @@ namespace CadHost
                 try { DialogAction(form, Split(line).Skip(1).ToArray()); }
                 catch (Exception ex) { Console.WriteLine("Error: " + (ex is TargetInvocationException && ex.InnerException != null ? ex.InnerException : ex).Message); }
             }));
+        }
+
+        static void Hidden(object form, EventArgs e)
+        {
+            if (!((Form)form).Visible && active == form) active = null;
         }
 
         static void DialogAction(Form form, string[] parts)
