@@ -189,21 +189,22 @@ namespace CadHost
         }
 
         static bool actionPending;
-        static readonly System.Collections.Generic.HashSet<Form> activated = new System.Collections.Generic.HashSet<Form>();
+        static Form active;
 
         /// <summary>
-        /// Runs inside the message loop of an open dialog: a dialog is activated each time it shows, as on a desktop; a
-        /// "dialog" line is posted to the top dialog, so that a box its action opens gets the next lines; at the end of the
-        /// input the dialog is cancelled, as a user leaving would.
+        /// Runs inside the message loop of an open dialog: the top dialog is activated as on a desktop, each time it shows
+        /// and when a box over it closes; a "dialog" line is posted to it, so that a box its action opens gets the next
+        /// lines; at the end of the input the dialog is cancelled, as a user leaving would.
         /// </summary>
         static void DialogTick()
         {
             var form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible && f.Modal);
             if (form == null || actionPending) return;
-            if (activated.Add(form))
+            if (form != active)
             {
-                activated.RemoveWhere(f => f.IsDisposed);
-                form.VisibleChanged += (s, e) => { if (!form.Visible) activated.Remove(form); };
+                active = form;
+                form.VisibleChanged -= Hidden;
+                form.VisibleChanged += Hidden;
                 // Posted, as the dialog lines are: a box that the activation opens gets its own loop and the next lines.
                 actionPending = true;
                 form.BeginInvoke((Action)(() => { actionPending = false; Invoke(form, "OnActivated", EventArgs.Empty); }));
@@ -222,6 +223,11 @@ namespace CadHost
                 try { DialogAction(form, Split(line).Skip(1).ToArray()); }
                 catch (Exception ex) { Console.WriteLine("Error: " + (ex is TargetInvocationException && ex.InnerException != null ? ex.InnerException : ex).Message); }
             }));
+        }
+
+        static void Hidden(object form, EventArgs e)
+        {
+            if (!((Form)form).Visible && active == form) active = null;
         }
 
         static void DialogAction(Form form, string[] parts)
