@@ -189,24 +189,23 @@ namespace CadHost
         }
 
         static bool actionPending;
-        static readonly System.Collections.Generic.HashSet<Form> activated = new System.Collections.Generic.HashSet<Form>();
+        static Form active;
 
         /// <summary>
-        /// Runs inside the message loop of an open dialog: a dialog is activated as a desktop does each time it shows; a
-        /// "dialog" line is posted to the top dialog, so that a box its action opens gets the next lines; at the end of the
-        /// input the dialog is cancelled, as a user leaving would.
+        /// Runs inside the message loop of an open dialog: the top dialog is activated as on a desktop, each time it shows
+        /// and when a box over it closes; a "dialog" line is posted to it, so that a box its action opens gets the next
+        /// lines; at the end of the input the dialog is cancelled, as a user leaving would.
         /// </summary>
-        /// <summary>A dialog that closes is activated again when it is shown again.</summary>
-        static void Hidden(object sender, EventArgs e) { if (!((Form)sender).Visible) activated.Remove((Form)sender); }
-
         static void DialogTick()
         {
             var form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Visible && f.Modal);
             if (form == null || actionPending) return;
-            if (activated.Add(form))
+            if (form != active)
             {
-                // posted like a dialog line, so that a box the activation opens gets the next lines
-                activated.RemoveWhere(f => f.IsDisposed); form.VisibleChanged -= Hidden; form.VisibleChanged += Hidden;
+                active = form;
+                form.VisibleChanged -= Hidden;
+                form.VisibleChanged += Hidden;
+                // Posted, as the dialog lines are: a box that the activation opens gets its own loop and the next lines.
                 actionPending = true;
                 form.BeginInvoke((Action)(() => { actionPending = false; Invoke(form, "OnActivated", EventArgs.Empty); }));
                 return;
@@ -224,6 +223,11 @@ namespace CadHost
                 try { DialogAction(form, Split(line).Skip(1).ToArray()); }
                 catch (Exception ex) { Console.WriteLine("Error: " + (ex is TargetInvocationException && ex.InnerException != null ? ex.InnerException : ex).Message); }
             }));
+        }
+
+        static void Hidden(object form, EventArgs e)
+        {
+            if (!((Form)form).Visible && active == form) active = null;
         }
 
         static void DialogAction(Form form, string[] parts)
@@ -278,11 +282,14 @@ namespace CadHost
         static void SetCell(DataGridView g, int row, string column, string value)
         {
             var col = g.Columns.Cast<DataGridViewColumn>().FirstOrDefault(c => c.Name == column || c.HeaderText == column) ?? g.Columns[int.Parse(column)];
-            g.CurrentCell = g.Rows[row].Cells[col.Index];
+            var cell = g.Rows[row].Cells[col.Index];
+            g.CurrentCell = cell;
             if (value == null) return;
-            if (g.BeginEdit(true) && g.EditingControl != null) g.EditingControl.Text = value;
-            else g.CurrentCell.Value = g.CurrentCell is DataGridViewCheckBoxCell ? (object)(value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase)) : value;
+            if (cell is DataGridViewCheckBoxCell) cell.Value = value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase);
+            else if (g.BeginEdit(true) && g.EditingControl != null) g.EditingControl.Text = value;
+            else cell.Value = value;
             g.EndEdit();
+            if (g.DataSource != null) g.BindingContext[g.DataSource, g.DataMember].EndCurrentEdit();
         }
 
         /// <summary>What the listing shows of a control: its text, and the items a user can choose; null for a control it leaves out.</summary>

@@ -16,6 +16,7 @@ Public Class MapJobsTests
     Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
     Private ReadOnly m_oldIn As TextReader = Console.In
+    Private ReadOnly m_oldDir As String = Environment.CurrentDirectory
     Private ReadOnly m_shown As New List(Of String)
     Private m_answer As Func(Of Form, Boolean)
     Private ReadOnly m_handled As New HashSet(Of Form)
@@ -25,6 +26,8 @@ Public Class MapJobsTests
 
     Public Sub New()
         Directory.CreateDirectory(m_home)
+        ' The CAD program is started from elsewhere than the add-in's folder.
+        Environment.CurrentDirectory = m_home
         Environment.SetEnvironmentVariable("HOME", m_home)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         ' The CAD link of 013 attaches once per process: the tests share the CAD program StartTests runs.
@@ -41,6 +44,7 @@ Public Class MapJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
         Console.SetIn(m_oldIn)
+        Environment.CurrentDirectory = m_oldDir
         Environment.SetEnvironmentVariable("HOME", m_oldHome)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
         Directory.Delete(m_home, True)
@@ -57,6 +61,8 @@ Public Class MapJobsTests
         If m_handled.Add(dlg) Then AddHandler dlg.VisibleChanged, Sub(o, ev) If Not dlg.Visible Then m_handled.Remove(dlg)
         m_shown.Add(If(dlg.GetType().Name = "MessageBoxForm", "msg:" & MessageText(dlg), dlg.Name))
         dlg.BeginInvoke(Sub()
+                            ' Activated as a window manager would (Xvfb has none): the forms set themselves up in it.
+                            GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg, {EventArgs.Empty})
                             If m_answer Is Nothing OrElse Not m_answer(dlg) Then dlg.DialogResult = DialogResult.Cancel : dlg.Close()
                         End Sub)
     End Sub
@@ -122,6 +128,117 @@ Public Class MapJobsTests
         ' 250 x 90 with sheets of 100 x 50 overlapping by 20 (steps of 80 and 30): 3 columns and 3 rows, one layout each.
         Dim sheets As String() = m_doc.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name).Where(Function(n) n.StartsWith("BLATT")).ToArray()
         Assert.Equal(9, sheets.Length)
+    End Sub
+
+    <Fact>
+    Public Sub MapNumbers_TwoInsertsInOneRun()
+        Dim adds As Integer = 0
+        m_answer = Function(dlg)
+                       If dlg.Name <> "frmKartenbezeichnung" OrElse adds = 2 Then Return False
+                       adds += 1
+                       CType(dlg, frmKartenbezeichnung).cmdAdd.PerformClick()
+                       Return True
+                   End Function
+        ' The insertion point of each number, typed when the CAD program asks for it.
+        Typed("10,10", "20,20")
+        Assert.False(m_addin.PM_MapNumbers())
+
+        Dim numbers As AcadAttribute() = Space("Model").OfType(Of AcadAttribute)().ToArray()
+        Assert.Equal({20.0, 2.5}, {CType(numbers(1).InsertionPoint, Double())(0), numbers(1).Height})
+        Assert.Equal(2, numbers.Length)
+    End Sub
+
+    <Fact>
+    Public Sub CoordinatesModel_PickedCorners_BackInTheForm_SymbolsAndTextsDrawn()
+        Dim corners As String = Nothing
+        m_answer = Function(dlg)
+                       If dlg.Name <> "frmKoordinatenModel" Then Return False
+                       Dim f As frmKoordinatenModel = dlg
+                       If corners IsNot Nothing Then
+                           corners = String.Join(" ", f.txtEP1X.Text, f.txtEP1Y.Text, f.txtEP2X.Text, f.txtEP2Y.Text)
+                           f.cboDistance.Text = "100"
+                           f.cmdOK.PerformClick()
+                       Else
+                           corners = ""
+                           f.cmdSelect.PerformClick()
+                       End If
+                       Return True
+                   End Function
+        ' A library folder not made yet: the symbol drawing is copied there from the add-in's folder.
+        basMain.Config.Daten = Path.Combine(m_home, "Library")
+        ' The two corners, typed when "Wählen" asks for them.
+        Typed("0,0", "200,100")
+        m_addin.PM_CoordinatesModel()
+
+        Assert.Equal("0.0000 0.0000 200.0000 100.0000", corners)
+        Assert.Equal(6, Space("Model").OfType(Of AcadBlockReference)().Count(Function(b) b.XScaleFactor > 0))
+
+        ' Texts over the symbols chosen in a window: east value (RW) right above, north value (HW) left below.
+        m_answer = Function(dlg)
+                       If dlg.Name <> "frmKoordinatenModel" OrElse corners Is Nothing Then Return False
+                       Dim f As frmKoordinatenModel = dlg
+                       f.optText.Checked = True
+                       f.chkRWRO.Checked = True
+                       f.chkHWLU.Checked = True
+                       f.cmdOK.PerformClick()
+                       corners = Nothing
+                       Return True
+                   End Function
+        Typed("-10,-10 150,150")
+        m_addin.PM_CoordinatesModel()
+
+        ' Four symbols in the window, each with its east (turned) and north value, of a height one can see.
+        Dim labels As String() = Space("Model").OfType(Of AcadText)().Where(Function(t) t.Height > 0).Select(Function(t) String.Join(",", CType(t.InsertionPoint, Double())) & If(t.Rotation = 0, " HW ", " RW ") & t.TextString).ToArray()
+        Assert.Equal(8, labels.Length)
+        Assert.Equal({"100,0,0 RW 100", "100,0,0 HW 0"}, labels.Where(Function(l) l.StartsWith("100,0,0 ")).OrderBy(Function(l) l.Contains("HW")))
+    End Sub
+
+    <Fact>
+    Public Sub MapWizard_PolygonArea_SheetsRenamedAndDeletedOnTheManagePage()
+        AddTemplateLayout("Vorlage")
+        ' An L-shaped area 260 x 110: of the 3 x 3 sheets (100 x 50, overlap 20) over its bounds the top right one lies outside it.
+        Dim area As AcadLWPolyline = m_doc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 260, 0, 260, 55, 120, 55, 120, 110, 0, 110})
+        area.Closed = True
+        m_answer = Function(dlg)
+                       Select Case dlg.Name
+                           Case "frmWizTemplatePageKS"
+                               CType(dlg, frmWizTemplatePageKS).lstViewports.Items(0).Selected = True
+                           Case "frmWizAreaPageKS"
+                               Dim f As frmWizAreaPageKS = dlg
+                               If Not f.chkPoly.Checked Then f.cmdPolyine.PerformClick() : Return True
+                           Case "frmWizCeateMapsPageKS"
+                               Dim f As frmWizCeateMapsPageKS = dlg
+                               f.txtLap.Text = "20"
+                               f.txtLayoutName.Text = "Blatt"
+                           Case "frmWizManageMapsPageKS"
+                               Dim grid As DataGridView = CType(dlg, frmWizManageMapsPageKS).dgvMaps
+                               ' The second sheet renamed in its cell, the first one deleted with the Delete key (and Yes).
+                               grid.CurrentCell = grid.Rows(1).Cells("maplayout")
+                               grid.BeginEdit(True)
+                               grid.EditingControl.Text = "Nord"
+                               grid.EndEdit()
+                               grid.CurrentCell = grid.Rows(0).Cells("maplayout")
+                               grid.Rows(0).Selected = True
+                               GetType(DataGridView).GetMethod("ProcessDataGridViewKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Delete)})
+                           Case "MessageBoxForm"
+                               dlg.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.Yes).PerformClick()
+                               Return True
+                           Case "frmWizStartpageKS"
+                           Case "frmWizMapsEndPageKS"
+                               CType(dlg, frmWizMapsEndPageKS).WizardControl.CancelButton.PerformClick()
+                               Return True
+                           Case Else
+                               Return False
+                       End Select
+                       CType(dlg.Controls("WizardControl"), Object).NextButton.PerformClick()
+                       Return True
+                   End Function
+        ' The area polyline, picked by its handle.
+        Typed(area.Handle)
+        m_addin.PM_MapWizard()
+
+        Dim sheets As String() = m_doc.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name).Where(Function(n) n.StartsWith("BLATT") OrElse n = "Nord").ToArray()
+        Assert.Equal({"Nord", "BLATT3", "BLATT4", "BLATT5", "BLATT6", "BLATT7", "BLATT8"}, sheets)
     End Sub
 
     <Fact>
