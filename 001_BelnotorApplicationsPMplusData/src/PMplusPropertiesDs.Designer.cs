@@ -3406,6 +3406,8 @@ namespace Belnotor.Applications.PMplus.Data {
             
             private global::System.Data.DataColumn columnItemCaption;
             
+            private global::System.Data.DataColumn columnItemText;
+            
             private global::System.Data.DataColumn columnItemRectangle;
             
             internal PropertyItemsDataTable() {
@@ -3579,6 +3581,12 @@ namespace Belnotor.Applications.PMplus.Data {
                 }
             }
             
+            public global::System.Data.DataColumn ItemTextColumn {
+                get {
+                    return this.columnItemText;
+                }
+            }
+            
             public global::System.Data.DataColumn ItemRectangleColumn {
                 get {
                     return this.columnItemRectangle;
@@ -3626,6 +3634,7 @@ namespace Belnotor.Applications.PMplus.Data {
                         string Reference, 
                         string FigureReference, 
                         string ItemCaption, 
+                        string ItemText, 
                         bool ItemRectangle) {
                 PropertyItemsRow rowPropertyItemsRow = ((PropertyItemsRow)(this.NewRow()));
                 rowPropertyItemsRow.ItemArray = new object[] {
@@ -3652,6 +3661,7 @@ namespace Belnotor.Applications.PMplus.Data {
                         Reference,
                         FigureReference,
                         ItemCaption,
+                        ItemText,
                         ItemRectangle};
                 this.Rows.Add(rowPropertyItemsRow);
                 return rowPropertyItemsRow;
@@ -3696,6 +3706,7 @@ namespace Belnotor.Applications.PMplus.Data {
                 this.columnReference = this.Columns["Reference"];
                 this.columnFigureReference = this.Columns["FigureReference"];
                 this.columnItemCaption = this.Columns["ItemCaption"];
+                this.columnItemText = this.Columns["ItemText"];
                 this.columnItemRectangle = this.Columns["ItemRectangle"];
             }
             
@@ -3746,6 +3757,8 @@ namespace Belnotor.Applications.PMplus.Data {
                 this.Columns.Add(this.columnFigureReference);
                 this.columnItemCaption = new global::System.Data.DataColumn("ItemCaption", typeof(string), null, global::System.Data.MappingType.Element);
                 this.Columns.Add(this.columnItemCaption);
+                this.columnItemText = new global::System.Data.DataColumn("ItemText", typeof(string), null, global::System.Data.MappingType.Element);
+                this.Columns.Add(this.columnItemText);
                 this.columnItemRectangle = new global::System.Data.DataColumn("ItemRectangle", typeof(bool), null, global::System.Data.MappingType.Element);
                 this.Columns.Add(this.columnItemRectangle);
                 this.Constraints.Add(new global::System.Data.UniqueConstraint("PropertyItems_Key", new global::System.Data.DataColumn[] {
@@ -4128,6 +4141,20 @@ namespace Belnotor.Applications.PMplus.Data {
                 }
             }
             
+            public string ItemText {
+                get {
+                    try {
+                        return ((string)(this[this.tablePropertyItems.ItemTextColumn]));
+                    }
+                    catch (global::System.InvalidCastException e) {
+                        throw new global::System.Data.StrongTypingException("StrongTyping_CananotAccessDBNull", e);
+                    }
+                }
+                set {
+                    this[this.tablePropertyItems.ItemTextColumn] = value;
+                }
+            }
+            
             public bool ItemRectangle {
                 get {
                     try {
@@ -4325,6 +4352,14 @@ namespace Belnotor.Applications.PMplus.Data {
             
             public void SetItemCaptionNull() {
                 this[this.tablePropertyItems.ItemCaptionColumn] = global::System.Convert.DBNull;
+            }
+            
+            public bool IsItemTextNull() {
+                return this.IsNull(this.tablePropertyItems.ItemTextColumn);
+            }
+            
+            public void SetItemTextNull() {
+                this[this.tablePropertyItems.ItemTextColumn] = global::System.Convert.DBNull;
             }
             
             public bool IsItemRectangleNull() {
