@@ -78,7 +78,7 @@ namespace CadHost
 
             // The CAD program loads PMplus.dll and creates its IApplication: the add-in's start sequence runs in New.
             addin = new Belnotor.Applications.PMplus.IApplication();
-            Console.WriteLine("PM+ started. Commands: PM_<name> [args], list, save <file>, dialog [close|click <button>|set <control> <value>], quit");
+            Console.WriteLine("PM+ started. Commands: PM_<name> [args], list, save <file>, dialog [close|click <button>|set <control> <value>|key <control> <key>], quit");
 
             string line;
             while (Prompt() && (line = input.ReadLine()) != null)
@@ -244,6 +244,12 @@ namespace CadHost
                 case "click":
                     if (ctl is IButtonControl b && ctl.Enabled) b.PerformClick(); else Console.WriteLine("No enabled button " + (parts.Length > 1 ? parts[1] : ""));
                     break;
+                case "key":
+                    // a key pressed in the control (Delete, Enter, F2, ...)
+                    if (ctl == null) { Console.WriteLine("No control " + (parts.Length > 1 ? parts[1] : "")); break; }
+                    ctl.Focus();
+                    Invoke(ctl, "OnKeyDown", new KeyEventArgs((Keys)Enum.Parse(typeof(Keys), value, true)));
+                    break;
                 case "set":
                     if (ctl == null) { Console.WriteLine("No control " + (parts.Length > 1 ? parts[1] : "")); break; }
                     if (ctl is CheckBox c) c.Checked = value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase);
@@ -252,7 +258,7 @@ namespace CadHost
                              (i >= 0 || !(ctl is ComboBox box) || box.DropDownStyle == ComboBoxStyle.DropDownList)) lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
                     else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; }
                     else if (ctl is TabControl tc) tc.SelectedTab = tc.TabPages.Cast<TabPage>().First(t => t.Text.Replace("&", "") == value.Replace("&", ""));
-                    else if (ctl is DataGridView g) { SetCell(g, int.Parse(value), parts.Length > 3 ? parts[3] : "0", parts.Length > 4 ? parts[4] : null); break; }
+                    else if (ctl is DataGridView g) { SetCell(g, int.Parse(value), parts.Length > 3 ? parts[3] : null, parts.Length > 4 ? parts[4] : null); break; }
                     else ctl.Text = value;
                     // as a user choosing or typing and leaving the field: Leave, Validating, Validated
                     form.ActiveControl = ctl;
@@ -278,9 +284,10 @@ namespace CadHost
             return -1;
         }
 
-        /// <summary>Chooses a grid cell (row index, column by name, header or index) and types a value into it.</summary>
+        /// <summary>Chooses a grid row, or a cell (row index, column by name, header or index) and types a value into it.</summary>
         static void SetCell(DataGridView g, int row, string column, string value)
         {
+            if (column == null) { g.EndEdit(); g.ClearSelection(); g.Rows[row].Selected = true; return; } // the row, as by its header
             var col = g.Columns.Cast<DataGridViewColumn>().FirstOrDefault(c => c.Name == column || c.HeaderText == column) ?? g.Columns[int.Parse(column)];
             var cell = g.Rows[row].Cells[col.Index];
             g.CurrentCell = cell;
