@@ -335,7 +335,9 @@ TrapError:
     'OK Button-Aktion
     Public Function SetWerte() As Boolean
         On Error GoTo TrapError
-        ' The form closes after saving. An error returns True.
+        ' A field the form refuses keeps it open with its error, and nothing is saved; else the
+        ' form closes after saving. An error returns True.
+        If Not mfrmEinstellung.ValidateChildren() Then Return True
         SetWerte = SaveWerte()
         mfrmEinstellung.Close()
 

@@ -15,6 +15,8 @@ Public Class SetupJobsTests
     Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
     Private ReadOnly m_shown As New List(Of String)
     Private ReadOnly m_captions As New List(Of String)
+    ' Dialogs the timer had to cancel: a job's own button did not close them.
+    Private ReadOnly m_cancelled As New List(Of String)
     Private ReadOnly m_steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
     Private m_acting As Form
     Private WithEvents m_timer As New Timer With {.Interval = 50}
@@ -61,6 +63,7 @@ Public Class SetupJobsTests
                                            If m_steps.Count > 0 AndAlso m_steps.Peek().Key = name Then
                                                m_steps.Dequeue().Value.Invoke(dlg)
                                            Else
+                                               m_cancelled.Add(name)
                                                dlg.DialogResult = DialogResult.Cancel
                                                dlg.Close()
                                            End If
@@ -179,8 +182,24 @@ Public Class SetupJobsTests
     End Sub
 
     <Fact>
-    Public Sub System_OK_WritesUserConfigAndPlotterList()
+    Public Sub System_OK_RefusedFieldSavesNothing_ValidFieldsAreWrittenAndTheFormCloses()
+        ' The library folder where the default points, as the install (out/) has it.
+        Directory.CreateDirectory(Path.Combine(m_addinDir, "Library", "Vorlage"))
         Dim addin As IApplication = StartAddin()
+        m_cancelled.Clear()
+        Dim refused As String = Nothing
+        Answer(Of frmEinstellung)(Sub(f)
+                                     f.txtScaleFactor.Text = "abc"
+                                     f.chkStartanzeige.Checked = False
+                                     f.cmdOK.PerformClick()
+                                     refused = f.txtScaleFactor.ErrProvider.GetError(f.txtScaleFactor)
+                                 End Sub)
+        addin.PM_System(1)
+        Assert.Equal({"frmEinstellung"}, m_cancelled)
+        Assert.Equal("Ungültige Eingabe!", refused)
+        Assert.Equal("1", UserConfig().Startanzeige)
+
+        m_cancelled.Clear()
         Answer(Of frmEinstellung)(Sub(f)
                                      Assert.Equal(1, f.tabOpt.SelectedIndex)
                                      f.txtScaleFactor.Text = "1.25"
@@ -191,6 +210,7 @@ Public Class SetupJobsTests
                                  End Sub)
         addin.PM_System(1)
 
+        Assert.Empty(m_cancelled)
         Dim c As ConfigData = UserConfig()
         Assert.Equal("1.25", c.ScaleFactor)
         Assert.Equal("0", c.Startanzeige)
