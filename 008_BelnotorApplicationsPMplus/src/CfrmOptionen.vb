@@ -307,6 +307,9 @@ L0:
         ' This is set before DataSource so the grid keeps its designer columns. Column 0 is
         ' then cast to ExtendedDataGridViewComboBoxColumn.
         mfrmOptionen.dgvLegenden.AutoGenerateColumns = False
+        ' The grid, bound to the source by the designer, is bound again below once the source
+        ' holds the table.
+        mfrmOptionen.dgvLegenden.DataSource = Nothing
         mfrmOptionen.legendenBindingSource.DataSource = basMain.Def.DefDs
         mfrmOptionen.legendenBindingSource.DataMember = "Legenden"
         ' The legend table in DefDs holds the rows of all configurations. The filter limits

@@ -243,38 +243,62 @@ Public Class SetupJobsTests
     End Sub
 
     <Fact>
-    Public Sub Optionen_OK_SavesPlotterMarginAndMapNameToTheDefinitionFile()
+    Public Sub Optionen_OK_SavesPlotterMarginMapNameAndChosenBlocksToTheDefinitionFile()
         Dim addin As IApplication = StartAddin()
         basMain.ActiveLicense = 1
         Dim exists As Boolean
-        basMain.Def.AddBloecke("Stempel A3", 2, exists)
-        basMain.Def.Bloecke.Block = "STEMPEL_A3"
+        Dim ids As New List(Of Integer)
+        For Each b In {({"Stempel A3", "2"}), ({"Nord", "4"}), ({"Zeichenerklärung", "7"})}
+            basMain.Def.AddBloecke(b(0), CInt(b(1)), exists)
+            basMain.Def.Bloecke.Block = b(0).ToUpper()
+            ids.Add(basMain.Def.Bloecke.BlockId)
+        Next
         basMain.WriteDefData()
+        m_cancelled.Clear()
         Dim stamps As New List(Of String)
+        ' Each block button on its tab page opens the block selection, where the block is chosen.
+        Dim choose = Function(button As Func(Of frmOptionen, Button)) New Action(Of frmOptionen)(
+            Sub(f)
+                Dim page As Control = button(f)
+                While Not TypeOf page Is TabPage
+                    page = page.Parent
+                End While
+                f.tabOpt.SelectedTab = DirectCast(page, TabPage)
+                button(f).PerformClick()
+            End Sub)
+        Dim pick As New Action(Of frmBlockSelection)(Sub(f)
+                                                        stamps.AddRange(f.lstBlocks.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                                                        f.lstBlocks.Items(0).Selected = True
+                                                        f.cmdOK.PerformClick()
+                                                    End Sub)
         Answer(Of frmOptionen)(Sub(f)
                                    f.cboPlotter.SelectedIndex = f.cboPlotter.FindStringExact("DWG To PDF.pc3")
                                    f.txtRandAbL.Text = "25"
                                    f.txtKartenBez.Text = "Blatt"
-                                   Dim page As Control = f.cmdStempel
-                                   While Not TypeOf page Is TabPage
-                                       page = page.Parent
-                                   End While
-                                   f.tabOpt.SelectedTab = DirectCast(page, TabPage)
-                                   f.cmdStempel.PerformClick()
+                                   ' Fields the definition template leaves empty or 0, which the form refuses: OK would save
+                                   ' but the form would not close.
+                                   For Each c As Control In {f.cboLayer, f.cboFMarke_Layer, f.cboPlanLayer, f.cboPlanBezLayer, f.cboPlanUmrandLayer, f.cboSymbLayer, f.cboTxtLayer, f.txtStartPos, f.txtTxtHoehe, f.cboDistance, f.txtLineLength, f.txtSymbFactor}
+                                       c.Text = If(c.Name.EndsWith("Layer"), "0", "1")
+                                   Next
+                                   choose(Function(o) o.cmdStempel)(f)
                                End Sub)
-        ' The stamp blocks of the definition are offered (choosing one and saving does not finish yet: see the report).
-        Answer(Of frmBlockSelection)(Sub(f)
-                                         stamps.AddRange(f.lstBlocks.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
-                                         f.cmdAbbruch.PerformClick()
-                                     End Sub)
+        Answer(Of frmBlockSelection)(pick)
+        Answer(Of frmOptionen)(choose(Function(o) o.cmdNord))
+        Answer(Of frmBlockSelection)(pick)
+        Answer(Of frmOptionen)(choose(Function(o) o.cmdLegende))
+        Answer(Of frmBlockSelection)(pick)
         Answer(Of frmOptionen)(Sub(f) f.cmdOK.PerformClick())
         addin.PM_Optionen()
 
-        Assert.Equal({"Stempel A3"}, stamps)
+        Assert.Empty(m_cancelled)
+        Assert.Equal({"Stempel A3", "Nord", "Zeichenerklärung"}, stamps)
         Dim opt = Rows("Optionen").Single()
         Assert.Equal("DWG To PDF.pc3", opt("Plotter"))
         Assert.Equal("25", opt("RandabstandL").ToString())
         Assert.Equal("Blatt", opt("KarteLayoutname"))
+        Assert.Equal(ids(0), CInt(opt("Stempel")))
+        Assert.Equal(ids(1), CInt(opt("Nordpfeil")))
+        Assert.Equal(ids(2), CInt(Rows("Legenden").Single()("LegendenId")))
     End Sub
 
     <Fact>
