@@ -88,7 +88,8 @@ Module basMain
         Dim sRes As String = String.Empty
 
         If acadVersion = String.Empty Then
-            acadVersion = m_sAcadProdID
+            ' The table is keyed by the major version of the product id ("25.0" gives "25").
+            acadVersion = m_sAcadProdID.Split("."c)(0)
         End If
 
         If m_acadVersions.ContainsKey(acadVersion) Then

@@ -305,6 +305,7 @@ Public Class SetupJobsTests
     Public Sub KonfigList_AddRenameDeleteAndChoose()
         Dim addin As IApplication = StartAddin()
         basMain.ActiveLicense = 1
+        m_cancelled.Clear()
         Dim nameStep = Function(name As String) New Action(Of frmKonfigProperties)(Sub(f)
                                                                                        f.txtKonfig.Text = name
                                                                                        f.cmdOK.PerformClick()
@@ -327,6 +328,7 @@ Public Class SetupJobsTests
         Answer(Of frmKonfigList)(selectStep("Projekt B", Function(f) f.cmdLaden))
         addin.PM_KonfigList()
 
+        Assert.Empty(m_cancelled)
         Dim opts = Rows("Optionen")
         Assert.Equal({"Standard", "Projekt B"}, opts.Select(Function(o) o("Option")))
         Assert.Equal(opts.Single(Function(o) o("Option") = "Projekt B")("OptionsId").ToString(), UserConfig().AktKonfig)
@@ -377,7 +379,7 @@ Public Class SetupJobsTests
         basMain.Config.CheckDate = New DateTime(2020, 1, 1).ToString()
         Dim args As String = UpdaterRun(Sub() addin.PM_UpdateCheck())
 
-        Assert.Equal("l/" & basMain.Config.Language & " c/" & basMain.AcadObj.GetCommonAcadVersion("") & " a/ACAD v/" & basMain.Config.Version, args)
+        Assert.Equal("l/DE c/2025 a/ACAD v/3.0.0.0", args)
         Assert.True(Math.Abs((Convert.ToDateTime(UserConfig().CheckDate) - DateTime.Now).TotalMinutes) < 5)
     End Sub
 
