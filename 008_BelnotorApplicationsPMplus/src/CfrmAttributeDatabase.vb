@@ -646,6 +646,20 @@ ErrorHandler:
         End Try
     End Function
 
+    ''' <summary>
+    ''' The data test of a drawing's data link without its dialog: the first connection of the
+    ''' link file is the one tested. Returns True on error.
+    ''' </summary>
+    Public Function OpenDataTest(ByVal dwgFileName As String) As Boolean
+        OpenDataTest = GetDbXmlFileName(dwgFileName) OrElse FillData()
+        If OpenDataTest = False AndAlso mfrmAttributeDatabase.lstDataConnection.Items.Count > 0 Then
+            ' The list keeps a selection once it has its window, as in the shown dialog.
+            mfrmAttributeDatabase.lstDataConnection.Handle.ToInt64()
+            mfrmAttributeDatabase.lstDataConnection.Items(0).Selected = True
+        End If
+        If OpenDataTest = False Then OpenDataTest = StartDataTest()
+    End Function
+
     Public Function StartDataTest() As Boolean
         StartDataTest = False
 

@@ -83,8 +83,8 @@ Fehler:
 #Region "DataBase"
 
     Public Function PM_DataTest() As Boolean
-        Dim testForm As New frmDataTest
-        testForm.ShowDialog()
+        Dim dbForm As New CfrmAttributeDatabase
+        Return dbForm.OpenDataTest(AcadObj.GetAcadDocFullname)
     End Function
 
 #End Region

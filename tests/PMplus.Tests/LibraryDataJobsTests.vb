@@ -280,12 +280,34 @@ Public Class LibraryDataJobsTests
     End Sub
 
     <Fact>
-    Public Sub DataTest_OpensTheTestForm()
+    Public Sub DataTest_StartQueriesTheDrawingsLink()
         Dim addin As IApplication = StartLicensed()
+        NewDrawing().SaveAs(Path.Combine(m_home, "Plan.dwg"))
+        Dim mdb As String = Path.Combine(m_home, "kataster.mdb")
+        MakeDatabase(mdb, "Flurstuecke.sql")
+        ' The drawing's link: NUMMER filters the field Nummer, EIGENTUEMER comes back from Eigentuemer.
+        Dim link As New DataConnection(basMain.m_dataApp.GetConnectionUserPath(), "DE")
+        link.ConfigData = New Dictionary(Of Integer, ConnectionItem) From {{1, New ConnectionItem(1, "", mdb, "Flurstuecke")}}
+        Dim changed As Boolean
+        link.EditFieldItem(1, -1, 1, "Nummer", "NUMMER", "", 0, "=", changed)
+        link.EditFieldItem(1, -1, 0, "Eigentuemer", "EIGENTUEMER", "", 0, "=", changed)
+        link.WriteDataConnection(Path.Combine(m_home, "Plan.adc"))
+        Environment.CurrentDirectory = OutDir()
+        Dim owner As String = Nothing
+        m_answer = Function(dlg)
+                       Dim f = TryCast(dlg, frmDataTest)
+                       If f Is Nothing Then Return False
+                       If f.tabData.TabPages.Count = 2 Then
+                           owner = CStr(CType(f.dgvAttribOut.DataSource, DataTable).Rows(0)(2))
+                           Return Click(dlg, f.cmdAbbruch, True)
+                       End If
+                       CType(f.dgvAttribIn.DataSource, DataTable).Rows(0)(2) = "12/3"
+                       Return Click(dlg, f.cmdStart)
+                   End Function
 
         addin.PM_DataTest()
 
-        Assert.Equal(New String() {"frmDataTest"}, m_shown.ToArray())
+        Assert.Equal("Müller, Anna", owner)
     End Sub
 
     <Fact>
