@@ -248,6 +248,7 @@ namespace CadHost
                     else if (ctl is ListControl lc && Index(lc is ComboBox cb ? cb.Items : ((ListBox)lc).Items, lc.GetItemText, value) is int i &&
                              (i >= 0 || !(ctl is ComboBox box) || box.DropDownStyle == ComboBoxStyle.DropDownList)) lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
                     else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; }
+                    else if (ctl is TreeView tv) tv.SelectedNode = Nodes(tv.Nodes).First(n => n.Text == value || n.FullPath == value);
                     else if (ctl is TabControl tc) tc.SelectedTab = tc.TabPages.Cast<TabPage>().First(t => t.Text.Replace("&", "") == value.Replace("&", ""));
                     else if (ctl is DataGridView g) { SetCell(g, int.Parse(value), parts.Length > 3 ? parts[3] : "0", parts.Length > 4 ? parts[4] : null); break; }
                     else ctl.Text = value;
@@ -296,6 +297,7 @@ namespace CadHost
             if (c is ComboBox cb) items = string.Join(" | ", cb.Items.Cast<object>().Select(cb.GetItemText));
             else if (c is ListBox lb) items = string.Join(" | ", lb.Items.Cast<object>().Select(lb.GetItemText));
             else if (c is ListView lv) items = string.Join(" | ", lv.Items.Cast<ListViewItem>().Select(i => (i.Selected ? "*" : "") + i.Text));
+            else if (c is TreeView tv) items = string.Join(" | ", Nodes(tv.Nodes).Select(n => (n.IsSelected ? "*" : "") + n.FullPath));
             else if (c is TabControl tc) items = string.Join(" | ", tc.TabPages.Cast<TabPage>().Select(t => (t == tc.SelectedTab ? "*" : "") + t.Text));
             else if (c is DataGridView g) items = string.Join(" | ", g.Columns.Cast<DataGridViewColumn>().Select(col => col.Name)) + string.Concat(
                 g.Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow).Select(r => "\n    " + r.Index + ": " + string.Join(" | ", r.Cells.Cast<DataGridViewCell>().Select(x => x.FormattedValue))));
@@ -305,6 +307,9 @@ namespace CadHost
 
         static void Invoke(Control c, string method, EventArgs e) =>
             c.GetType().GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance, null, new[] { e.GetType() }, null).Invoke(c, new object[] { e });
+
+        static System.Collections.Generic.IEnumerable<TreeNode> Nodes(TreeNodeCollection nodes) =>
+            nodes.Cast<TreeNode>().SelectMany(n => new[] { n }.Concat(Nodes(n.Nodes)));
 
         static System.Collections.Generic.IEnumerable<Control> All(Control c) =>
             c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
