@@ -2,6 +2,9 @@ Imports Autodesk.AutoCAD.Interop
 Imports Autodesk.AutoCAD.Interop.Common
 Imports Xunit
 
+' Each test starts the add-in as a new CAD session does, whatever test ran before it in this process.
+<Assembly: StartTests.NewSession>
+
 ''' <summary>
 ''' The add-in as the CAD program runs it: the CAD stand-in holds the drawing, IApplication.New runs the start
 ''' sequence on a fresh home folder (HOME, XDG_CONFIG_HOME = %AppData% under Mono), and the commands are called
@@ -42,6 +45,19 @@ Public Class StartTests
         If m_shown.Count = 0 OrElse m_shown.Last() <> dlg.Name Then m_shown.Add(dlg.Name)
         If m_answer Is Nothing OrElse Not m_answer(dlg) Then dlg.DialogResult = DialogResult.Cancel : dlg.Close()
     End Sub
+
+    ''' <summary>The add-in's module state as a new process has it, after each test (the CAD link stays: it attaches once).</summary>
+    <AttributeUsage(AttributeTargets.Assembly)>
+    Public Class NewSessionAttribute
+        Inherits Xunit.Sdk.BeforeAfterTestAttribute
+
+        Public Overrides Sub After(methodUnderTest As Reflection.MethodInfo)
+            basMain.Def = New Data.DefData
+            basMain.Config = New Data.ConfigData
+            basMain.CtlSetting = New Data.ControlData
+            basMain.m_dataApp = New Data.IApplication
+        End Sub
+    End Class
 
     Private Function StartAddin() As IApplication
         Return New IApplication()
