@@ -127,6 +127,8 @@ Public Class CLayoutWizard
 
         Try
             If Not CadLayout Is Nothing Then CadLayout.AutoEditDetails = False  ' False damit Teillayout nicht überschrieben werden
+            ' The plot settings of the layout as it was, for an undo on Abbrechen.
+            If CadLayout.IsActiveLayout Then CadLayout.BackupLayoutData()
 
             ' Startseite übergeben
             If initPage > -1 Then
@@ -155,13 +157,14 @@ Public Class CLayoutWizard
 
                 Select Case returnVal
                     Case WizardBase.PageCloseMode.Save
-                        ' A Save close ends the loop. CloseResult then decides whether the backup
-                        ' layout is deleted, keeping the changes, or restored, undoing them.
+                        ' A Save close ends the loop. The answer (Yes: Save, No: Reject) decides whether
+                        ' the backup layout is deleted, keeping the changes, or restored, undoing them;
+                        ' a layout added in this run is removed.
                         If WizardBase.CloseResult = WizardBase.PageCloseMode.Save Then
                             CadLayout.DeleteBackupLayout()
                         End If
-                        If WizardBase.CloseResult = WizardBase.PageCloseMode.Cancel Then
-                            CadLayout.RestoreBackupLayout()
+                        If WizardBase.CloseResult = WizardBase.PageCloseMode.Reject Then
+                            If CadLayout.NewLayout Then CadLayout.DeleteLayout() Else CadLayout.RestoreBackupLayout(CadLayout.SaveValues)
                         End If
                     Case WizardBase.PageCloseMode.Action
                         ' CreateBy and the corner picks of the frame and viewport pages ask for a corner
@@ -182,6 +185,8 @@ Public Class CLayoutWizard
                         returnVal = WizardBase.PageCloseMode.Close
                 End Select
             Loop
+            ' The next run edits the layout made in this one.
+            CadLayout.NewLayout = False
 
         Catch ex As Exception
             isError = True

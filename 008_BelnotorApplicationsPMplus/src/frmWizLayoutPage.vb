@@ -133,7 +133,8 @@ Public Class frmWizLayoutPage
         Try
 
             SaveFormsettings(Me)
-            LayoutChangeByClose()
+            ' Abbrechen after a layout change keeps Save, so the wizard asks and keeps or undoes the change.
+            If WizardBase.CloseMode <> WizardBase.PageCloseMode.Save OrElse Me.WizardControl.ButtonValue <> 0 Then LayoutChangeByClose()
 
             ' The layout is shown and the paper units checked only when the page is left with
             ' Weiter. Exceptions during closing are swallowed.
@@ -434,9 +435,10 @@ Public Class frmWizLayoutPage
 
         Try
 
-            ' Every layout change arms the close question; LayoutChangeByClose sets it back to
-            ' None when the form closes.
+            ' Every layout change arms the save question; LayoutChangeByClose sets it back to
+            ' Close when the page is left by Weiter or Zurück.
             WizardBase.CloseMode = WizardBase.PageCloseMode.Save
+            WizardBase.CloseQuestionTextTag = "4705"
 
             backupfail = False
 
@@ -482,7 +484,7 @@ Public Class frmWizLayoutPage
                     End If
 
                     'GC_GLOBALVAR_FELD_3
-                    CadLayout.SetActiveLayoutByName(cboLayout.Text)
+                    If CadLayout.SetActiveLayoutByName(cboLayout.Text) = False Then CadLayout.BackupLayoutData()
 
                 End If
 

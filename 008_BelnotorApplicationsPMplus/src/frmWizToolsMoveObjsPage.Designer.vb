@@ -72,7 +72,7 @@ Partial Class frmWizToolsMoveObjsPage
         Me.WizardControl.EnabledBackButton = True
         Me.WizardControl.EnabledCancelButton = True
         Me.WizardControl.EnabledHelpButton = True
-        Me.WizardControl.EnabledNextButton = False
+        Me.WizardControl.EnabledNextButton = True
         Me.WizardControl.EnabledRepeatButton = True
         Me.WizardControl.EnabledSaveButton = True
         Me.WizardControl.FormCaption = "Parameter"

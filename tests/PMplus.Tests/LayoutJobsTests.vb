@@ -64,13 +64,15 @@ Public Class LayoutJobsTests
     Private Shared Function Clicked(page As Form, Optional name As String = "NextButton") As Boolean
         Dim wiz As Object = page.Controls.Cast(Of Control)().FirstOrDefault(Function(c) TypeOf c Is Wizard.WizardpageControl OrElse TypeOf c Is Wizard.StartpageControl)
         Dim btn As Button = If(wiz IsNot Nothing AndAlso name.EndsWith("Button"), CType(CallByName(wiz, name, CallType.Get), Button), CType(page.Controls.Find(name, True).First(), Button))
+        ' A user cannot click a disabled button: the dialog is cancelled instead.
+        If Not btn.Enabled Then Return False
         ' After the timer's tick, so that a message box the click opens is answered by the next tick.
         page.BeginInvoke(New Action(AddressOf btn.PerformClick))
         Return True
     End Function
 
     Private Shared Function Answered(box As Form, answer As DialogResult) As Boolean
-        Dim btn As Button = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = answer)
+        Dim btn As Button = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = answer OrElse b.Text = answer.ToString())
         If btn Is Nothing Then Return False
         btn.PerformClick()
         Return True
@@ -189,16 +191,33 @@ Public Class LayoutJobsTests
     End Sub
 
     <Fact>
-    Public Sub LayoutWizard_StartPage_Cancel_LeavesDrawingAsItWas()
+    Public Sub LayoutWizard_NewName_Cancel_LeavesDrawingAsItWas()
         Dim names As String = String.Join("|", m_cad.ActiveDocument.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name & l.Block.Count))
         m_user("frmWizStartpage") = Function(f As Form) Clicked(f)
-        m_user("frmWizLayoutPage") = Function(f As Form) Clicked(f, "CancelButton")
-        m_user("MessageBoxForm") = Function(f As Form) Answered(f, DialogResult.Yes)
+        ' A new layout named, then Abbrechen; the changes are not kept.
+        m_user("frmWizLayoutPage") = Function(f As frmWizLayoutPage)
+                                         f.cboLayout.Text = "Plan 2"
+                                         f.LayoutChange(False)
+                                         Return Clicked(f, "CancelButton")
+                                     End Function
+        m_user("MessageBoxForm") = Function(f As Form) Answered(f, DialogResult.No)
         m_addin.PM_LayoutWizard(1)
 
         Assert.Contains("frmWizStartpage", m_shown)
         Assert.Contains("frmWizLayoutPage", m_shown)
         Assert.Equal(names, String.Join("|", m_cad.ActiveDocument.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name & l.Block.Count)))
+    End Sub
+
+    <Fact>
+    Public Sub LayoutTools_WeiterOnEachPage_ReachesTheSummary()
+        For Each page As String In {"frmWizStartpageKS", "frmWizToolsLayoutSelectionPage", "frmWizToolsActionsPage", "frmWizToolsLayoutPage", "frmWizToolsMoveObjsPage"}
+            m_user(page) = Function(f As Form) Clicked(f)
+        Next
+        ' The summary page: Abbrechen ends the wizard.
+        m_user("frmWizToolsEndpage") = Function(f As Form) Clicked(f, "CancelButton")
+        m_addin.PM_LayoutTools()
+
+        Assert.Contains("frmWizToolsEndpage", m_shown)
     End Sub
 
     ''' <summary>Runs the command with the stand-in's console output captured.</summary>
