@@ -758,7 +758,8 @@ Partial Public Class CLayout
             Dim paperTop As Double = paperYSize + yOffset
             Dim paperRight As Double = paperXSize + xOffset
 
-            If plType = PolylineType.Rahmen Then
+            ' A viewport outline (Rectangle = PlanLayout) lies on the same margins as the frame.
+            If plType = PolylineType.Rahmen Or plType = PolylineType.PlanLayout Then
                 yOffset = yOffset + position.Bottom
                 xOffset = xOffset + position.Left
                 paperTop = paperTop - position.Top
@@ -767,7 +768,7 @@ Partial Public Class CLayout
             End If
 
             ' Rectangle corners run from lower-left up, across and down, which is clockwise.
-            If plType = PolylineType.Rahmen Or plType = PolylineType.Blattrand Then
+            If plType = PolylineType.Rahmen Or plType = PolylineType.Blattrand Or plType = PolylineType.PlanLayout Then
                 pointKoord = New CKoordinate(xOffset, yOffset, 0)
                 pointList.Add(pointKoord)
                 pointKoord = New CKoordinate(xOffset, paperTop, 0)

@@ -180,8 +180,13 @@ Public Class LayoutJobsTests
         Assert.Equal(220.0, CDbl(vp.Height), 1)
         ' 1:500 with drawing units in metres (scale factor 1000): 2 mm of paper per unit.
         Assert.Equal(1000 / 500.0, CDbl(vp.CustomScale), 6)
-        ' Frame, sheet border and fold marks.
-        Assert.True(Objects(lay, "AcDbPolyline").Count >= 4)
+        ' Frame, sheet border, fold marks and viewport outline, on named layers; the closed ones are rectangles.
+        Dim polys As List(Of Object) = Objects(lay, "AcDbPolyline")
+        Assert.True(polys.Count >= 4)
+        Assert.DoesNotContain(polys, Function(p) CStr(p.Layer) = "")
+        For Each c As Double() In polys.Where(Function(p) CBool(p.Closed)).Select(Function(p) CType(p.Coordinates, Double()))
+            Assert.Equal(4, Enumerable.Range(0, c.Length \ 2).Select(Function(i) c(2 * i) & "," & c(2 * i + 1)).Distinct().Count())
+        Next
         Dim blocks As List(Of Object) = Objects(lay, "AcDbBlockReference")
         Assert.Contains(blocks, Function(b) b.Name = "PM_Nordpfeil")
         Dim stamp As Object = blocks.Single(Function(b) b.Name = "PM_Stempel")
