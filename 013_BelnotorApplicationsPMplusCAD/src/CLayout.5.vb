@@ -148,6 +148,8 @@ Partial Public Class CLayout
                 AcadDoc.ActiveSpace = AcActiveSpace.acModelSpace
                 points = VbGetCorner(promptFirst, promptSecond)
                 isError = m_viewports(refViewport).SetArea(points)
+                ' The viewport's data names its new model polyline, as SetModelPolyline writes it.
+                Dim xdata As New CXData(m_viewports(refViewport))
             End If
         Catch eX As Exception
             isError = True
