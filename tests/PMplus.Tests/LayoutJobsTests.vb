@@ -355,7 +355,9 @@ Public Class LayoutJobsTests
     Public Sub UpdateViewport_FitsItsModelPolyline_ModelTextsFollow()
         Dim lay As CLayout = MakePlan("Plan U")
         Dim vpRef As String = lay.GetViewportRefByName("Plan")
-        lay.SetModelPolyline(vpRef)
+        ' The plan's area picked in model space (Layout-Details, Bereich) makes its model polyline.
+        Answer("40,10", "160,90")
+        Assert.False(lay.SetViewportArea(vpRef, "", ""))
         Dim poly As Object = m_cad.ActiveDocument.ModelSpace.Cast(Of AcadEntity)().Last(Function(o) o.ObjectName = "AcDbPolyline")
         Dim polyRef As String = poly.Handle
         Dim pts As Double() = CType(poly.Coordinates, Double())
