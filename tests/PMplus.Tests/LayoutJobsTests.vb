@@ -64,13 +64,15 @@ Public Class LayoutJobsTests
     Private Shared Function Clicked(page As Form, Optional name As String = "NextButton") As Boolean
         Dim wiz As Object = page.Controls.Cast(Of Control)().FirstOrDefault(Function(c) TypeOf c Is Wizard.WizardpageControl OrElse TypeOf c Is Wizard.StartpageControl)
         Dim btn As Button = If(wiz IsNot Nothing AndAlso name.EndsWith("Button"), CType(CallByName(wiz, name, CallType.Get), Button), CType(page.Controls.Find(name, True).First(), Button))
+        ' A user cannot click a disabled button: the dialog is cancelled instead.
+        If Not btn.Enabled Then Return False
         ' After the timer's tick, so that a message box the click opens is answered by the next tick.
         page.BeginInvoke(New Action(AddressOf btn.PerformClick))
         Return True
     End Function
 
     Private Shared Function Answered(box As Form, answer As DialogResult) As Boolean
-        Dim btn As Button = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = answer)
+        Dim btn As Button = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = answer OrElse b.Text = answer.ToString())
         If btn Is Nothing Then Return False
         btn.PerformClick()
         Return True
@@ -178,8 +180,13 @@ Public Class LayoutJobsTests
         Assert.Equal(220.0, CDbl(vp.Height), 1)
         ' 1:500 with drawing units in metres (scale factor 1000): 2 mm of paper per unit.
         Assert.Equal(1000 / 500.0, CDbl(vp.CustomScale), 6)
-        ' Frame, sheet border and fold marks.
-        Assert.True(Objects(lay, "AcDbPolyline").Count >= 4)
+        ' Frame, sheet border, fold marks and viewport outline, on named layers; the closed ones are rectangles.
+        Dim polys As List(Of Object) = Objects(lay, "AcDbPolyline")
+        Assert.True(polys.Count >= 4)
+        Assert.DoesNotContain(polys, Function(p) CStr(p.Layer) = "")
+        For Each c As Double() In polys.Where(Function(p) CBool(p.Closed)).Select(Function(p) CType(p.Coordinates, Double()))
+            Assert.Equal(4, Enumerable.Range(0, c.Length \ 2).Select(Function(i) c(2 * i) & "," & c(2 * i + 1)).Distinct().Count())
+        Next
         Dim blocks As List(Of Object) = Objects(lay, "AcDbBlockReference")
         Assert.Contains(blocks, Function(b) b.Name = "PM_Nordpfeil")
         Dim stamp As Object = blocks.Single(Function(b) b.Name = "PM_Stempel")
@@ -189,16 +196,33 @@ Public Class LayoutJobsTests
     End Sub
 
     <Fact>
-    Public Sub LayoutWizard_StartPage_Cancel_LeavesDrawingAsItWas()
+    Public Sub LayoutWizard_NewName_Cancel_LeavesDrawingAsItWas()
         Dim names As String = String.Join("|", m_cad.ActiveDocument.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name & l.Block.Count))
         m_user("frmWizStartpage") = Function(f As Form) Clicked(f)
-        m_user("frmWizLayoutPage") = Function(f As Form) Clicked(f, "CancelButton")
-        m_user("MessageBoxForm") = Function(f As Form) Answered(f, DialogResult.Yes)
+        ' A new layout named, then Abbrechen; the changes are not kept.
+        m_user("frmWizLayoutPage") = Function(f As frmWizLayoutPage)
+                                         f.cboLayout.Text = "Plan 2"
+                                         f.LayoutChange(False)
+                                         Return Clicked(f, "CancelButton")
+                                     End Function
+        m_user("MessageBoxForm") = Function(f As Form) Answered(f, DialogResult.No)
         m_addin.PM_LayoutWizard(1)
 
         Assert.Contains("frmWizStartpage", m_shown)
         Assert.Contains("frmWizLayoutPage", m_shown)
         Assert.Equal(names, String.Join("|", m_cad.ActiveDocument.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name & l.Block.Count)))
+    End Sub
+
+    <Fact>
+    Public Sub LayoutTools_WeiterOnEachPage_ReachesTheSummary()
+        For Each page As String In {"frmWizStartpageKS", "frmWizToolsLayoutSelectionPage", "frmWizToolsActionsPage", "frmWizToolsLayoutPage", "frmWizToolsMoveObjsPage"}
+            m_user(page) = Function(f As Form) Clicked(f)
+        Next
+        ' The summary page: Abbrechen ends the wizard.
+        m_user("frmWizToolsEndpage") = Function(f As Form) Clicked(f, "CancelButton")
+        m_addin.PM_LayoutTools()
+
+        Assert.Contains("frmWizToolsEndpage", m_shown)
     End Sub
 
     ''' <summary>Runs the command with the stand-in's console output captured.</summary>
@@ -331,7 +355,9 @@ Public Class LayoutJobsTests
     Public Sub UpdateViewport_FitsItsModelPolyline_ModelTextsFollow()
         Dim lay As CLayout = MakePlan("Plan U")
         Dim vpRef As String = lay.GetViewportRefByName("Plan")
-        lay.SetModelPolyline(vpRef)
+        ' The plan's area picked in model space (Layout-Details, Bereich) makes its model polyline.
+        Answer("40,10", "160,90")
+        Assert.False(lay.SetViewportArea(vpRef, "", ""))
         Dim poly As Object = m_cad.ActiveDocument.ModelSpace.Cast(Of AcadEntity)().Last(Function(o) o.ObjectName = "AcDbPolyline")
         Dim polyRef As String = poly.Handle
         Dim pts As Double() = CType(poly.Coordinates, Double())
