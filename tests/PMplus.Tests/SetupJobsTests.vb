@@ -37,6 +37,9 @@ Public Class SetupJobsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
+        ' A fresh CAD process's module state for the tests after (a chosen configuration id stays otherwise).
+        basMain.Config = New ConfigData
+        basMain.Def = New DefData
         Environment.SetEnvironmentVariable("HOME", m_oldHome)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
         Directory.Delete(m_home, True)
