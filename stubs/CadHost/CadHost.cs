@@ -78,7 +78,7 @@ namespace CadHost
 
             // The CAD program loads PMplus.dll and creates its IApplication: the add-in's start sequence runs in New.
             addin = new Belnotor.Applications.PMplus.IApplication();
-            Console.WriteLine("PM+ started. Commands: PM_<name> [args], list, save <file>, dialog [close|click <button>|set <control> <value>|key <control> <key>], quit");
+            Console.WriteLine("PM+ started. Commands: PM_<name> [args], list, save <file>, send <CAD command>, dialog [close|click <button>|set <control> <value>|key <control> <key>], quit");
 
             string line;
             while (Prompt() && (line = input.ReadLine()) != null)
@@ -93,6 +93,8 @@ namespace CadHost
                     if (cmd.Equals("list", StringComparison.OrdinalIgnoreCase)) List();
                     else if (cmd.Equals("save", StringComparison.OrdinalIgnoreCase)) Save(parts.Length > 1 ? parts[1] : null);
                     else if (cmd.Equals("dialog", StringComparison.OrdinalIgnoreCase)) Console.WriteLine("No dialog is open.");
+                    // the CAD program's own command line, e.g. the command PM_AddLayouts hands back for a template
+                    else if (cmd.Equals("send", StringComparison.OrdinalIgnoreCase)) cad.ActiveDocument.SendCommand(string.Join("\r", parts.Skip(1)) + "\r"); // a blank ends an answer, as on its command line
                     else Run(cmd, parts.Skip(1).ToArray());
                 }
                 catch (Exception ex)
@@ -255,7 +257,11 @@ namespace CadHost
                     if (ctl is CheckBox c) c.Checked = value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase);
                     else if (ctl is RadioButton r) r.Checked = true;
                     else if (ctl is ListControl lc && Index(lc is ComboBox cb ? cb.Items : ((ListBox)lc).Items, lc.GetItemText, value) is int i &&
-                             (i >= 0 || !(ctl is ComboBox box) || box.DropDownStyle == ComboBoxStyle.DropDownList)) lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
+                             (i >= 0 || !(ctl is ComboBox box) || box.DropDownStyle == ComboBoxStyle.DropDownList))
+                    {
+                        lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
+                        if (ctl.Text != value && ctl is ComboBox typed && typed.DropDownStyle != ComboBoxStyle.DropDownList) ctl.Text = value; // chosen again after typing
+                    }
                     else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; }
                     else if (ctl is TreeView tv) tv.SelectedNode = Nodes(tv.Nodes).First(n => n.Text == value || n.FullPath == value);
                     else if (ctl is TabControl tc) tc.SelectedTab = tc.TabPages.Cast<TabPage>().First(t => t.Text.Replace("&", "") == value.Replace("&", ""));
