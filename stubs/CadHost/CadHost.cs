@@ -78,7 +78,7 @@ namespace CadHost
 
             // The CAD program loads PMplus.dll and creates its IApplication: the add-in's start sequence runs in New.
             addin = new Belnotor.Applications.PMplus.IApplication();
-            Console.WriteLine("PM+ started. Commands: PM_<name> [args], list, save <file>, dialog [close|click <button>|set <control> <value>], quit");
+            Console.WriteLine("PM+ started. Commands: PM_<name> [args], list, save <file>, send <CAD command>, dialog [close|click <button>|set <control> <value>|key <control> <key>], quit");
 
             string line;
             while (Prompt() && (line = input.ReadLine()) != null)
@@ -93,6 +93,8 @@ namespace CadHost
                     if (cmd.Equals("list", StringComparison.OrdinalIgnoreCase)) List();
                     else if (cmd.Equals("save", StringComparison.OrdinalIgnoreCase)) Save(parts.Length > 1 ? parts[1] : null);
                     else if (cmd.Equals("dialog", StringComparison.OrdinalIgnoreCase)) Console.WriteLine("No dialog is open.");
+                    // the CAD program's own command line, e.g. the command PM_AddLayouts hands back for a template
+                    else if (cmd.Equals("send", StringComparison.OrdinalIgnoreCase)) cad.ActiveDocument.SendCommand(string.Join("\r", parts.Skip(1)) + "\r"); // a blank ends an answer, as on its command line
                     else Run(cmd, parts.Skip(1).ToArray());
                 }
                 catch (Exception ex)
@@ -244,15 +246,26 @@ namespace CadHost
                 case "click":
                     if (ctl is IButtonControl b && ctl.Enabled) b.PerformClick(); else Console.WriteLine("No enabled button " + (parts.Length > 1 ? parts[1] : ""));
                     break;
+                case "key":
+                    // a key pressed in the control (Delete, Enter, F2, ...)
+                    if (ctl == null) { Console.WriteLine("No control " + (parts.Length > 1 ? parts[1] : "")); break; }
+                    ctl.Focus();
+                    Invoke(ctl, "OnKeyDown", new KeyEventArgs((Keys)Enum.Parse(typeof(Keys), value, true)));
+                    break;
                 case "set":
                     if (ctl == null) { Console.WriteLine("No control " + (parts.Length > 1 ? parts[1] : "")); break; }
                     if (ctl is CheckBox c) c.Checked = value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase);
                     else if (ctl is RadioButton r) r.Checked = true;
                     else if (ctl is ListControl lc && Index(lc is ComboBox cb ? cb.Items : ((ListBox)lc).Items, lc.GetItemText, value) is int i &&
-                             (i >= 0 || !(ctl is ComboBox box) || box.DropDownStyle == ComboBoxStyle.DropDownList)) lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
+                             (i >= 0 || !(ctl is ComboBox box) || box.DropDownStyle == ComboBoxStyle.DropDownList))
+                    {
+                        lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
+                        if (ctl.Text != value && ctl is ComboBox typed && typed.DropDownStyle != ComboBoxStyle.DropDownList) ctl.Text = value; // chosen again after typing
+                    }
                     else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; }
+                    else if (ctl is TreeView tv) tv.SelectedNode = Nodes(tv.Nodes).First(n => n.Text == value || n.FullPath == value);
                     else if (ctl is TabControl tc) tc.SelectedTab = tc.TabPages.Cast<TabPage>().First(t => t.Text.Replace("&", "") == value.Replace("&", ""));
-                    else if (ctl is DataGridView g) { SetCell(g, int.Parse(value), parts.Length > 3 ? parts[3] : "0", parts.Length > 4 ? parts[4] : null); break; }
+                    else if (ctl is DataGridView g) { SetCell(g, int.Parse(value), parts.Length > 3 ? parts[3] : null, parts.Length > 4 ? parts[4] : null); break; }
                     else ctl.Text = value;
                     // as a user choosing or typing and leaving the field: Leave, Validating, Validated
                     form.ActiveControl = ctl;
@@ -278,9 +291,10 @@ namespace CadHost
             return -1;
         }
 
-        /// <summary>Chooses a grid cell (row index, column by name, header or index) and types a value into it.</summary>
+        /// <summary>Chooses a grid row, or a cell (row index, column by name, header or index) and types a value into it.</summary>
         static void SetCell(DataGridView g, int row, string column, string value)
         {
+            if (column == null) { g.EndEdit(); g.ClearSelection(); g.Rows[row].Selected = true; return; } // the row, as by its header
             var col = g.Columns.Cast<DataGridViewColumn>().FirstOrDefault(c => c.Name == column || c.HeaderText == column) ?? g.Columns[int.Parse(column)];
             var cell = g.Rows[row].Cells[col.Index];
             g.CurrentCell = cell;
@@ -299,6 +313,7 @@ namespace CadHost
             if (c is ComboBox cb) items = string.Join(" | ", cb.Items.Cast<object>().Select(cb.GetItemText));
             else if (c is ListBox lb) items = string.Join(" | ", lb.Items.Cast<object>().Select(lb.GetItemText));
             else if (c is ListView lv) items = string.Join(" | ", lv.Items.Cast<ListViewItem>().Select(i => (i.Selected ? "*" : "") + i.Text));
+            else if (c is TreeView tv) items = string.Join(" | ", Nodes(tv.Nodes).Select(n => (n.IsSelected ? "*" : "") + n.FullPath));
             else if (c is TabControl tc) items = string.Join(" | ", tc.TabPages.Cast<TabPage>().Select(t => (t == tc.SelectedTab ? "*" : "") + t.Text));
             else if (c is DataGridView g) items = string.Join(" | ", g.Columns.Cast<DataGridViewColumn>().Select(col => col.Name)) + string.Concat(
                 g.Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow).Select(r => "\n    " + r.Index + ": " + string.Join(" | ", r.Cells.Cast<DataGridViewCell>().Select(x => x.FormattedValue))));
@@ -308,6 +323,9 @@ namespace CadHost
 
         static void Invoke(Control c, string method, EventArgs e) =>
             c.GetType().GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance, null, new[] { e.GetType() }, null).Invoke(c, new object[] { e });
+
+        static System.Collections.Generic.IEnumerable<TreeNode> Nodes(TreeNodeCollection nodes) =>
+            nodes.Cast<TreeNode>().SelectMany(n => new[] { n }.Concat(Nodes(n.Nodes)));
 
         static System.Collections.Generic.IEnumerable<Control> All(Control c) =>
             c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));

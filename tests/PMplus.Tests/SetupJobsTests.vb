@@ -15,6 +15,8 @@ Public Class SetupJobsTests
     Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
     Private ReadOnly m_shown As New List(Of String)
     Private ReadOnly m_captions As New List(Of String)
+    ' Dialogs the timer had to cancel: a job's own button did not close them.
+    Private ReadOnly m_cancelled As New List(Of String)
     Private ReadOnly m_steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
     Private m_acting As Form
     Private WithEvents m_timer As New Timer With {.Interval = 50}
@@ -35,6 +37,9 @@ Public Class SetupJobsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
+        ' A fresh CAD process's module state for the tests after (a chosen configuration id stays otherwise).
+        basMain.Config = New ConfigData
+        basMain.Def = New DefData
         Environment.SetEnvironmentVariable("HOME", m_oldHome)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
         Directory.Delete(m_home, True)
@@ -61,6 +66,7 @@ Public Class SetupJobsTests
                                            If m_steps.Count > 0 AndAlso m_steps.Peek().Key = name Then
                                                m_steps.Dequeue().Value.Invoke(dlg)
                                            Else
+                                               m_cancelled.Add(name)
                                                dlg.DialogResult = DialogResult.Cancel
                                                dlg.Close()
                                            End If
@@ -179,8 +185,24 @@ Public Class SetupJobsTests
     End Sub
 
     <Fact>
-    Public Sub System_OK_WritesUserConfigAndPlotterList()
+    Public Sub System_OK_RefusedFieldSavesNothing_ValidFieldsAreWrittenAndTheFormCloses()
+        ' The library folder where the default points, as the install (out/) has it.
+        Directory.CreateDirectory(Path.Combine(m_addinDir, "Library", "Vorlage"))
         Dim addin As IApplication = StartAddin()
+        m_cancelled.Clear()
+        Dim refused As String = Nothing
+        Answer(Of frmEinstellung)(Sub(f)
+                                     f.txtScaleFactor.Text = "abc"
+                                     f.chkStartanzeige.Checked = False
+                                     f.cmdOK.PerformClick()
+                                     refused = f.txtScaleFactor.ErrProvider.GetError(f.txtScaleFactor)
+                                 End Sub)
+        addin.PM_System(1)
+        Assert.Equal({"frmEinstellung"}, m_cancelled)
+        Assert.Equal("Ungültige Eingabe!", refused)
+        Assert.Equal("1", UserConfig().Startanzeige)
+
+        m_cancelled.Clear()
         Answer(Of frmEinstellung)(Sub(f)
                                      Assert.Equal(1, f.tabOpt.SelectedIndex)
                                      f.txtScaleFactor.Text = "1.25"
@@ -191,6 +213,7 @@ Public Class SetupJobsTests
                                  End Sub)
         addin.PM_System(1)
 
+        Assert.Empty(m_cancelled)
         Dim c As ConfigData = UserConfig()
         Assert.Equal("1.25", c.ScaleFactor)
         Assert.Equal("0", c.Startanzeige)
@@ -223,44 +246,69 @@ Public Class SetupJobsTests
     End Sub
 
     <Fact>
-    Public Sub Optionen_OK_SavesPlotterMarginAndMapNameToTheDefinitionFile()
+    Public Sub Optionen_OK_SavesPlotterMarginMapNameAndChosenBlocksToTheDefinitionFile()
         Dim addin As IApplication = StartAddin()
         basMain.ActiveLicense = 1
         Dim exists As Boolean
-        basMain.Def.AddBloecke("Stempel A3", 2, exists)
-        basMain.Def.Bloecke.Block = "STEMPEL_A3"
+        Dim ids As New List(Of Integer)
+        For Each b In {({"Stempel A3", "2"}), ({"Nord", "4"}), ({"Zeichenerklärung", "7"})}
+            basMain.Def.AddBloecke(b(0), CInt(b(1)), exists)
+            basMain.Def.Bloecke.Block = b(0).ToUpper()
+            ids.Add(basMain.Def.Bloecke.BlockId)
+        Next
         basMain.WriteDefData()
+        m_cancelled.Clear()
         Dim stamps As New List(Of String)
+        ' Each block button on its tab page opens the block selection, where the block is chosen.
+        Dim choose = Function(button As Func(Of frmOptionen, Button)) New Action(Of frmOptionen)(
+            Sub(f)
+                Dim page As Control = button(f)
+                While Not TypeOf page Is TabPage
+                    page = page.Parent
+                End While
+                f.tabOpt.SelectedTab = DirectCast(page, TabPage)
+                button(f).PerformClick()
+            End Sub)
+        Dim pick As New Action(Of frmBlockSelection)(Sub(f)
+                                                        stamps.AddRange(f.lstBlocks.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                                                        f.lstBlocks.Items(0).Selected = True
+                                                        f.cmdOK.PerformClick()
+                                                    End Sub)
         Answer(Of frmOptionen)(Sub(f)
                                    f.cboPlotter.SelectedIndex = f.cboPlotter.FindStringExact("DWG To PDF.pc3")
                                    f.txtRandAbL.Text = "25"
                                    f.txtKartenBez.Text = "Blatt"
-                                   Dim page As Control = f.cmdStempel
-                                   While Not TypeOf page Is TabPage
-                                       page = page.Parent
-                                   End While
-                                   f.tabOpt.SelectedTab = DirectCast(page, TabPage)
-                                   f.cmdStempel.PerformClick()
+                                   ' Fields the definition template leaves empty or 0, which the form refuses: OK would save
+                                   ' but the form would not close.
+                                   For Each c As Control In {f.cboLayer, f.cboFMarke_Layer, f.cboPlanLayer, f.cboPlanBezLayer, f.cboPlanUmrandLayer, f.cboSymbLayer, f.cboTxtLayer, f.txtStartPos, f.txtTxtHoehe, f.cboDistance, f.txtLineLength, f.txtSymbFactor}
+                                       c.Text = If(c.Name.EndsWith("Layer"), "0", "1")
+                                   Next
+                                   choose(Function(o) o.cmdStempel)(f)
                                End Sub)
-        ' The stamp blocks of the definition are offered (choosing one and saving does not finish yet: see the report).
-        Answer(Of frmBlockSelection)(Sub(f)
-                                         stamps.AddRange(f.lstBlocks.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
-                                         f.cmdAbbruch.PerformClick()
-                                     End Sub)
+        Answer(Of frmBlockSelection)(pick)
+        Answer(Of frmOptionen)(choose(Function(o) o.cmdNord))
+        Answer(Of frmBlockSelection)(pick)
+        Answer(Of frmOptionen)(choose(Function(o) o.cmdLegende))
+        Answer(Of frmBlockSelection)(pick)
         Answer(Of frmOptionen)(Sub(f) f.cmdOK.PerformClick())
         addin.PM_Optionen()
 
-        Assert.Equal({"Stempel A3"}, stamps)
+        Assert.Empty(m_cancelled)
+        Assert.Equal({"Stempel A3", "Nord", "Zeichenerklärung"}, stamps)
         Dim opt = Rows("Optionen").Single()
         Assert.Equal("DWG To PDF.pc3", opt("Plotter"))
         Assert.Equal("25", opt("RandabstandL").ToString())
         Assert.Equal("Blatt", opt("KarteLayoutname"))
+        Assert.Equal(ids(0), CInt(opt("Stempel")))
+        Assert.Equal(ids(1), CInt(opt("Nordpfeil")))
+        Assert.Equal(ids(2), CInt(Rows("Legenden").Single()("LegendenId")))
     End Sub
 
     <Fact>
     Public Sub KonfigList_AddRenameDeleteAndChoose()
         Dim addin As IApplication = StartAddin()
         basMain.ActiveLicense = 1
+        m_cancelled.Clear()
         Dim nameStep = Function(name As String) New Action(Of frmKonfigProperties)(Sub(f)
                                                                                        f.txtKonfig.Text = name
                                                                                        f.cmdOK.PerformClick()
@@ -283,6 +331,7 @@ Public Class SetupJobsTests
         Answer(Of frmKonfigList)(selectStep("Projekt B", Function(f) f.cmdLaden))
         addin.PM_KonfigList()
 
+        Assert.Empty(m_cancelled)
         Dim opts = Rows("Optionen")
         Assert.Equal({"Standard", "Projekt B"}, opts.Select(Function(o) o("Option")))
         Assert.Equal(opts.Single(Function(o) o("Option") = "Projekt B")("OptionsId").ToString(), UserConfig().AktKonfig)
@@ -333,7 +382,7 @@ Public Class SetupJobsTests
         basMain.Config.CheckDate = New DateTime(2020, 1, 1).ToString()
         Dim args As String = UpdaterRun(Sub() addin.PM_UpdateCheck())
 
-        Assert.Equal("l/" & basMain.Config.Language & " c/" & basMain.AcadObj.GetCommonAcadVersion("") & " a/ACAD v/" & basMain.Config.Version, args)
+        Assert.Equal("l/DE c/2025 a/ACAD v/3.0.0.0", args)
         Assert.True(Math.Abs((Convert.ToDateTime(UserConfig().CheckDate) - DateTime.Now).TotalMinutes) < 5)
     End Sub
 
