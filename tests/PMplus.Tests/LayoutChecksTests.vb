@@ -9,8 +9,8 @@ Imports Xunit
 Public Class LayoutChecksTests
     Implements IDisposable
 
-    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmchk" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_fresh As New FreshHome
+    Private ReadOnly m_home As String = m_fresh.Dir
     ' The CAD program of StartTests: the add-in's CAD link (013) attaches to one per process.
     Private Shared ReadOnly m_cad As AcadApplicationClass = StartTests.m_cad
     Private ReadOnly m_shown As New List(Of String)
@@ -21,9 +21,6 @@ Public Class LayoutChecksTests
     Private ReadOnly m_oldIn As TextReader = Console.In
 
     Public Sub New()
-        Directory.CreateDirectory(m_home)
-        Environment.SetEnvironmentVariable("HOME", m_home)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = m_cad
         m_timer.Start()
         Console.SetIn(New StringReader(""))
@@ -36,9 +33,7 @@ Public Class LayoutChecksTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
         Console.SetIn(m_oldIn)
-        Environment.SetEnvironmentVariable("HOME", m_oldHome)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
-        Directory.Delete(m_home, True)
+        m_fresh.Dispose()
     End Sub
 
     ''' <summary>Records each dialog that opens (with its text), answers the code's questions with m_reply, cancels the others.</summary>

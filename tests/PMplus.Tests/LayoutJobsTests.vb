@@ -11,8 +11,8 @@ Imports Xunit
 Public Class LayoutJobsTests
     Implements IDisposable
 
-    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmlay" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_fresh As New FreshHome
+    Private ReadOnly m_home As String = m_fresh.Dir
     ' The CAD program of StartTests: the add-in's CAD link (013) attaches to one per process.
     Private Shared ReadOnly m_cad As AcadApplicationClass = StartTests.m_cad
     Private ReadOnly m_shown As New List(Of String)
@@ -23,9 +23,6 @@ Public Class LayoutJobsTests
     Private ReadOnly m_oldIn As TextReader = Console.In
 
     Public Sub New()
-        Directory.CreateDirectory(m_home)
-        Environment.SetEnvironmentVariable("HOME", m_home)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = m_cad
         m_timer.Start()
         ' The stand-in's command line: no answer unless a test gives one.
@@ -40,9 +37,7 @@ Public Class LayoutJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
         Console.SetIn(m_oldIn)
-        Environment.SetEnvironmentVariable("HOME", m_oldHome)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
-        Directory.Delete(m_home, True)
+        m_fresh.Dispose()
     End Sub
 
     Private Sub m_timer_Tick(sender As Object, e As EventArgs) Handles m_timer.Tick

@@ -12,8 +12,8 @@ Imports Xunit
 Public Class LegendJobsTests
     Implements IDisposable
 
-    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmleg" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_fresh As New FreshHome
+    Private ReadOnly m_home As String = m_fresh.Dir
     ' The CAD program of the test run (StartTests' one), as the add-in's CAD link (013) attaches once per process.
     Private ReadOnly m_cad As AcadApplication = StartTests.m_cad
     Private ReadOnly m_shown As New List(Of String)
@@ -25,9 +25,6 @@ Public Class LegendJobsTests
     Private m_addin As IApplication
 
     Public Sub New()
-        Directory.CreateDirectory(m_home)
-        Environment.SetEnvironmentVariable("HOME", m_home)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = m_cad
         m_timer.Start()
         m_addin = New IApplication()
@@ -37,9 +34,7 @@ Public Class LegendJobsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
-        Environment.SetEnvironmentVariable("HOME", m_oldHome)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
-        Directory.Delete(m_home, True)
+        m_fresh.Dispose()
     End Sub
 
     ''' <summary>The next open dialog goes to the first queued answer (True when it took it); others are cancelled.</summary>

@@ -14,8 +14,8 @@ Imports Xunit
 Public Class LibraryDataJobsTests
     Implements IDisposable
 
-    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_fresh As New FreshHome
+    Private ReadOnly m_home As String = m_fresh.Dir
     Private ReadOnly m_oldDir As String = Environment.CurrentDirectory
     Private ReadOnly m_shown As New List(Of String)
     Private ReadOnly m_messages As New List(Of String)
@@ -27,9 +27,6 @@ Public Class LibraryDataJobsTests
     Private WithEvents m_timer As New Timer With {.Interval = 50}
 
     Public Sub New()
-        Directory.CreateDirectory(m_home)
-        Environment.SetEnvironmentVariable("HOME", m_home)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         ' One CAD program for the test run (the add-in's CAD link attaches once per process): StartTests' one.
         Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = StartTests.m_cad
         m_timer.Start()
@@ -38,9 +35,7 @@ Public Class LibraryDataJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
         Environment.CurrentDirectory = m_oldDir
-        Environment.SetEnvironmentVariable("HOME", m_oldHome)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
-        Directory.Delete(m_home, True)
+        m_fresh.Dispose()
     End Sub
 
     ''' <summary>

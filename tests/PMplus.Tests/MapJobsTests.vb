@@ -13,8 +13,8 @@ Imports Xunit
 Public Class MapJobsTests
     Implements IDisposable
 
-    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_fresh As New FreshHome
+    Private ReadOnly m_home As String = m_fresh.Dir
     Private ReadOnly m_oldIn As TextReader = Console.In
     Private ReadOnly m_oldDir As String = Environment.CurrentDirectory
     Private ReadOnly m_shown As New List(Of String)
@@ -25,11 +25,8 @@ Public Class MapJobsTests
     Private m_doc As AcadDocument
 
     Public Sub New()
-        Directory.CreateDirectory(m_home)
         ' The CAD program is started from elsewhere than the add-in's folder.
         Environment.CurrentDirectory = m_home
-        Environment.SetEnvironmentVariable("HOME", m_home)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         ' The CAD link of 013 attaches once per process: the tests share the CAD program StartTests runs.
         Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = StartTests.m_cad
         Dim app As AcadApplication = Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication
@@ -45,9 +42,7 @@ Public Class MapJobsTests
         m_timer.Stop()
         Console.SetIn(m_oldIn)
         Environment.CurrentDirectory = m_oldDir
-        Environment.SetEnvironmentVariable("HOME", m_oldHome)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
-        Directory.Delete(m_home, True)
+        m_fresh.Dispose()
     End Sub
 
     ''' <summary>

@@ -11,8 +11,8 @@ Imports Xunit
 Public Class SetupJobsTests
     Implements IDisposable
 
-    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_fresh As New FreshHome
+    Private ReadOnly m_home As String = m_fresh.Dir
     Private ReadOnly m_shown As New List(Of String)
     Private ReadOnly m_captions As New List(Of String)
     ' Dialogs the timer had to cancel: a job's own button did not close them.
@@ -28,9 +28,6 @@ Public Class SetupJobsTests
     Private Shared ReadOnly m_addinDir As String = Path.GetDirectoryName(GetType(IApplication).Assembly.Location)
 
     Public Sub New()
-        Directory.CreateDirectory(m_home)
-        Environment.SetEnvironmentVariable("HOME", m_home)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         If Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication Is Nothing Then Throw New InvalidOperationException()
         m_timer.Start()
     End Sub
@@ -40,9 +37,7 @@ Public Class SetupJobsTests
         ' A fresh CAD process's module state for the tests after (a chosen configuration id stays otherwise).
         basMain.Config = New ConfigData
         basMain.Def = New DefData
-        Environment.SetEnvironmentVariable("HOME", m_oldHome)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
-        Directory.Delete(m_home, True)
+        m_fresh.Dispose()
     End Sub
 
     ''' <summary>Queues what to do with the next dialog of that type.</summary>

@@ -10,11 +10,31 @@ Imports Xunit
 ''' sequence on a fresh home folder (HOME, XDG_CONFIG_HOME = %AppData% under Mono), and the commands are called
 ''' on the IApplication. Dialogs are driven from a timer that ticks inside their modal loop.
 ''' </summary>
+''' <summary>A new user's home folder for one test (HOME, XDG_CONFIG_HOME = %AppData% under Mono), removed after it.</summary>
+Friend Class FreshHome
+    Implements IDisposable
+
+    Public ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+
+    Public Sub New()
+        Directory.CreateDirectory(Dir)
+        Environment.SetEnvironmentVariable("HOME", Dir)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Dir, ".config"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("HOME", m_oldHome)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
+        Directory.Delete(Dir, True)
+    End Sub
+End Class
+
 Public Class StartTests
     Implements IDisposable
 
-    Private ReadOnly m_home As String = Path.Combine(Path.GetTempPath(), "pmplus" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_oldHome As String = Environment.GetEnvironmentVariable("HOME")
+    Private ReadOnly m_fresh As New FreshHome
+    Private ReadOnly m_home As String = m_fresh.Dir
     ' One CAD program for the test run, as the add-in's CAD link (013) attaches once per process.
     Friend Shared ReadOnly m_cad As New AcadApplicationClass()
     Private ReadOnly m_shown As New List(Of String)
@@ -22,18 +42,13 @@ Public Class StartTests
     Private WithEvents m_timer As New Timer With {.Interval = 50}
 
     Public Sub New()
-        Directory.CreateDirectory(m_home)
-        Environment.SetEnvironmentVariable("HOME", m_home)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_home, ".config"))
         Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = m_cad
         m_timer.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
-        Environment.SetEnvironmentVariable("HOME", m_oldHome)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
-        Directory.Delete(m_home, True)
+        m_fresh.Dispose()
     End Sub
 
     ''' <summary>
