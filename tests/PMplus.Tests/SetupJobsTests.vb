@@ -28,7 +28,8 @@ Public Class SetupJobsTests
     Private Shared ReadOnly m_addinDir As String = Path.GetDirectoryName(GetType(IApplication).Assembly.Location)
 
     Public Sub New()
-        If Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication Is Nothing Then Throw New InvalidOperationException()
+        ' The CAD program of the test run (StartTests' one), as the add-in's CAD link (013) attaches once per process.
+        Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = StartTests.m_cad
         m_timer.Start()
     End Sub
 
