@@ -20,5 +20,6 @@ gcc -shared -fPIC -o out/libESGO.dll.so stubs/ESGO/esgo.c
 gcc -shared -fPIC -o out/libHLVDD.DLL.so stubs/HLVDD/hlvdd.c
 dotnet build PMplus.sln -nologo -v:q -clp:ErrorsOnly
 # a display number of its own, so that runs beside it (other xvfb-run calls) do not take the same one;
-# the test projects one after another (their forms all share the one X server)
-xvfb-run -a -n $((100 + RANDOM % 800)) dotnet test PMplus.sln --no-build -nologo -m:1
+# the test projects one after another (their forms all share the one X server); a test that hangs on a dialog is
+# ended after 5 minutes, so that the run reports it instead of waiting for ever
+xvfb-run -a -n $((100 + RANDOM % 800)) dotnet test PMplus.sln --no-build -nologo -m:1 --blame-hang-timeout 5min --blame-hang-dump-type none
