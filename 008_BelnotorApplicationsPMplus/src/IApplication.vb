@@ -786,6 +786,8 @@ Fehler:
     End Function
 
     Public Function PM_LegendItemsFigures() As List(Of String)
+        ' The figure blocks the pending editor drew, for their previews.
+        If Not IsNothing(m_legItems) AndAlso Not IsNothing(m_legItems.FigureRefs) Then Return m_legItems.FigureRefs
         Return New List(Of String)
     End Function
 

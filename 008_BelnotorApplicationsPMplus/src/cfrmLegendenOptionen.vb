@@ -2378,6 +2378,8 @@ Public Class CfrmLegendenOptionen
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Border, oiBorder)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.LoopProperties, oiLoopPrp)
         entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.AreaSymbol, oiAreaSymb)
+        ' The figures' scale factor (CFigure reads it), 1 as the factor editor starts.
+        entityOptionItems.EntityPropertyValues.Add(Common.EntityProperties.EntityPropertyType.Scale, 1.0)
 
         Return entityOptionItems
 

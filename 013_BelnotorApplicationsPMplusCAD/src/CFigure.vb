@@ -25,15 +25,21 @@ Public Class CFigure
     End Sub
 
     Public Sub New(ByVal cadObjGroup As Common.EntityProperties.CadObjectGroup, ByVal figureOptions As Dictionary(Of String, PropertyOptionItemsRow))
-        m_cadObjGroup = cadObjGroup
+        ' The editor's pages: lines become a line of the rectangle's width, areas a hatch in its border, texts a
+        ' name, all others a symbol.
+        Select Case cadObjGroup
+            Case Common.EntityProperties.CadObjectGroup.Line : m_cadObjGroup = Common.EntityProperties.CadObjectGroup.FigureRec
+            Case Common.EntityProperties.CadObjectGroup.Area : m_cadObjGroup = Common.EntityProperties.CadObjectGroup.FigureHatchBorder
+            Case Common.EntityProperties.CadObjectGroup.Text : m_cadObjGroup = Common.EntityProperties.CadObjectGroup.FigureName
+        End Select
         m_figureOptions = figureOptions
 
         Try
-            ' Option keys are the display type name followed by the group name. A missing key
-            ' throws and the error is shown, and the options stay Nothing, so later calls fail
-            ' inside their own handlers.
-            m_recOptions = m_figureOptions.Item(Common.EntityProperties.DisplayType.FigureRec.ToString & m_cadObjGroup.ToString)
-            m_brdOptions = m_figureOptions.Item(Common.EntityProperties.DisplayType.FigureBorder.ToString & m_cadObjGroup.ToString)
+            ' The legend options keep a page's figure (IconText) and its border (BorderScreen) under the groups Data
+            ' to Immission, in the order of the pages Symbol to Bem (their nodes Blöcke to Bemaßungen).
+            Dim optGroup As String = CType(cadObjGroup + Common.EntityProperties.CadObjectGroup.Data, Common.EntityProperties.CadObjectGroup).ToString
+            m_recOptions = m_figureOptions.Item(Common.EntityProperties.DisplayType.IconText.ToString & optGroup)
+            m_brdOptions = m_figureOptions.Item(Common.EntityProperties.DisplayType.BorderScreen.ToString & optGroup)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
@@ -119,7 +125,10 @@ Public Class CFigure
                         End Select
 
                     End If
+                    VbHandleToObject(objRf).Delete()
                 Next
+                ' The template is read for its marks only; neither its reference nor its parts stay in the drawing.
+                tmpBlk.DeleteBlock()
 
                 Dim bd As New CBlockDef()
                 ' The handle is returned only when InsertBlock reports False, otherwise the result

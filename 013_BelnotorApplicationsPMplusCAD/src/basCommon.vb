@@ -1454,9 +1454,7 @@ errh:
                 End If
 
                 If Not File.Exists(tName) Then
-                    ' The bundled template is read relative to Environment.CurrentDirectory, so
-                    ' this depends on the working directory of the process.
-                    FileCopy(IO.Path.Combine(IO.Path.Combine(IO.Path.Combine(Environment.CurrentDirectory, "Support"), "Templates"), _
+                    FileCopy(IO.Path.Combine(IO.Path.Combine(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CDrawing).Assembly.Location), "Support"), "Templates"), _
                                              "PM_Legend_Template.dwg"), _
                              tName)
                 End If

@@ -116,14 +116,13 @@ Public Class LegendJobsTests
         Assert.EndsWith("LegendPreviews", m_addin.PM_LegendPreviewPath())
         Assert.Empty(m_addin.PM_LegendItemsFigures())
         m_addin.PM_ClearLegendFigureRefs()
-        ' The editor opened on the new drawing without an error box.
-        Assert.All(m_shown, Sub(s) Assert.StartsWith("frm", s))
         ' The CAD program runs the selection, then shows the editor again (activated as it shows), which lists the
         ' drawing's two polylines on the lines page; OK closes it.
         Assert.NotNull(m_addin.PM_LegendItemsAction())
-        Dim listed As Integer = -1, zoomed As Double() = Nothing
+        Dim listed As Integer = -1, zoomed As Double() = Nothing, figures As List(Of String) = Nothing
         Answer(Of frmLegendenItems)(Sub(f)
                                         f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                                        figures = m_addin.PM_LegendItemsFigures()
                                         f.optGrdLin.PerformClick()
                                         listed = f.dgvItems.Rows.Count
                                         ' With a zoom option, the selected rows' entities are zoomed to.
@@ -142,6 +141,10 @@ Public Class LegendJobsTests
         Assert.Equal(lines, ctx.GetPropertyItemsRows().Select(Function(r) r.Reference).OrderBy(Function(h) Convert.ToInt32(h, 16)).ToArray())
         Assert.Equal(2, listed)
         Assert.Equal(New Double() {50, 30, 0}, zoomed)
+        ' The editor opened and reopened without an error box, and drew each item's figure: a line of the figure's width.
+        Assert.All(m_shown, Sub(s) Assert.StartsWith("frm", s))
+        Assert.Equal(figures, ctx.GetPropertyItemsRows().Select(Function(r) r.FigureReference))
+        Assert.Equal(New Double() {-17.5, 0, 17.5, 0}, CType(CType(doc.HandleToObject(figures(0)), AcadBlock).Item(0), AcadLWPolyline).Coordinates)
     End Sub
 
     <Fact>
