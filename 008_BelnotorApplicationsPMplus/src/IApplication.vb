@@ -613,7 +613,8 @@ Fehler:
         If ActiveLicense >= 0 Then
             Dim legItemsForm As New CfrmLegenden(prpdata, Nothing, Nothing)
 
-            ' With While False the body runs exactly once.
+            ' The editor shows again after each selection (its activation makes the selected entities items), until it
+            ' closes without an action.
             Do
                 Dim showNewPrpSecDef As Boolean = True
 
@@ -632,7 +633,7 @@ Fehler:
                     Case CfrmLegenden.LegItemsAction.GroupSelection
                         legItemsForm.SelectedEntRefs = AcadObj.SelectDrawingEntitiesByFilter(legItemsForm.ValidObjectTypeEntityProperties, legItemsForm.InValidLayer, Nothing, False)
                 End Select
-            Loop While False
+            Loop
             ' Passes the form's data back through the ByRef argument.
             prpdata = legItemsForm.PrpData
             legItemsForm = Nothing

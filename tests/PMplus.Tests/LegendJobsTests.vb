@@ -148,7 +148,7 @@ Public Class LegendJobsTests
     End Sub
 
     <Fact>
-    Public Sub LegendItems_WithPropertyData_TakesTheDrawingsOwnContext()
+    Public Sub LegendItems_WithPropertyData_TakesTheDrawingsOwnContext_AndMakesItemsOfTheSelection()
         Dim doc As AcadDocument = NewDrawing()
         doc.SummaryInfo.AddCustomInfo("PMplusDocId", m_doc1)
         ' The drawing names a context of another drawing as its last one; the editor takes the drawing's own.
@@ -162,6 +162,12 @@ Public Class LegendJobsTests
         Answer(Of frmLegendenOptionen)(Sub(f) f.cmdOK.PerformClick())
         Answer(Of frmLegendenItems)(Sub(f)
                                         shownContext = f.cboContext.SelectedValue
+                                        f.cmdAnalyzeSelect.PerformClick()
+                                    End Sub)
+        ' The one call runs the selection and shows the editor again (activated as it shows), which makes the drawing's
+        ' polylines items.
+        Answer(Of frmLegendenItems)(Sub(f)
+                                        f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
                                         f.cmdOK.PerformClick()
                                     End Sub)
 
@@ -169,7 +175,7 @@ Public Class LegendJobsTests
         m_addin.PM_LegendItems(data)
 
         Assert.Equal(own, CInt(shownContext))
-        Assert.NotNull(data)
+        Assert.Equal(2, data.GetPropertyContextRowById(own).GetPropertyItemsRows().Length)
         Assert.NotNull(data.GetPropertyContextRowById(other))
     End Sub
 
