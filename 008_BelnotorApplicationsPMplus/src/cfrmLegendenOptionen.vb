@@ -1926,28 +1926,28 @@ Public Class CfrmLegendenOptionen
                 ' Layoutcontrol darstellen ins Reaktor LAYERTEMPLATE verwenden
                 If keySect = "K_4" AndAlso nodeKey <> "K_4" Then
                     ' K_4 child nodes edit specification data through ctlLegTemplates instead of
-                    ' option items. Each maps to one of the CadObjectTypes that
-                    ' InitPropertyOptionSpezifications creates defaults for.
+                    ' option items, each that of the object type of the legend editor's page of its
+                    ' name, which the editor reads when it makes items.
                     Dim optType As CadObjectType = CadObjectType.None
 
                     Select Case nodeKey
-                        Case "K_4_1" ' Map=0
-                            optType = CadObjectType.Map
+                        Case "K_4_1"
+                            optType = CadObjectType.BlockRef
 
-                        Case "K_4_2" ' StaticEntities=6
-                            optType = CadObjectType.StaticEntities
+                        Case "K_4_2"
+                            optType = CadObjectType.Polyline
 
-                        Case "K_4_3" ' Symbol=8
-                            optType = CadObjectType.Symbol
+                        Case "K_4_3"
+                            optType = CadObjectType.Hatch
 
-                        Case "K_4_4" ' ColorLegend=19
-                            optType = CadObjectType.ColorLegend
+                        Case "K_4_4"
+                            optType = CadObjectType.MText
 
-                        Case "K_4_5" ' TimeLine=16
-                            optType = CadObjectType.TimeLine
+                        Case "K_4_5"
+                            optType = CadObjectType.GroupCircle
 
-                        Case "K_4_6" ' Frame=29
-                            optType = CadObjectType.Frame
+                        Case "K_4_6"
+                            optType = CadObjectType.GroupBem
                     End Select
 
                     If Not IsNothing(m_curOptionRow) Then
@@ -2292,24 +2292,24 @@ Public Class CfrmLegendenOptionen
 
         Select Case cadObjType
 
-            Case (Common.EntityProperties.CadObjectType.Map)
+            Case (Common.EntityProperties.CadObjectType.BlockRef)
                 retProp.Designation = True
 
-            Case (Common.EntityProperties.CadObjectType.StaticEntities)
+            Case (Common.EntityProperties.CadObjectType.Polyline)
                 retProp.Linetype = True
                 retProp.Scale = True
                 retProp.Closed = True
 
-            Case (Common.EntityProperties.CadObjectType.Symbol)
+            Case (Common.EntityProperties.CadObjectType.Hatch)
                 retProp.Designation = True
-            Case (Common.EntityProperties.CadObjectType.ColorLegend)
+            Case (Common.EntityProperties.CadObjectType.MText)
                 retProp.Designation = True
                 retProp.Scale = True
-            Case (Common.EntityProperties.CadObjectType.TimeLine)
+            Case (Common.EntityProperties.CadObjectType.GroupCircle)
                 retProp.Scale = True
                 retProp.Width = True
                 retProp.Angle = True
-            Case (Common.EntityProperties.CadObjectType.Frame)
+            Case (Common.EntityProperties.CadObjectType.GroupBem)
                 retProp.Designation = True
         End Select
 
@@ -2323,12 +2323,12 @@ Public Class CfrmLegendenOptionen
         Dim retValue As Boolean = False
         Try
             Dim curTypes As New List(Of Common.EntityProperties.CadObjectType)
-            curTypes.Add(CadObjectType.Map)
-            curTypes.Add(CadObjectType.StaticEntities)
-            curTypes.Add(CadObjectType.Symbol)
-            curTypes.Add(CadObjectType.ColorLegend)
-            curTypes.Add(CadObjectType.TimeLine)
-            curTypes.Add(CadObjectType.Frame)
+            curTypes.Add(CadObjectType.BlockRef)
+            curTypes.Add(CadObjectType.Polyline)
+            curTypes.Add(CadObjectType.Hatch)
+            curTypes.Add(CadObjectType.MText)
+            curTypes.Add(CadObjectType.GroupCircle)
+            curTypes.Add(CadObjectType.GroupBem)
 
             For Each prpType As Common.EntityProperties.CadObjectType In curTypes
 

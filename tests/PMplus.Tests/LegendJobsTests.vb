@@ -254,6 +254,23 @@ Public Class LegendJobsTests
     End Sub
 
     <Fact>
+    Public Sub LegendOptionen_SpecificationOfBlocks_IsStoredForTheEditorsBlockItems()
+        NewDrawing()
+        Answer(Of frmLegendenOptionen)(Sub(f)
+                                           f.trvLegOptions.SelectedNode = f.trvLegOptions.Nodes.Find("K_4_1", True)(0)
+                                           f.ctlLegTemplates.lvProperties.Items("PRP9").Selected = True
+                                           f.ctlLegTemplates.cmdSpecProp.PerformClick()
+                                           f.cmdOK.PerformClick()
+                                       End Sub)
+
+        m_addin.PM_LegendOptionen()
+
+        Dim optionId As String = String.Empty
+        basMain.AcadObj.CustomConfigId("PMplusMapOptionId", optionId)
+        Assert.Equal("[Layer]|[Linetype]", Settings().GetPropertySpecificationData(CInt(optionId), EntityProperties.CadObjectType.BlockRef).CaptionDef)
+    End Sub
+
+    <Fact>
     Public Sub LegendContextCleanup_RemovesContextsOfMissingDrawings()
         Dim kept As String = Path.Combine(m_home, "plan.dwg")
         File.WriteAllText(kept, "")
