@@ -774,6 +774,8 @@ Public Property PrpData() As PropertyData
 
             If Not isError Then
                 m_frmLegItems.ShowDialog()
+                ' The editor closed for good: its form is disposed, not left to a finaliser at the program's end.
+                If m_selItemAction = LegItemsAction.None Then m_frmLegItems.Dispose()
             End If
         Catch ex As Exception
             isError = True
