@@ -116,14 +116,13 @@ Public Class LegendJobsTests
         Assert.EndsWith("LegendPreviews", m_addin.PM_LegendPreviewPath())
         Assert.Empty(m_addin.PM_LegendItemsFigures())
         m_addin.PM_ClearLegendFigureRefs()
-        ' The editor opened on the new drawing without an error box.
-        Assert.All(m_shown, Sub(s) Assert.StartsWith("frm", s))
         ' The CAD program runs the selection, then shows the editor again (activated as it shows), which lists the
         ' drawing's two polylines on the lines page; OK closes it.
         Assert.NotNull(m_addin.PM_LegendItemsAction())
-        Dim listed As Integer = -1, zoomed As Double() = Nothing
+        Dim listed As Integer = -1, zoomed As Double() = Nothing, figures As List(Of String) = Nothing
         Answer(Of frmLegendenItems)(Sub(f)
                                         f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                                        figures = m_addin.PM_LegendItemsFigures()
                                         f.optGrdLin.PerformClick()
                                         listed = f.dgvItems.Rows.Count
                                         ' With a zoom option, the selected rows' entities are zoomed to.
@@ -142,10 +141,14 @@ Public Class LegendJobsTests
         Assert.Equal(lines, ctx.GetPropertyItemsRows().Select(Function(r) r.Reference).OrderBy(Function(h) Convert.ToInt32(h, 16)).ToArray())
         Assert.Equal(2, listed)
         Assert.Equal(New Double() {50, 30, 0}, zoomed)
+        ' The editor opened and reopened without an error box, and drew each item's figure: a line of the figure's width.
+        Assert.All(m_shown, Sub(s) Assert.StartsWith("frm", s))
+        Assert.Equal(figures, ctx.GetPropertyItemsRows().Select(Function(r) r.FigureReference))
+        Assert.Equal(New Double() {-17.5, 0, 17.5, 0}, CType(CType(doc.HandleToObject(figures(0)), AcadBlock).Item(0), AcadLWPolyline).Coordinates)
     End Sub
 
     <Fact>
-    Public Sub LegendItems_WithPropertyData_TakesTheDrawingsOwnContext()
+    Public Sub LegendItems_WithPropertyData_TakesTheDrawingsOwnContext_AndMakesItemsOfTheSelection()
         Dim doc As AcadDocument = NewDrawing()
         doc.SummaryInfo.AddCustomInfo("PMplusDocId", m_doc1)
         ' The drawing names a context of another drawing as its last one; the editor takes the drawing's own.
@@ -159,6 +162,12 @@ Public Class LegendJobsTests
         Answer(Of frmLegendenOptionen)(Sub(f) f.cmdOK.PerformClick())
         Answer(Of frmLegendenItems)(Sub(f)
                                         shownContext = f.cboContext.SelectedValue
+                                        f.cmdAnalyzeSelect.PerformClick()
+                                    End Sub)
+        ' The one call runs the selection and shows the editor again (activated as it shows), which makes the drawing's
+        ' polylines items.
+        Answer(Of frmLegendenItems)(Sub(f)
+                                        f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
                                         f.cmdOK.PerformClick()
                                     End Sub)
 
@@ -166,7 +175,7 @@ Public Class LegendJobsTests
         m_addin.PM_LegendItems(data)
 
         Assert.Equal(own, CInt(shownContext))
-        Assert.NotNull(data)
+        Assert.Equal(2, data.GetPropertyContextRowById(own).GetPropertyItemsRows().Length)
         Assert.NotNull(data.GetPropertyContextRowById(other))
     End Sub
 
@@ -242,6 +251,23 @@ Public Class LegendJobsTests
         Dim stored As String = String.Empty
         basMain.AcadObj.CustomConfigId("PMplusMapSectionId", stored)
         Assert.Equal(section.SectionId.ToString, stored)
+    End Sub
+
+    <Fact>
+    Public Sub LegendOptionen_SpecificationOfBlocks_IsStoredForTheEditorsBlockItems()
+        NewDrawing()
+        Answer(Of frmLegendenOptionen)(Sub(f)
+                                           f.trvLegOptions.SelectedNode = f.trvLegOptions.Nodes.Find("K_4_1", True)(0)
+                                           f.ctlLegTemplates.lvProperties.Items("PRP9").Selected = True
+                                           f.ctlLegTemplates.cmdSpecProp.PerformClick()
+                                           f.cmdOK.PerformClick()
+                                       End Sub)
+
+        m_addin.PM_LegendOptionen()
+
+        Dim optionId As String = String.Empty
+        basMain.AcadObj.CustomConfigId("PMplusMapOptionId", optionId)
+        Assert.Equal("[Layer]|[Linetype]", Settings().GetPropertySpecificationData(CInt(optionId), EntityProperties.CadObjectType.BlockRef).CaptionDef)
     End Sub
 
     <Fact>
