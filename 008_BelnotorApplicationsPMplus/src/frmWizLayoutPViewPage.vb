@@ -163,23 +163,29 @@ Public Class frmWizLayoutPViewPage
                                             CType(txtBreite, TextBox).Text,
                                             CType(txtHoehe, TextBox).Text)
                 'Only Add Viewport id not all plausibility checks failed
+                Dim vpRef As String = String.Empty
                 If allowed Then
                     Dim vpModel As Double = 1.0
                     vpModel = basCommon.GetComboBoxValue(cboMStab, 1000)
                     If Wizard.WizardBase.CurrentPage = 4 Then
                         ' The flag selects the overview type (False here, True on the overview
                         ' page). Both calls pass the plotter offsets.
-                        CadLayout.AddViewport(CType(cboName, ComboBox).Text, coord, CType(cboLayer, ComboBox).Text, vpModel, False, m_plotOff(0), m_plotOff(1))
+                        vpRef = CadLayout.AddViewport(CType(cboName, ComboBox).Text, coord, CType(cboLayer, ComboBox).Text, vpModel, False, m_plotOff(0), m_plotOff(1))
                     Else
-                        CadLayout.AddViewport(CType(cboName, ComboBox).Text, coord, CType(cboLayer, ComboBox).Text, vpModel, True, m_plotOff(0), m_plotOff(1))
+                        vpRef = CadLayout.AddViewport(CType(cboName, ComboBox).Text, coord, CType(cboLayer, ComboBox).Text, vpModel, True, m_plotOff(0), m_plotOff(1))
                     End If
                 End If
 
                 'Layoutumrandungslinie erzeugen
                 If chkRahmen.Checked Then
                     ' The frame uses the same position, layer and plotter offsets as the viewport,
-                    ' with the line width from txtLBreite.
-                    CadLayout.AddLayoutPolyline(CAD.CLayout.PolylineType.Rectangle, coord, CType(cboLayer, ComboBox).Text, GetDblValuebyTextBox(txtLBreite), m_plotOff(0), m_plotOff(1))
+                    ' with the line width from txtLBreite. It names its viewport as the one it lies on, so
+                    ' that DeleteViewport removes it with a replaced viewport.
+                    Dim plRef As String = CadLayout.AddLayoutPolyline(CAD.CLayout.PolylineType.Rectangle, coord, CType(cboLayer, ComboBox).Text, GetDblValuebyTextBox(txtLBreite), m_plotOff(0), m_plotOff(1))
+                    If vpRef <> String.Empty And plRef <> String.Empty Then
+                        CadLayout.Polylines(plRef).SecondViewportRef = vpRef
+                        Dim xdata As New CAD.CXData(CadLayout.Polylines(plRef))
+                    End If
                 End If
             End If
 

@@ -870,7 +870,8 @@ Partial Public Class CLayout
                         Case PObjectType.Seitenumrandung,
                              PObjectType.Marginrand,
                              PObjectType.PlanLayout,
-                             PObjectType.ModelPolyline
+                             PObjectType.ModelPolyline,
+                             CXData.EEDType.Faltmarken
 
                             m_polylines.Add(layoutObject.Handle, xdataObj.GetPolylineXDataValues)
                     End Select

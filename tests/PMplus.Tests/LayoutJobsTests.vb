@@ -132,13 +132,16 @@ Public Class LayoutJobsTests
     End Function
 
     <Fact>
-    Public Sub LayoutWizard_NewPlan_PaperViewportFrameStampNorthArrowFoldMarks()
+    Public Sub LayoutWizard_NewPlan_ThenEdited_PaperViewportFrameStampNorthArrowFoldMarks()
+        Dim edit As Boolean = False
         m_user("frmWizStartpage") = Function(f As Form) Clicked(f)
         m_user("frmWizLayoutPage") = Function(f As frmWizLayoutPage)
+                                         ' Editing: another layout chosen first, so "Plan 1" is read anew from the drawing.
+                                         If edit Then f.cboLayout.Text = "Layout1" : f.LayoutChange(False)
                                          f.cboLayout.Text = "Plan 1"
                                          f.LayoutChange(False)
                                          f.cboPlotter.Text = "DWG To PDF.pc3"
-                                         f.cboFormat.SelectedIndex = f.cboFormat.Items.Cast(Of Object)().ToList().FindIndex(Function(i) i.ToString().Contains("A3") AndAlso i.ToString().Contains("420"))
+                                         f.cboFormat.SelectedIndex = f.cboFormat.Items.Cast(Of Object)().ToList().FindIndex(Function(i) i.ToString().StartsWith(If(edit, "ISO A2 (594", "ISO A3")))
                                          Return Clicked(f)
                                      End Function
         m_user("frmWizLayoutObjPage") = Function(f As frmWizLayoutObjPage)
@@ -151,6 +154,7 @@ Public Class LayoutJobsTests
                                               f.chkNoView.Checked = (Wizard.WizardBase.CurrentPage = 4)
                                               If f.chkNoView.Checked AndAlso Not picked Then picked = True : Return Clicked(f, "btnEckpunkte")
                                               If f.chkNoView.Checked Then f.cboMStab.SelectedValue = 500
+                                              If edit AndAlso f.chkNoView.Checked Then f.cboName.SelectedIndex = 0
                                               Return Clicked(f)
                                           End Function
         m_user("frmWizLayoutBlockPage") = Function(f As Form) Clicked(f)
@@ -188,6 +192,15 @@ Public Class LayoutJobsTests
         Assert.Contains(CType(stamp.GetAttributes(), Object()), Function(a) a.TagString = "BEARBEITER" AndAlso a.TextString = "Meier")
         ' The title-block values are kept for the next layout.
         Assert.Contains("Meier", File.ReadAllText(basMain.m_dataApp.AttributeValuesFile))
+
+        ' Edited on A2: frame, sheet border, fold marks and the plan viewport replaced (each answered Yes), none left twice.
+        edit = True
+        m_addin.PM_LayoutWizard()
+        polys = Objects(lay, "AcDbPolyline")
+        Assert.Single(Objects(lay, "AcDbViewport"))
+        Assert.Equal(3, polys.Where(Function(p) CBool(p.Closed)).Count())
+        Assert.Equal(polys.Count, polys.Select(Function(p) String.Join(",", CType(p.Coordinates, Double()))).Distinct().Count())
+        Assert.Contains(polys, Function(p) CType(p.Coordinates, Double()).Max() > 580)
     End Sub
 
     <Fact>
