@@ -970,6 +970,13 @@ namespace Belnotor.Applications.PMplus.Data {
                 this.columnBlockId.AutoIncrementSeed = 1;
                 this.columnBlockId.AllowDBNull = false;
                 this.columnBlockId.Unique = true;
+                this.columnDrehung.DefaultValue = 0D;
+                this.columnEinfPunktX.DefaultValue = 0D;
+                this.columnEinfPunktY.DefaultValue = 0D;
+                this.columnEinfPunktZ.DefaultValue = 0D;
+                this.columnFaktorX.DefaultValue = 1D;
+                this.columnFaktorY.DefaultValue = 1D;
+                this.columnFaktorZ.DefaultValue = 1D;
             }
             
             public BloeckeRow NewBloeckeRow() {

@@ -300,7 +300,7 @@ namespace CadHost
             g.CurrentCell = cell;
             if (value == null) return;
             if (cell is DataGridViewCheckBoxCell) cell.Value = value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase);
-            else if (g.BeginEdit(true) && g.EditingControl != null) g.EditingControl.Text = value;
+            else if ((g.IsCurrentCellInEditMode || g.BeginEdit(true)) && g.EditingControl != null) g.EditingControl.Text = value; // a grid that edits on enter is in edit mode already
             else cell.Value = value;
             g.EndEdit();
             if (g.DataSource != null) g.BindingContext[g.DataSource, g.DataMember].EndCurrentEdit();

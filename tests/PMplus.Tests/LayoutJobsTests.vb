@@ -104,11 +104,9 @@ Public Class LayoutJobsTests
     Private Shared Function AddBlock(typ As Integer, name As String) As Integer
         Dim exists As Boolean
         Assert.False(basMain.Def.AddBloecke(name, typ, exists))
-        With basMain.Def.Bloecke
-            .Block = name : .Drehung = 0 : .EinfPunktX = 0 : .EinfPunktY = 0 : .EinfPunktZ = 0
-            .FaktorX = 1 : .FaktorY = 1 : .FaktorZ = 1
-            Return .BlockId
-        End With
+        ' As the library's scan adds it: the name only, insertion point, scale and rotation at their defaults.
+        basMain.Def.Bloecke.Block = name
+        Return basMain.Def.Bloecke.BlockId
     End Function
 
     Private Function Layout(name As String) As AcadLayout
