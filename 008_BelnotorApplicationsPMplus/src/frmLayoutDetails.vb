@@ -97,11 +97,7 @@ Public Class frmLayoutDetails
         m_cfrmLayDetails.CornerArea()
     End Sub
 
-    ''' <summary>
-    ''' This one handler serves both cmdActive and cmdMultiple, so both buttons call
-    ''' SetActiveVieport(True).
-    ''' </summary>
-    Private Sub cmdActive_Click(sender As Object, e As EventArgs) Handles cmdActive.Click, cmdMultiple.Click
+    Private Sub cmdActive_Click(sender As Object, e As EventArgs) Handles cmdActive.Click
         m_cfrmLayDetails.SetActiveVieport(True)
     End Sub
 
@@ -238,7 +234,7 @@ Public Class frmLayoutDetails
         Me.m_cfrmLayDetails.UpdateMapNameValues()
     End Sub
 
-    Private Sub cmdMultipleC_Click(sender As Object, e As EventArgs) Handles cmdMultipleC.Click
+    Private Sub cmdMultipleC_Click(sender As Object, e As EventArgs) Handles cmdMultipleC.Click, cmdMultiple.Click
         m_cfrmLayDetails.UpdateMultipleLayouts()
     End Sub
 

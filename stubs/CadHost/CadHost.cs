@@ -262,7 +262,7 @@ namespace CadHost
                         lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
                         if (ctl.Text != value && ctl is ComboBox typed && typed.DropDownStyle != ComboBoxStyle.DropDownList) ctl.Text = value; // chosen again after typing
                     }
-                    else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; }
+                    else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; if (lv.CheckBoxes && parts.Length > 3) item.Checked = parts[3] == "1"; }
                     else if (ctl is TreeView tv) tv.SelectedNode = Nodes(tv.Nodes).First(n => n.Text == value || n.FullPath == value);
                     else if (ctl is TabControl tc) tc.SelectedTab = tc.TabPages.Cast<TabPage>().First(t => t.Text.Replace("&", "") == value.Replace("&", ""));
                     else if (ctl is DataGridView g) { SetCell(g, int.Parse(value), parts.Length > 3 ? parts[3] : null, parts.Length > 4 ? parts[4] : null); break; }

@@ -324,6 +324,31 @@ Public Class LayoutJobsTests
     End Sub
 
     <Fact>
+    Public Sub LayoutDetails_Mehrfach_ChosenLayoutsViewportOfTheSameNameTakesTheArea()
+        Dim lay As CLayout = MakePlan("Plan M")
+        Assert.False(lay.CopyLayout("Plan M2"))
+        Dim vpRef As String = lay.GetViewportRefByName("Plan")
+        Answer("40,10", "160,90")
+        Assert.False(lay.SetViewportArea(vpRef, "", ""))
+        Dim asked As Boolean = False
+        m_user("frmLayoutDetails") = Function(f As frmLayoutDetails)
+                                         If asked Then Return False
+                                         asked = True
+                                         f.lstViewports.Items(vpRef).Selected = True
+                                         Return Clicked(f, "cmdMultiple")
+                                     End Function
+        m_user("frmLayoutSelection") = Function(f As frmLayoutSelection)
+                                           f.lvLayouts.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "Plan M2").Checked = True
+                                           Return Clicked(f, "cmdOK")
+                                       End Function
+        m_user("MessageBoxForm") = Function(f As Form) Answered(f, DialogResult.OK)
+        m_addin.PM_LayoutDetails()
+
+        Dim center As Func(Of String, Double()) = Function(l) CType(CType(Objects(Layout(l), "AcDbViewport").Single(), Object).ViewCenter, Double())
+        Assert.Equal(center("Plan M"), center("Plan M2"))
+    End Sub
+
+    <Fact>
     Public Sub DrawingCommands_ReachTheDrawing()
         Dim doc As AcadDocument = m_cad.ActiveDocument
         MakePlan("Plan C")
