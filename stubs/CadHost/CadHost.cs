@@ -262,7 +262,7 @@ namespace CadHost
                         lc.SelectedIndex = i >= 0 ? i : throw new ArgumentException("No item \"" + value + "\"");
                         if (ctl.Text != value && ctl is ComboBox typed && typed.DropDownStyle != ComboBoxStyle.DropDownList) ctl.Text = value; // chosen again after typing
                     }
-                    else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; }
+                    else if (ctl is ListView lv) { var item = lv.Items.Cast<ListViewItem>().First(x => x.Text == value); lv.SelectedItems.Clear(); item.Selected = item.Focused = true; if (lv.CheckBoxes && parts.Length > 3) item.Checked = parts[3] == "1"; }
                     else if (ctl is TreeView tv) tv.SelectedNode = Nodes(tv.Nodes).First(n => n.Text == value || n.FullPath == value);
                     else if (ctl is TabControl tc) tc.SelectedTab = tc.TabPages.Cast<TabPage>().First(t => t.Text.Replace("&", "") == value.Replace("&", ""));
                     else if (ctl is DataGridView g) { SetCell(g, int.Parse(value), parts.Length > 3 ? parts[3] : null, parts.Length > 4 ? parts[4] : null); break; }
@@ -300,7 +300,7 @@ namespace CadHost
             g.CurrentCell = cell;
             if (value == null) return;
             if (cell is DataGridViewCheckBoxCell) cell.Value = value == "1" || value.Equals("true", StringComparison.OrdinalIgnoreCase);
-            else if (g.BeginEdit(true) && g.EditingControl != null) g.EditingControl.Text = value;
+            else if ((g.IsCurrentCellInEditMode || g.BeginEdit(true)) && g.EditingControl != null) g.EditingControl.Text = value; // a grid that edits on enter is in edit mode already
             else cell.Value = value;
             g.EndEdit();
             if (g.DataSource != null) g.BindingContext[g.DataSource, g.DataMember].EndCurrentEdit();

@@ -104,11 +104,9 @@ Public Class LayoutJobsTests
     Private Shared Function AddBlock(typ As Integer, name As String) As Integer
         Dim exists As Boolean
         Assert.False(basMain.Def.AddBloecke(name, typ, exists))
-        With basMain.Def.Bloecke
-            .Block = name : .Drehung = 0 : .EinfPunktX = 0 : .EinfPunktY = 0 : .EinfPunktZ = 0
-            .FaktorX = 1 : .FaktorY = 1 : .FaktorZ = 1
-            Return .BlockId
-        End With
+        ' As the library's scan adds it: the name only, insertion point, scale and rotation at their defaults.
+        basMain.Def.Bloecke.Block = name
+        Return basMain.Def.Bloecke.BlockId
     End Function
 
     Private Function Layout(name As String) As AcadLayout
@@ -132,13 +130,16 @@ Public Class LayoutJobsTests
     End Function
 
     <Fact>
-    Public Sub LayoutWizard_NewPlan_PaperViewportFrameStampNorthArrowFoldMarks()
+    Public Sub LayoutWizard_NewPlan_ThenEdited_PaperViewportFrameStampNorthArrowFoldMarks()
+        Dim edit As Boolean = False
         m_user("frmWizStartpage") = Function(f As Form) Clicked(f)
         m_user("frmWizLayoutPage") = Function(f As frmWizLayoutPage)
+                                         ' Editing: another layout chosen first, so "Plan 1" is read anew from the drawing.
+                                         If edit Then f.cboLayout.Text = "Layout1" : f.LayoutChange(False)
                                          f.cboLayout.Text = "Plan 1"
                                          f.LayoutChange(False)
                                          f.cboPlotter.Text = "DWG To PDF.pc3"
-                                         f.cboFormat.SelectedIndex = f.cboFormat.Items.Cast(Of Object)().ToList().FindIndex(Function(i) i.ToString().Contains("A3") AndAlso i.ToString().Contains("420"))
+                                         f.cboFormat.SelectedIndex = f.cboFormat.Items.Cast(Of Object)().ToList().FindIndex(Function(i) i.ToString().StartsWith(If(edit, "ISO A2 (594", "ISO A3")))
                                          Return Clicked(f)
                                      End Function
         m_user("frmWizLayoutObjPage") = Function(f As frmWizLayoutObjPage)
@@ -151,6 +152,7 @@ Public Class LayoutJobsTests
                                               f.chkNoView.Checked = (Wizard.WizardBase.CurrentPage = 4)
                                               If f.chkNoView.Checked AndAlso Not picked Then picked = True : Return Clicked(f, "btnEckpunkte")
                                               If f.chkNoView.Checked Then f.cboMStab.SelectedValue = 500
+                                              If edit AndAlso f.chkNoView.Checked Then f.cboName.SelectedIndex = 0
                                               Return Clicked(f)
                                           End Function
         m_user("frmWizLayoutBlockPage") = Function(f As Form) Clicked(f)
@@ -188,6 +190,15 @@ Public Class LayoutJobsTests
         Assert.Contains(CType(stamp.GetAttributes(), Object()), Function(a) a.TagString = "BEARBEITER" AndAlso a.TextString = "Meier")
         ' The title-block values are kept for the next layout.
         Assert.Contains("Meier", File.ReadAllText(basMain.m_dataApp.AttributeValuesFile))
+
+        ' Edited on A2: frame, sheet border, fold marks and the plan viewport replaced (each answered Yes), none left twice.
+        edit = True
+        m_addin.PM_LayoutWizard()
+        polys = Objects(lay, "AcDbPolyline")
+        Assert.Single(Objects(lay, "AcDbViewport"))
+        Assert.Equal(3, polys.Where(Function(p) CBool(p.Closed)).Count())
+        Assert.Equal(polys.Count, polys.Select(Function(p) String.Join(",", CType(p.Coordinates, Double()))).Distinct().Count())
+        Assert.Contains(polys, Function(p) CType(p.Coordinates, Double()).Max() > 580)
     End Sub
 
     <Fact>
@@ -310,6 +321,31 @@ Public Class LayoutJobsTests
         Dim stamp As Object = Objects(Layout("Plan D"), "AcDbBlockReference").Single(Function(b) b.Name = "PM_Stempel")
         Assert.Contains(CType(stamp.GetAttributes(), Object()), Function(a) a.TagString = "BEARBEITER" AndAlso a.TextString = "Schulz")
         Assert.Contains("Schulz", File.ReadAllText(basMain.m_dataApp.AttributeValuesFile))
+    End Sub
+
+    <Fact>
+    Public Sub LayoutDetails_Mehrfach_ChosenLayoutsViewportOfTheSameNameTakesTheArea()
+        Dim lay As CLayout = MakePlan("Plan M")
+        Assert.False(lay.CopyLayout("Plan M2"))
+        Dim vpRef As String = lay.GetViewportRefByName("Plan")
+        Answer("40,10", "160,90")
+        Assert.False(lay.SetViewportArea(vpRef, "", ""))
+        Dim asked As Boolean = False
+        m_user("frmLayoutDetails") = Function(f As frmLayoutDetails)
+                                         If asked Then Return False
+                                         asked = True
+                                         f.lstViewports.Items(vpRef).Selected = True
+                                         Return Clicked(f, "cmdMultiple")
+                                     End Function
+        m_user("frmLayoutSelection") = Function(f As frmLayoutSelection)
+                                           f.lvLayouts.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "Plan M2").Checked = True
+                                           Return Clicked(f, "cmdOK")
+                                       End Function
+        m_user("MessageBoxForm") = Function(f As Form) Answered(f, DialogResult.OK)
+        m_addin.PM_LayoutDetails()
+
+        Dim center As Func(Of String, Double()) = Function(l) CType(CType(Objects(Layout(l), "AcDbViewport").Single(), Object).ViewCenter, Double())
+        Assert.Equal(center("Plan M"), center("Plan M2"))
     End Sub
 
     <Fact>
