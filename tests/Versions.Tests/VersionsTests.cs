@@ -31,7 +31,11 @@ namespace Belnotor.Applications.PMplus.Versions.Tests
             Environment.SetEnvironmentVariable("PATH", Path.Combine(m_dir, "bin") + ":" + Environment.GetEnvironmentVariable("PATH"));
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(m_dir, "config"));
 
-            int port = new Random().Next(20000, 60000);
+            // A port that is free now, from the system (a random one may be taken).
+            var probe = new System.Net.Sockets.TcpListener(IPAddress.Loopback, 0);
+            probe.Start();
+            int port = ((IPEndPoint)probe.LocalEndpoint).Port;
+            probe.Stop();
             m_url = "http://127.0.0.1:" + port + "/";
             m_server.Prefixes.Add(m_url);
             m_server.Start();
