@@ -35,9 +35,6 @@ Public Class SetupJobsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Stop()
-        ' A fresh CAD process's module state for the tests after (a chosen configuration id stays otherwise).
-        basMain.Config = New ConfigData
-        basMain.Def = New DefData
         m_fresh.Dispose()
     End Sub
 
