@@ -293,7 +293,7 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
       this.cboVersions.Size = new System.Drawing.Size(299, 21);
       this.cboVersions.TabIndex = 15;
       this.cboVersions.Tag = "10106";
-      this.cboVersions.TextChanged += new System.EventHandler(this.cboVersions_TextChanged);
+      this.cboVersions.SelectedIndexChanged += new System.EventHandler(this.cboVersions_TextChanged);
       // 
       // mnuConfig
       // 

@@ -94,6 +94,22 @@ namespace Belnotor.Applications.PMplus.PMplusIntro.Tests
         }
 
         [Fact]
+        public void ChosenVersionSetsItsSetupAndConfigFiles()
+        {
+            var config = Path.Combine(m_dir, "IntroConfig.xml");
+            File.WriteAllText(config, File.ReadAllText(config).Replace("<startfiles ", "<version name=\"V2\" setupfile=\"" + m_dir + "/Setup2.exe\" configfile=\"" + m_dir + "/Config2.exe\"/><startfiles "));
+            using (var intro = new frmIntro(false))
+            {
+                intro.Show();
+                var versions = (ComboBox)intro.Controls.Find("cboVersions", true)[0];
+                Assert.Equal("V2", versions.Text);
+                versions.SelectedIndex = 0;
+                Assert.Equal(m_dir + "/Setup.exe", ((ExtendedLabelMenuItem)intro.Controls.Find("mnuSetup", true)[0]).File);
+                Assert.Equal(m_dir + "/Config.exe", ((ExtendedLabelMenuItem)intro.Controls.Find("mnuConfig", true)[0]).File);
+            }
+        }
+
+        [Fact]
         public void InfoMenuShowsAbout()
         {
             using (var intro = new frmIntro(false))
