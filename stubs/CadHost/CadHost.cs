@@ -74,6 +74,9 @@ namespace CadHost
             if (args.Length > 0 && File.Exists(args[0])) cad.Documents.Open(Path.GetFullPath(args[0]));
             else if (args.Length > 0) Console.WriteLine("Drawing " + args[0] + " not found, starting with a new drawing.");
             Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication = cad;
+            // The CAD program started from its install folder: the add-in starts its programs (PMplus.DataQuery.exe) by their bare names.
+            string typedDir = Environment.CurrentDirectory;
+            Environment.CurrentDirectory = Path.GetDirectoryName(typeof(Program).Assembly.Location);
             Console.WriteLine("Drawing: " + (cad.ActiveDocument.FullName != "" ? cad.ActiveDocument.FullName : cad.ActiveDocument.Name));
 
             // The CAD program loads PMplus.dll and creates its IApplication: the add-in's start sequence runs in New.
@@ -91,7 +94,7 @@ namespace CadHost
                 try
                 {
                     if (cmd.Equals("list", StringComparison.OrdinalIgnoreCase)) List();
-                    else if (cmd.Equals("save", StringComparison.OrdinalIgnoreCase)) Save(parts.Length > 1 ? parts[1] : null);
+                    else if (cmd.Equals("save", StringComparison.OrdinalIgnoreCase)) Save(parts.Length > 1 ? Path.Combine(typedDir, parts[1]) : null);
                     else if (cmd.Equals("dialog", StringComparison.OrdinalIgnoreCase)) Console.WriteLine("No dialog is open.");
                     // the CAD program's own command line, e.g. the command PM_AddLayouts hands back for a template
                     else if (cmd.Equals("send", StringComparison.OrdinalIgnoreCase)) cad.ActiveDocument.SendCommand(string.Join("\r", parts.Skip(1)) + "\r"); // a blank ends an answer, as on its command line
@@ -244,6 +247,8 @@ namespace CadHost
                     form.Close();
                     break;
                 case "click":
+                    // a button inside a control of its name, as the listing shows it (006 ExtendedFilterButton's cmdFilter)
+                    if (ctl != null && !(ctl is IButtonControl)) ctl = All(ctl).FirstOrDefault(x => x is IButtonControl && x.Name.Equals(parts[1], StringComparison.OrdinalIgnoreCase)) ?? ctl;
                     if (ctl is IButtonControl b && ctl.Enabled) b.PerformClick(); else Console.WriteLine("No enabled button " + (parts.Length > 1 ? parts[1] : ""));
                     break;
                 case "key":
