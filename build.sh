@@ -21,5 +21,6 @@ gcc -shared -fPIC -o out/libHLVDD.DLL.so stubs/HLVDD/hlvdd.c
 dotnet build PMplus.sln -nologo -v:q -clp:ErrorsOnly
 # a display number of its own, so that runs beside it (other xvfb-run calls) do not take the same one;
 # the test projects one after another (their forms all share the one X server); a test that hangs on a dialog is
-# ended after 5 minutes, so that the run reports it instead of waiting for ever
-xvfb-run -a -n $((100 + RANDOM % 800)) dotnet test PMplus.sln --no-build -nologo -m:1 --blame-hang-timeout 5min --blame-hang-dump-type none
+# ended after 5 minutes, so that the run reports it instead of waiting for ever; -noreset (beside xvfb-run's default
+# screen): Xvfb resets when its last client leaves and refuses a test host that connects during that reset
+xvfb-run -a -n $((100 + RANDOM % 800)) -s "-screen 0 1280x1024x24 -noreset" dotnet test PMplus.sln --no-build -nologo -m:1 --blame-hang-timeout 5min --blame-hang-dump-type none
