@@ -8,6 +8,7 @@ using System.Data.Odbc;
 using Microsoft.Win32;
 using System.Diagnostics;
 using System.Xml.Linq;
+using System.Globalization;
 
 namespace Belnotor.Applications.PMplus.Data
 {
@@ -53,9 +54,9 @@ namespace Belnotor.Applications.PMplus.Data
 				if (filterCompare == string.Empty)
 					filterCompare = "=";
 
-				string filterValueSql = filterValue.ToString();
+				string filterValueSql = Convert.ToString(filterValue, CultureInfo.InvariantCulture);
 				// Only strings are quoted, and embedded single quotes are doubled, so O'Neil
-				// becomes 'O''Neil'. Other types use ToString with the current culture.
+				// becomes 'O''Neil'. Other types use ToString with the invariant culture.
 				if (filterValue.GetType().Name == "String")
 					filterValueSql = "'" + filterValueSql.Replace("'", "''") + "'";
 
@@ -286,12 +287,14 @@ namespace Belnotor.Applications.PMplus.Data
 				// Each argument is wrapped in double quotes so that paths with spaces stay one
 				// argument. The order is mode, database, SQL, attribs.
 				string args = quote + mode + quote + " " + quote + dbName + quote + " " + quote + sqlString + quote + " " + quote + attribs + quote;
+				string sourceFile = Path.Combine(Common.GenerateProgramDataPath(0), "DataMDB" + mQTypes[1] + ".xml");
+				if (File.Exists(sourceFile))
+					File.Delete(sourceFile);
 				Process accessProcess = Process.Start(exePath + "\\PMplus.DataMDB.exe", args); 
 				accessProcess.WaitForExit();
 
 				TableList = new Dictionary<string, string>();
 
-				string sourceFile = Path.Combine(Common.GenerateProgramDataPath(0), "DataMDB" + mQTypes[1] + ".xml");
 				XDocument xDocument = XDocument.Load(sourceFile);
 				// Expects a tablelist root whose children carry tablename and tabletype
 				// attributes. A missing attribute throws and marks an error.
@@ -327,12 +330,14 @@ namespace Belnotor.Applications.PMplus.Data
 
 					char quote = '"';
 					string args = quote + mode + quote + " " + quote + dbName + quote + " " + quote + sqlString + quote + " " + quote + attribs + quote;
+					string sourceFile = Path.Combine(Common.GenerateProgramDataPath(0), "DataMDB" + mQTypes[0] + ".xml");
+					if (File.Exists(sourceFile))
+						File.Delete(sourceFile);
 					Process accessProcess = Process.Start(exePath + "\\PMplus.DataMDB.exe", args);
 					accessProcess.WaitForExit();
 
 					ResultList = new Dictionary<string, Dictionary<string, string>>();
 
-					string sourceFile = Path.Combine(Common.GenerateProgramDataPath(0), "DataMDB" + mQTypes[0] + ".xml");
 					XDocument xDocument = XDocument.Load(sourceFile);
 					Dictionary<string, string> dataRowDict;
 					foreach (XElement element in xDocument.Elements(mQTypes[0]).Elements())
