@@ -1720,10 +1720,8 @@ namespace Belnotor.Applications.PMplus.Data
                         PMplusDefDs.AttributeRow newAtt = DefDs.Attribute.NewAttributeRow();
                         newAtt.Bezeichnung = key;
                         newAtt.Vorgabe = attributeList[key];
-                        // The lookup above uses the optionsId parameter, but new rows take the
-                        // current Optionen's id. These only agree when optionsId is the current
-                        // option; Optionen must not be null here.
-                        newAtt.OptionsId = Optionen.OptionsId;
+                        // New rows take the same optionsId parameter that the lookup above uses.
+                        newAtt.OptionsId = optionsId;
                         DefDs.Attribute.AddAttributeRow(newAtt);
                     }
                 }
@@ -2607,8 +2605,8 @@ namespace Belnotor.Applications.PMplus.Data
         }
 
         /// <summary>
-        /// The duplicate check is limited to the given drawing. The new row only gets its Layout
-        /// set here; ZeichnungsId is not set by this code.
+        /// The duplicate check is limited to the given drawing. The new row gets its Layout and
+        /// ZeichnungsId set here.
         /// </summary>
         public bool AddVorlageLayouts(int zeichnungsId, string vorlageLayoutsBez, ref bool exists)
         {
@@ -2622,6 +2620,7 @@ namespace Belnotor.Applications.PMplus.Data
                 {
                     PMplusDefDs.VorlageLayoutsRow newRow = DefDs.VorlageLayouts.NewVorlageLayoutsRow();
                     newRow.Layout = vorlageLayoutsBez;
+                    newRow.ZeichnungsId = zeichnungsId;
                     DefDs.VorlageLayouts.AddVorlageLayoutsRow(newRow);
                     VorlageLayouts = newRow;
                 }
