@@ -465,7 +465,7 @@ namespace Belnotor.Applications.PMplus.Data
                 // An empty path only commits the specification table and writes no file.
                 if (prpXmlFile != string.Empty)
                 {
-                    this.WriteDefXml(prpXmlFile);
+                    iserr = this.WriteDefXml(prpXmlFile);
                 }
 
             }
@@ -1508,7 +1508,7 @@ namespace Belnotor.Applications.PMplus.Data
             try
             {
                 int refType = (int)rfType;
-                string filterString = "ItemId = " + itemId.ToString() + " And ReferenceType = " + refType.ToString();
+                string filterString = "ItemId = " + itemId.ToString();
 
                 PMplusPropertiesDs.PropertyItemsRow[] itemRows =
                     (PMplusPropertiesDs.PropertyItemsRow[])this.PropertyDs.PropertyItems.Select(filterString);
@@ -1523,8 +1523,13 @@ namespace Belnotor.Applications.PMplus.Data
 
                         foreach (PMplusPropertiesDs.PropertyItemConnectionsRow connRow in itemRow.GetPropertyItemConnectionsRows())
                         {
-                            // An empty or null reference list removes every connection of the
-                            // item.
+                            if (connRow.ReferenceType != refType)
+                            {
+                                continue;
+                            }
+
+                            // An empty or null reference list removes every connection of this
+                            // type of the item.
                             if (subRefs.Count == 0)
                             {
                                 deleteRows.Add(connRow);
@@ -1732,7 +1737,7 @@ namespace Belnotor.Applications.PMplus.Data
                 {
                     PMplusPropertiesDs.PropertyContextsRow contextRow = contextRows[0];
 
-                    if (!contextRow.IsDocumentNull())
+                    if (!contextRow.IsDocumentIdNull())
                     {
                         docId = contextRow.DocumentId;
 
