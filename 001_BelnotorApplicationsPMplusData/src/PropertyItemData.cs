@@ -39,15 +39,14 @@ namespace Belnotor.Applications.PMplus.Data
         public List<string> TotalReferences { get { return GetTotalReferences(); } }
 
         /// <summary>
-        /// Returns the sub reference list itself, not a copy; a non-empty main reference is
-        /// inserted into it at index 0 on every call.
+        /// Returns a copy of the sub reference list with a non-empty main reference at index 0.
         /// </summary>
         private List<string> GetTotalReferences()
         {
-            List<string> list = m_subRefs;
-            if (list == null)
+            List<string> list = new List<string>();
+            if (m_subRefs != null)
             {
-                list = new List<string>();
+                list.AddRange(m_subRefs);
             }
             if (m_mainRef != string.Empty)
             {
@@ -61,8 +60,8 @@ namespace Belnotor.Applications.PMplus.Data
         /// </summary>
         public void ReadConnectionItems()
         {
-            // Nothing here sets the main reference again, so it stays empty after this call.
-            m_mainRef = string.Empty;
+            // The main reference is read again from the row on every call.
+            m_mainRef = Convert.ToString(m_itemRow["Reference"]);
             m_subRefs = new List<string>();
             m_figureRefs = new List<string>();
             DataRow[] rows;
