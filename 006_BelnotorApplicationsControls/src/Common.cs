@@ -874,7 +874,7 @@ namespace Belnotor.Applications.Controls
         /// <returns>Der Text ohne die Werte der Liste</returns>
         public static string GetNumericStringByValidStrings(string subjectString, string[] validStrings)
         {
-            MessageBox.Show(subjectString);
+            System.Diagnostics.Debug.WriteLine(subjectString);
             string restString = string.Empty;
 
             try
@@ -896,7 +896,7 @@ namespace Belnotor.Applications.Controls
             if (restString != string.Empty)
             {
               
-                MessageBox.Show(restString);
+                System.Diagnostics.Debug.WriteLine(restString);
             }
             return restString;
         }
