@@ -113,8 +113,15 @@ namespace Belnotor.Applications.Controls
 		{
 			// BeginInvoke moves the update to the UI thread without blocking the worker; it needs
 			// the control's handle to exist.
-			BeginInvoke(m_progressBarPerformStepDelegate,
-				new object[] { new ProgressBarPerformStepArgs(BusyProgressBarCtrl) });
+			try
+			{
+				BeginInvoke(m_progressBarPerformStepDelegate,
+					new object[] { new ProgressBarPerformStepArgs(BusyProgressBarCtrl) });
+			}
+			catch (InvalidOperationException)
+			{
+				// No handle (not yet shown or already disposed): this step is skipped.
+			}
 		}
 
 		private static void ProgressBarPerformStep(ProgressBarPerformStepArgs args)
