@@ -266,7 +266,7 @@ namespace Belnotor.Applications.Controls
             try
             {
                 string[] color = rgbColor.Split(';');
-                // Input without exactly two semicolons skips all checks and returns false, and the
+                // Input without exactly two semicolons skips all checks and returns true, and the
                 // color is not changed.
                 if (color.Length == 3)
                 {
@@ -306,6 +306,10 @@ namespace Belnotor.Applications.Controls
                     {
                         result = true;
                     }
+                }
+                else
+                {
+                    result = true;
                 }
             }
             catch (System.Exception ex)
@@ -740,6 +744,7 @@ namespace Belnotor.Applications.Controls
                     if (colorDialog.ShowDialog() == DialogResult.OK)
                     {
                         m_picCtl.BackColor = colorDialog.Color;
+                        m_selectedIndex = -1;
                         // The timer replaces the dialog entry's caption with the chosen RGB text
                         // and clears the selection.
                         m_timer.Start();
