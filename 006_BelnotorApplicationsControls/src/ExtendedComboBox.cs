@@ -154,12 +154,11 @@ namespace Belnotor.Applications.Controls
         set 
         {
           m_showButton = value;
-          // Only the reference is cleared here. The button already in Parent.Controls is not
-          // removed by this setter.
-          if (!m_showButton)
+          // Only an existing button is hidden here; it is shown again in ShowTextBoxButton.
+          if (!m_showButton && TextBoxButton != null)
           {
             //Button ausblenden
-            TextBoxButton = null;
+            TextBoxButton.Visible = false;
           }
         }
       }
@@ -491,7 +490,7 @@ namespace Belnotor.Applications.Controls
         if (SelectedValue == null || !SelectedValue.Equals(key))
         {
           //Wenn der Wert nicht im Dropdownfeld enthalten ist, dann direkte Textübergabe
-          Text = oValue.ToString();
+          Text = vType == ValueType.Date ? oValue.ToString() : Convert.ToString(oValue, CultureInfo.InvariantCulture);
         }
       }
       catch
@@ -854,23 +853,10 @@ namespace Belnotor.Applications.Controls
             }
 
             // Input that passed is rewritten in normal form, but only when it was typed and not
-            // picked from the list. Example for Integer: "007" becomes "7".
-            if ( !e.Cancel )
+            // picked from the list. Example: "007" becomes "7", "1.50" becomes "1.5".
+            if ( !e.Cancel && SelectedValue == null )
             {
-              if ( m_inputType == ValueType.Integer )
-              {
-                if ( SelectedValue == null )
-                {
-                  Text = Convert.ToInt64(Text).ToString();
-                }
-              }
-              else
-              {
-                if ( SelectedValue == null )
-                {
-                  Text = dValue.ToString();
-                }
-              }
+              Text = dValue.ToString(CultureInfo.InvariantCulture);
             }
           }
         }
@@ -1152,7 +1138,7 @@ namespace Belnotor.Applications.Controls
           if ( TextBoxButton != null )
           {
             //sichtbar machen
-            TextBoxButton.Visible = true;
+            TextBoxButton.Visible = Visible;
             //Größeneigenschaft
             TextBoxButton.Size = new Size( m_buttonWidth, m_buttonHeight );
             //Locationeigenschaft
