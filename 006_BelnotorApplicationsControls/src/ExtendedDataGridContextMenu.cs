@@ -795,6 +795,7 @@ namespace Belnotor.Applications.Controls
             }          
             // Dem Menu-Item 'Alle Spalten Visible' den Click-Eventhandler zuweisen.
             tsmColumnsAll.Click += tsmItem_Click;
+            SetQueryExtend();
         }
 
         public void AddColumnMenuItems()
@@ -816,12 +817,13 @@ namespace Belnotor.Applications.Controls
                 // with no parent grid set throws.
                 foreach (DataGridViewColumn col in m_parentDGV.Columns)
                 {
-                    // The sort key is the header text, so two columns with the same header make
-                    // Add throw. The list is rebuilt on every pass, and if the grid has no columns
-                    // allCols stays null.
-                    allColsSorted.Add(col.HeaderText, col);
-                    allCols = allColsSorted.Values.ToList<DataGridViewColumn>();
+                    // The sort key is the header text. Repeated headers get trailing spaces so
+                    // that each key stays unique.
+                    string sortKey = col.HeaderText;
+                    while (allColsSorted.ContainsKey(sortKey)) sortKey += " ";
+                    allColsSorted.Add(sortKey, col);
                 }
+                allCols = allColsSorted.Values.ToList<DataGridViewColumn>();
             }
             else
             {
@@ -1288,10 +1290,10 @@ namespace Belnotor.Applications.Controls
                             extSep = " OR NOT ";
                             break;
                     }
-                    // The new condition is appended without brackets. Example: the existing filter
-                    // "A = 1 OR B = 2" extended with AND and "C = 3" becomes "A = 1 OR B = 2 AND C
-                    // = 3", which is grouped by operator precedence, not left to right.
-                    outFilter = m_queryTxt + extSep + outFilter;
+                    // The existing filter is put in brackets. Example: the existing filter
+                    // "A = 1 OR B = 2" extended with AND and "C = 3" becomes "(A = 1 OR B = 2) AND C
+                    // = 3".
+                    outFilter = "(" + m_queryTxt + ")" + extSep + outFilter;
                 }
                 SetQueryText(outFilter);
             }
