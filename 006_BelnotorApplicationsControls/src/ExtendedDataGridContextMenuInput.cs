@@ -95,7 +95,7 @@ namespace Belnotor.Applications.Controls
 
                         if (firstValue != null)
                         {
-                            txtValueA.Text = firstValue.ToString();
+                            txtValueA.Text = Convert.ToString(firstValue, CultureInfo.InvariantCulture);
                         }
                         break;
                     case ExtendedDataGridContextMenu.QueryDataType.Dat:
@@ -286,7 +286,7 @@ namespace Belnotor.Applications.Controls
                     DateTime secondDateTimeValue = secondDateValue.AddHours(secondTimeValue.Hour).AddMinutes(secondTimeValue.Minute).AddSeconds(secondTimeValue.Second);
 
                     // Ordered like Num, so FirstValue is the earlier point in time.
-                    if (secondDateTimeValue < firstDateTimeValue)
+                    if (m_bothValues == true && secondDateTimeValue < firstDateTimeValue)
                     {
                         m_firstValue = secondDateTimeValue;
                         m_secondeValue = firstDateTimeValue;
