@@ -319,6 +319,8 @@ namespace Belnotor.Applications.Controls
                 ret.m_dialogDefaultPath = m_dialogDefaultPath;
                 ret.m_dialogFileName = m_dialogFileName;
                 ret.m_ressoureTag = m_ressoureTag;
+                ret.m_deleteKeyText = m_deleteKeyText;
+                ret.m_deleteKeyValue = m_deleteKeyValue;
             }
             
             return ret;
