@@ -569,10 +569,10 @@ namespace Belnotor.Applications.Controls
                 // 1: Button(s)
                 this.m_toggleStrings = new Dictionary<int, string[]>();
 
-                string[] strValues = { this.m_tagUnChecked, "", "" };
+                string[] strValues = { this.m_tagChecked, "", "" };
                 this.m_toggleStrings.Add(0, strValues);
 
-                string[] strValues2 = { this.m_tagChecked, "", "" };
+                string[] strValues2 = { this.m_tagUnChecked, "", "" };
                 this.m_toggleStrings.Add(1, strValues2);
 
                 Common.SetControlResStringsbyControl(this.cmdFilter);
