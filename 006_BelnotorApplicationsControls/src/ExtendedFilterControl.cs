@@ -862,9 +862,9 @@ namespace Belnotor.Applications.Controls
               {
                 foreach (string comp in comparisonCollection.Values)
                 {
-                  if (sqlRow.IndexOf(comp) == 0)
+                  if (sqlRow.ToUpperInvariant().IndexOf(comp) == 0)
                   {
-                    filterLine.comparison = comp;
+                    filterLine.comparison = sqlRow.Substring(0, comp.Length);
                   }
                 }
                 sqlRow = sqlRow.Substring(filterLine.comparison.Length);
@@ -1010,7 +1010,7 @@ namespace Belnotor.Applications.Controls
         foreach (System.Windows.Forms.DataGridViewColumn col in dgvCtl.Columns)
         {
           DataColInfo DataColInfo = new DataColInfo();
-          DataColInfo.designation = col.Name;
+          DataColInfo.designation = string.IsNullOrEmpty(col.DataPropertyName) ? col.Name : col.DataPropertyName;
           DataColInfo.title = col.HeaderText;
           DataColInfo.type = GetTypeByDataTabelColumn(col);
           m_dataColumns.Add(colCount, DataColInfo);
@@ -1329,9 +1329,11 @@ namespace Belnotor.Applications.Controls
           {
             if (m_dataColumns.ContainsKey(i) == false)
             {              
+              colTemp = new DataColInfo();
               colTemp.designation = m_queryDataTable.Columns[i].ColumnName;
               colTemp.title = m_queryDataTable.Columns[i].ColumnName;
-              colTemp.type = m_queryDataTable.Columns[i].GetType();
+              colTemp.type = m_queryDataTable.Columns[i].DataType;
+              m_dataColumns.Add(i, colTemp);
             }
             DataColInfo col = m_dataColumns[i];
             dictCol.Add(col.title, col.designation);
@@ -1532,6 +1534,18 @@ namespace Belnotor.Applications.Controls
             {
               valueText = "#" + fvd.ToString("MM'/'dd'/'yyyy") + "#";
             }
+            break;
+          }
+          case "Double":
+          {
+            // cboValue keeps Float input in invariant form; other text is read in the current
+            // culture. The filter always gets the invariant form, so 1,5 (de-DE) becomes 1.5.
+            double dValue;
+            if (!double.TryParse(fValue, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, out dValue))
+            {
+              dValue = Convert.ToDouble(fValue);
+            }
+            valueText = dValue.ToString("R", System.Globalization.CultureInfo.InvariantCulture);
             break;
           }
         }
@@ -1783,7 +1797,7 @@ namespace Belnotor.Applications.Controls
             // Count - 1 leaves out lvitmkey, which is filled from the Name below.
             for (int i = 0; i < m_queryDataTable.Columns.Count - 1; i++)
             {
-              if (lvItem.SubItems[i] != null)
+              if (i < lvItem.SubItems.Count && lvItem.SubItems[i] != null)
               {
                 if (SetDbValueByString(lvItem.SubItems[i].Text, i, row) == true)
                 {
@@ -2220,7 +2234,7 @@ namespace Belnotor.Applications.Controls
     private void ExtendedFilterControl_Load(object sender, EventArgs e)
     {
       // Snapshot for CancelAction.
-      m_sqlLinesSave = m_sqlLines;
+      m_sqlLinesSave = new Dictionary<int, FilterLine>(m_sqlLines);
       EnabledButtons();
     }
 
@@ -2388,11 +2402,11 @@ namespace Belnotor.Applications.Controls
       {
         if (m_qryListType == ListType.Extended)
         {
-          m_qryListType = ListType.Single;
+          this.QueryListType = ListType.Single;
         }
         else
         {
-          m_qryListType = ListType.Extended;          
+          this.QueryListType = ListType.Extended;
         }
       }
       this.VisibleObjectSelectionControl();
