@@ -1200,7 +1200,7 @@ public class ExtendedListView : ListView, IExtendedControl
 
 			foreach (ListViewItem Item in this.Items)
 			{
-				if (Item.Tag.ToString() != string.Empty)
+				if (Item.Tag != null && Item.Tag.ToString() != string.Empty)
 				{
 					
 					// A non-empty resource text replaces the item tooltip. Otherwise the default
