@@ -126,11 +126,11 @@ namespace Belnotor.Applications.Controls
             set
             {
                 m_showButton = value;
-                // Only the reference is dropped here; the button is hidden or shown in
+                // Only an existing button is hidden here; it is shown again in
                 // ShowTextBoxButton.
-                if (!m_showButton)
+                if (!m_showButton && TextBoxButton != null)
                 {
-                    TextBoxButton = null;
+                    TextBoxButton.Visible = false;
                 }
             }
         }
@@ -699,14 +699,14 @@ namespace Belnotor.Applications.Controls
                             // Überführung des Wertes in das jeweils eingestellte Format auf Basis der tatsächlich eingegebenen Zahl
                         if (m_inputType == ValueType.Integer)       // Int
                         {
-                            // Normalises the integer text, for example "007" becomes "7". This
-                            // conversion uses the current culture, unlike the parse above.
-                            this.Text = Convert.ToInt64(this.Text).ToString();
+                            // Normalises the integer text, for example "007" becomes "7"; a value
+                            // given with a decimal point is kept, as the parse above reads it.
+                            this.Text = dbValue.ToString(CultureInfo.InvariantCulture);
                         }
                         else                                        // Float
                         {
-                            // The float is written back in the current culture's format.
-                            this.Text = dbValue.ToString();
+                            // The float is written back in the invariant format, matching the parse above.
+                            this.Text = dbValue.ToString(CultureInfo.InvariantCulture);
                         }
                     }
                 }                
@@ -926,7 +926,7 @@ namespace Belnotor.Applications.Controls
 
                 if (TextBoxButton != null)
                 {
-                    TextBoxButton.Visible = true;
+                    TextBoxButton.Visible = this.Visible;
                     TextBoxButton.Size = new Size(m_buttonWidth, m_buttonHeight);
                     // Parent coordinates: to the right of the text box at the left gap, shifted by
                     // the top offset. The defaults put it 3 px right and 3 px up.
