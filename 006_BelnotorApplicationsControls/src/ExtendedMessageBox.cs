@@ -226,8 +226,8 @@ namespace Belnotor.Applications.Controls
 
             try
             {
-                // The lookup writes into the fields, so values from an earlier call or the setters
-                // remain if a tag gives nothing.
+                // The lookup writes into the fields, so values from the setters remain if a tag
+                // gives nothing.
                 if (tagValue)
                 {
                     Common.GetRestValueByTag(msgTag, ref m_txtText, ref m_txtCaption);
@@ -295,8 +295,10 @@ namespace Belnotor.Applications.Controls
                 m_txtText = "Fehler: " + msgTag;
                 retVal = MessageBox.Show(m_txtText, m_txtCaption + " (" + msgTag + ")", m_msgButtons, MessageBoxIcon.Hand);
             }
-            // Placeholder values apply to one message only; the next call needs a new list.
+            // Placeholder values, caption and text apply to one message only; the next call needs a new list.
             m_replaceList = null;
+            m_txtCaption = string.Empty;
+            m_txtText = string.Empty;
             return retVal;
         }
         #endregion
