@@ -704,11 +704,20 @@ namespace Belnotor.Applications.Controls
         /// </summary>
         public void GetActivePageByControl()
         {
-            // Expects the active control to be named prefix + page number, such as "XLL_3". Any
+            SetActivePageByControl(this.ActiveControl);
+        }
+
+        /// <summary>
+        /// Sets the active page by the given control.
+        /// </summary>
+        /// <param name="control">The control whose name holds the page number.</param>
+        private void SetActivePageByControl(Control control)
+        {
+            // Expects the control to be named prefix + page number, such as "XLL_3". Any
             // other name makes Convert.ToInt32 throw.
-            if (this.ActiveControl != null)
+            if (control != null)
             {
-                int newActivePageNr = Convert.ToInt32(this.ActiveControl.Name.Substring(4));
+                int newActivePageNr = Convert.ToInt32(control.Name.Substring(4));
                 // Reactivation happens only on a real page change, so clicking the current page
                 // does nothing.
                 if (newActivePageNr != m_activePage)
@@ -727,7 +736,7 @@ namespace Belnotor.Applications.Controls
         /// <param name="e">The event data.</param>
         public void Control_Clicked(object sender, EventArgs e)
         {
-            GetActivePageByControl();
+            SetActivePageByControl(sender as Control);
         }
 
         #region IExtendedControl Member
