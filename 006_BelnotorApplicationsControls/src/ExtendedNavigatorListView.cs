@@ -406,8 +406,8 @@ namespace Belnotor.Applications.Controls
                         }
                     }
 
-                    // Tags are turned into items only once. Later calls skip this block.
-                    m_lvItemTags = null;
+                    // Tags are turned into items only once. Later calls skip tags already turned into items.
+                    m_lvItemTags.Clear();
                 }
             }
             catch
