@@ -31,7 +31,14 @@ namespace Belnotor.Applications.Controls
         public Image ImageOff
         {
             get { return m_imageOff; }
-            set { m_imageOff = value; }
+            set
+            {
+                m_imageOff = value;
+                if (m_imageOff != null)
+                {
+                    this.Image = m_imageOff;
+                }
+            }
         }
 
         public Image ImageOn
