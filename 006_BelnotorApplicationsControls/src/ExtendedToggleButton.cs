@@ -75,6 +75,7 @@ namespace Belnotor.Applications.Controls
         #region private variables
         private Dictionary<int, string[]> m_toggleStrings = new Dictionary<int, string[]>();
         private bool m_autoToggle = true;
+        private ToolTip m_toolTip = null;
         #endregion
         #region public Methods
         /// <summary>
@@ -115,8 +116,11 @@ namespace Belnotor.Applications.Controls
                 {
                     string[] values = m_toggleStrings[m_toggleValue];
                     this.Text = values[1];
-                    ToolTip btntooltipText = new System.Windows.Forms.ToolTip();
-                    btntooltipText.SetToolTip(this, values[2]);
+                    if (m_toolTip == null)
+                    {
+                        m_toolTip = new System.Windows.Forms.ToolTip();
+                    }
+                    m_toolTip.SetToolTip(this, values[2]);
 
                 }
             }
@@ -138,6 +142,15 @@ namespace Belnotor.Applications.Controls
             // ToggleValue.
             SetTextByToggleValue();
             base.OnClick(e);
+        }
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && m_toolTip != null)
+            {
+                m_toolTip.Dispose();
+                m_toolTip = null;
+            }
+            base.Dispose(disposing);
         }
     }
 }
