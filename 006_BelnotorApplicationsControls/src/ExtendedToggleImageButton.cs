@@ -16,6 +16,7 @@ namespace Belnotor.Applications.Controls
     private string m_tagUnChecked = string.Empty;
     private string m_tagChecked = string.Empty;
     private Image m_imageChecked = Properties.Resources.Haken;
+    private ToolTip m_toolTip;
 
     public ExtendedToggleImageButton()
     {
@@ -77,15 +78,18 @@ namespace Belnotor.Applications.Controls
       try
       {
         int iKey = 0;
-        if (Checked == false)
+        if (Checked)
         {
           iKey = 1;
         }
         // Each entry holds { tag, caption, tooltip } at indices 0, 1 and 2.
         string[] values = m_toggleStrings[iKey];
         this.Text = values[1];
-        ToolTip toolTip = new ToolTip();
-        toolTip.SetToolTip(this, values[2]);
+        if (m_toolTip == null)
+        {
+          m_toolTip = new ToolTip();
+        }
+        m_toolTip.SetToolTip(this, values[2]);
       }
       catch
       {
@@ -116,6 +120,16 @@ namespace Belnotor.Applications.Controls
       SetTextByToggleValue();
       SetImageByState();
       base.OnCheckedChanged(e);
+    }
+
+    protected override void Dispose(bool disposing)
+    {
+      if (disposing && m_toolTip != null)
+      {
+        m_toolTip.Dispose();
+        m_toolTip = null;
+      }
+      base.Dispose(disposing);
     }
 
     #region Interface IExtendedControl
