@@ -80,6 +80,8 @@ namespace Belnotor.Applications.PMplus.Versions
             this.m_res.SetControlResStringsbyControl(this.lblFile as Control);
             this.m_res.SetControlResStringsbyControl(this.lblDoc as Control);
             this.m_res.SetControlResStringsbyControl(this.lblDate as Control);
+            this.m_res.SetControlResStringsbyControl(this.lblBetaVersion as Control);
+            this.m_res.SetControlResStringsbyControl(this.lblBetaUpdate as Control);
         }
 
         /// <summary>
