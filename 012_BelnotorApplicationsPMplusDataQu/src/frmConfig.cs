@@ -342,7 +342,8 @@ namespace Belnotor.Applications.PMplus.DataQuery
                             // filter fields
                             bHasFilter = true;
                             // The SqlType code picks the literal form: "C" is a quoted string, "D"
-                            // a # date, and anything else must parse as a number.
+                            // a # date on Access and a quoted 'yyyy-MM-dd' date on SQL Server, and
+                            // anything else must parse as a number.
                             string strType = fldItm.SqlType;
 
                             switch (fldItm.SqlType)
@@ -354,7 +355,13 @@ namespace Belnotor.Applications.PMplus.DataQuery
                                     break;
 
                                 case "D":
-                                    strType = DateLiteral(fldItm.FieldValue);
+                                    if (m_cfItem.DataSource == 1)
+                                        strType = DateLiteral(fldItm.FieldValue);
+                                    else
+                                    {
+                                        DateTime date = DateTime.Parse(fldItm.FieldValue ?? string.Empty, CultureInfo.InvariantCulture);
+                                        strType = "'" + date.ToString(date.TimeOfDay == TimeSpan.Zero ? "yyyy-MM-dd" : "yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) + "'";
+                                    }
                                     break;
 
                                 default:
@@ -1272,8 +1279,8 @@ namespace Belnotor.Applications.PMplus.DataQuery
                                 Dictionary<string, string> retValues = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
 
                                 // DataSource 1 reads the Access file, and every other value goes
-                                // to SQL Server. The read result is replaced by the save result,
-                                // so a read error is not reported on its own.
+                                // to SQL Server. A read error skips the save and fails the
+                                // item.
                                 if (m_cfItem.DataSource == 1)
                                 {
                                     retValue = ReadMdbFieldData(sqlText, ref retValues);
@@ -1283,7 +1290,8 @@ namespace Belnotor.Applications.PMplus.DataQuery
                                     retValue = ReadSqlServerFieldData(sqlText, ref retValues);
                                 }
 
-                                retValue = m_cfData.SaveInQueryData(retValues, quItm.Id);
+                                if (!retValue)
+                                    retValue = m_cfData.SaveInQueryData(retValues, quItm.Id);
                             }
                             else
                             {
