@@ -222,7 +222,7 @@ namespace Belnotor.Applications.PMplus.PMplusAc
             }
             else
             {
-                key = ".#";
+                key = key + ".#";
             }
             if (prpFtr.Layer)
             {
