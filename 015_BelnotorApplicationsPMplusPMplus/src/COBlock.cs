@@ -121,10 +121,10 @@ namespace Belnotor.Applications.PMplus.PMplusAc
                     ObjectId idNewBlkTableRec = acBlkTbl[BlockName];
                     IdMapping acIdMap = new IdMapping();
                     // Deep clones copies the entities into the block; if the block name is missing
-                    // nothing is copied, yet the originals may still be erased below.
+                    // nothing is copied and the originals are left in place.
                     db.DeepCloneObjects(ids, idNewBlkTableRec, acIdMap, false);
                 }
-                if (eraseEntities)
+                if (eraseEntities && acBlkTbl.Has(BlockName))
                 {
                     foreach (ObjectId id in ids)
                     {
