@@ -84,8 +84,7 @@ namespace Belnotor.Applications.PMplus.PMplusAc
         }
 
         /// <summary>
-        /// Returns true on exception, for example when the entity is not a BlockReference; Angle is
-        /// not read back and keeps its previous value.
+        /// Returns true on exception, for example when the entity is not a BlockReference.
         /// </summary>
         public bool ReadProperties(Entity entObj)
         {
@@ -99,6 +98,7 @@ namespace Belnotor.Applications.PMplus.PMplusAc
                 ScaleX = BlockRefObj.ScaleFactors.X;
                 ScaleY = BlockRefObj.ScaleFactors.Y;
                 ScaleZ = BlockRefObj.ScaleFactors.Z;
+                Angle = BlockRefObj.Rotation;
             }
             catch
             {
