@@ -385,7 +385,7 @@ namespace Belnotor.Applications.PMplus.PMplusAc
                     acTrans.Commit();
                 }// trans
             }
-            catch (Autodesk.AutoCAD.Runtime.Exception ex)
+            catch (System.Exception ex)
             {
                 System.Windows.Forms.MessageBox.Show(ex.Message);
             }
