@@ -62,72 +62,74 @@ namespace Belnotor.Applications.PMplus.PMplusAc
 
                 // create a new database and load (but not process) the source
                 // drawing
-                Database dbSource = new Database(false, false);
-                // The source drawing opens read-only with FileShare.Read. It never becomes the
-                // active document, so entities are read and cloned without opening a window.
-                dbSource.ReadDwgFile(xrefPath, FileShare.Read, false, "");
-
-                // get modelspace ID for source database
-                ObjectId sourceModelSpace =
-                    SymbolUtilityServices.GetBlockModelSpaceId(dbSource);
-
-                // open the blocktable record for the source database
-                // and copy its entities to an ObjectIdCollection
-                ObjectIdCollection sourceCollection = new ObjectIdCollection();
-                // Remembers each entity's source handle by ObjectId, so the result map can be
-                // keyed by the handles the caller passed in.
-                Dictionary<ObjectId, string> entityMap = new Dictionary<ObjectId, string>();
-
-                using (dbSource.TransactionManager.StartTransaction())
+                using (Database dbSource = new Database(false, false))
                 {
-                    BlockTableRecord modelSpace =
-                        (BlockTableRecord)
-                        sourceModelSpace.GetObject(OpenMode.ForRead);
+                    // The source drawing opens read-only with FileShare.Read. It never becomes the
+                    // active document, so entities are read and cloned without opening a window.
+                    dbSource.ReadDwgFile(xrefPath, FileShare.Read, false, "");
 
-                    foreach (ObjectId entId in modelSpace)
+                    // get modelspace ID for source database
+                    ObjectId sourceModelSpace =
+                        SymbolUtilityServices.GetBlockModelSpaceId(dbSource);
+
+                    // open the blocktable record for the source database
+                    // and copy its entities to an ObjectIdCollection
+                    ObjectIdCollection sourceCollection = new ObjectIdCollection();
+                    // Remembers each entity's source handle by ObjectId, so the result map can be
+                    // keyed by the handles the caller passed in.
+                    Dictionary<ObjectId, string> entityMap = new Dictionary<ObjectId, string>();
+
+                    using (dbSource.TransactionManager.StartTransaction())
                     {
+                        BlockTableRecord modelSpace =
+                            (BlockTableRecord)
+                            sourceModelSpace.GetObject(OpenMode.ForRead);
 
-                        Entity ent = (Entity)entId.GetObject(OpenMode.ForRead);
-
-                        // check, if handle is found
-                        if (xrefHandles.Contains(ent.Handle.ToString(), StringComparer.OrdinalIgnoreCase))
+                        foreach (ObjectId entId in modelSpace)
                         {
-                            sourceCollection.Add(entId);
-                            entityMap.Add(entId, ent.Handle.ToString());
-                        }
 
-                    }
-                }
+                            Entity ent = (Entity)entId.GetObject(OpenMode.ForRead);
 
-                // deep-clone the source entities and add them to the
-                // target database
-                if (sourceCollection.Count > 0)
-                {
-                    IdMapping iMap = new IdMapping();
-                    // DuplicateRecordCloning.Replace overwrites same-named symbol records in the
-                    // active drawing, such as layers or linetypes, with the source versions.
-                    // Existing entities on those layers take on the source settings.
-                    dbSource.WblockCloneObjects(
-                        sourceCollection,
-                        targetModelSpace,
-                        iMap,
-                        DuplicateRecordCloning.Replace,
-                        false
-                    );
-
-                    using (db.TransactionManager.StartTransaction())
-                    {
-                        foreach (ObjectId entId in sourceCollection)
-                        {
-                            // IdMapping also holds pairs for dependent records cloned along with
-                            // the entities. Only the selected source ids are looked up, and only
-                            // if a clone was actually made.
-                            if (iMap.Contains(entId))
+                            // check, if handle is found
+                            if (xrefHandles.Contains(ent.Handle.ToString(), StringComparer.OrdinalIgnoreCase))
                             {
-                                Entity entClone = (Entity)(iMap[entId].Value).GetObject(OpenMode.ForRead);
-                                // Source handle maps to clone handle. The clone gets a new handle
-                                // in the target database, so the two usually differ.
-                                handles.Add(entityMap[entId], entClone.Handle.ToString());
+                                sourceCollection.Add(entId);
+                                entityMap.Add(entId, ent.Handle.ToString());
+                            }
+
+                        }
+                    }
+
+                    // deep-clone the source entities and add them to the
+                    // target database
+                    if (sourceCollection.Count > 0)
+                    {
+                        IdMapping iMap = new IdMapping();
+                        // DuplicateRecordCloning.Replace overwrites same-named symbol records in the
+                        // active drawing, such as layers or linetypes, with the source versions.
+                        // Existing entities on those layers take on the source settings.
+                        dbSource.WblockCloneObjects(
+                            sourceCollection,
+                            targetModelSpace,
+                            iMap,
+                            DuplicateRecordCloning.Replace,
+                            false
+                        );
+
+                        using (db.TransactionManager.StartTransaction())
+                        {
+                            foreach (ObjectId entId in sourceCollection)
+                            {
+                                // IdMapping also holds pairs for dependent records cloned along with
+                                // the entities. Only the selected source ids are looked up, and only
+                                // if a clone was actually made.
+                                if (iMap.Contains(entId))
+                                {
+                                    Entity entClone = (Entity)(iMap[entId].Value).GetObject(OpenMode.ForRead);
+                                    // Source handle maps to clone handle. The clone gets a new handle
+                                    // in the target database, so the two usually differ.
+                                    handles.Add(entityMap[entId], entClone.Handle.ToString());
+                                }
                             }
                         }
                     }
@@ -160,68 +162,70 @@ namespace Belnotor.Applications.PMplus.PMplusAc
 
             // get paths of external references
             string path = @"c:\temp\dwgs\CopyTest.dwg";
-            Database dbSource = new Database(false, false);
-            dbSource.ReadDwgFile(path, FileShare.Read, false, "");
-            ObjectId sourceModelSpace = SymbolUtilityServices.GetBlockModelSpaceId(dbSource);
-
-            // open the blocktable record for the source database
-            // and copy its entities to an ObjectIdCollection
-            ObjectIdCollection sourceCollection = new ObjectIdCollection();
-
-            using (dbSource.TransactionManager.StartTransaction())
+            using (Database dbSource = new Database(false, false))
             {
-                BlockTableRecord modelSpace =
-                    (BlockTableRecord)
-                    sourceModelSpace.GetObject(OpenMode.ForRead);
+                dbSource.ReadDwgFile(path, FileShare.Read, false, "");
+                ObjectId sourceModelSpace = SymbolUtilityServices.GetBlockModelSpaceId(dbSource);
 
-                foreach (ObjectId entId in modelSpace)
+                // open the blocktable record for the source database
+                // and copy its entities to an ObjectIdCollection
+                ObjectIdCollection sourceCollection = new ObjectIdCollection();
+
+                using (dbSource.TransactionManager.StartTransaction())
                 {
+                    BlockTableRecord modelSpace =
+                        (BlockTableRecord)
+                        sourceModelSpace.GetObject(OpenMode.ForRead);
 
-                    Entity ent = (Entity)entId.GetObject(OpenMode.ForRead);
-
-                    // take only the source file entries on layer "BA_ABWHALTUNG_KLASSE_1_LINIE"
-                    if (ent.Layer == "BA_ABWHALTUNG_KLASSE_1_LINIE")
+                    foreach (ObjectId entId in modelSpace)
                     {
-                        sourceCollection.Add(entId);
 
+                        Entity ent = (Entity)entId.GetObject(OpenMode.ForRead);
+
+                        // take only the source file entries on layer "BA_ABWHALTUNG_KLASSE_1_LINIE"
+                        if (ent.Layer == "BA_ABWHALTUNG_KLASSE_1_LINIE")
+                        {
+                            sourceCollection.Add(entId);
+
+                        }
                     }
                 }
-            }
 
 
-            // deep-clone the source entities and add them to the
-            // target database
-            IdMapping iMap = new IdMapping();
-            // This runs even when nothing matched. An empty collection then clones nothing and the
-            // final count is 0 => 0.
-            dbSource.WblockCloneObjects(
-                sourceCollection,
-                targetModelSpace,
-                iMap,
-                DuplicateRecordCloning.Replace,
-                false);
+                // deep-clone the source entities and add them to the
+                // target database
+                IdMapping iMap = new IdMapping();
+                // This runs even when nothing matched. An empty collection then clones nothing and the
+                // final count is 0 => 0.
+                dbSource.WblockCloneObjects(
+                    sourceCollection,
+                    targetModelSpace,
+                    iMap,
+                    DuplicateRecordCloning.Replace,
+                    false);
 
 
-            // display message of copied entities
-            int n = 0;
-            foreach (ObjectId entId in sourceCollection)
-            {
-                if (iMap.Contains(entId))
+                // display message of copied entities
+                int n = 0;
+                foreach (ObjectId entId in sourceCollection)
                 {
-                    n++;
-                    using (db.TransactionManager.StartTransaction())
+                    if (iMap.Contains(entId))
                     {
-                        Entity entClone = (Entity)(iMap[entId].Value).GetObject(OpenMode.ForRead);
-                        System.Windows.Forms.MessageBox.Show(entId.ToString() + " => " + iMap[entId].Value + " => " + entClone.Handle.ToString());
+                        n++;
+                        using (db.TransactionManager.StartTransaction())
+                        {
+                            Entity entClone = (Entity)(iMap[entId].Value).GetObject(OpenMode.ForRead);
+                            System.Windows.Forms.MessageBox.Show(entId.ToString() + " => " + iMap[entId].Value + " => " + entClone.Handle.ToString());
+                        }
                     }
                 }
+                // The first number is how many entities matched the layer, the second how many of them
+                // have a clone in the mapping.
+                ed.WriteMessage(
+                    "\nSuccessfully: {0} => {1}",
+                    sourceCollection.Count, n
+                );
             }
-            // The first number is how many entities matched the layer, the second how many of them
-            // have a clone in the mapping.
-            ed.WriteMessage(
-                "\nSuccessfully: {0} => {1}",
-                sourceCollection.Count, n
-            );
         }
 
         /// <summary>
