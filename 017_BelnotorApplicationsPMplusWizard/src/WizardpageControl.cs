@@ -874,8 +874,9 @@ namespace Belnotor.Applications.PMplus.Wizard
                         }
                     }
                 }
-                catch
+                catch (Exception ex)
                 {
+                    MessageBox.Show(ex.Message);
                 }
             }
         }
