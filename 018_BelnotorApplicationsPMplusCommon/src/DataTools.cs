@@ -774,7 +774,7 @@ namespace Belnotor.Applications.PMplus.Common
                                     }
 
                                     object obj1 = string.Empty;
-                                    if (dictCol[colKey] != System.DBNull.Value)
+                                    if (dictCol[colKey] != null && dictCol[colKey] != System.DBNull.Value)
                                     {
                                         obj1 = dictCol[colKey];
                                     }
