@@ -583,6 +583,7 @@ namespace Belnotor.Applications.PMplus.Common
             try
             {
                 string rtStr = string.Empty;
+                string zeichen = m_zeichen;
                 if (m_richtung != string.Empty)
                 {
                     if (m_zeichen != string.Empty)
@@ -591,10 +592,10 @@ namespace Belnotor.Applications.PMplus.Common
                         // empty placeholder.
                         if (m_zeichen == "#")
                         {
-                            m_zeichen = "##";
+                            zeichen = "##";
                         }
                       
-                        rtStr = "_" + m_zeichen + "_" + m_richtung;
+                        rtStr = "_" + zeichen + "_" + m_richtung;
                     }
                     else
                     {
@@ -607,10 +608,10 @@ namespace Belnotor.Applications.PMplus.Common
                 {
                     if (m_zeichen == "#")
                     {
-                        m_zeichen = "##";
+                        zeichen = "##";
                     }
 
-                    rtStr = "_" + m_zeichen;
+                    rtStr = "_" + zeichen;
                 }
                 retValue = "_" + m_position.ToString() + "_" + m_anzeige.ToString() + "_" + m_teilung.ToString() + rtStr;
                 if (prefix)
@@ -766,10 +767,10 @@ namespace Belnotor.Applications.PMplus.Common
                     // KartenBezeichnung-Anfang
                     retValue = xCoord + yCoord;
 
-                    // The suffix and the sub-sheet letter are appended only when both axes are
-                    // divided. With division 1 the name is just the X digits followed by the Y
+                    // The suffix and the sub-sheet letter are appended only when at least one axis
+                    // is divided. With division 1 the name is just the X digits followed by the Y
                     // digits.
-                    if (m_teilungX > 1 && m_teilungY > 1)
+                    if (m_teilungX > 1 || m_teilungY > 1)
                     {
                         // SubSplit-x
                         int xMark = 0;
@@ -1070,13 +1071,14 @@ namespace Belnotor.Applications.PMplus.Common
                 splitValue = Convert.ToDouble(strCoord.Substring(position + m_anzeige, 2));
 
                 // 0-ert-Anteil
-                double nullvalue = Convert.ToDouble(strCoord.Substring(position + m_anzeige + 2));
+                string nullText = strCoord.Substring(position + m_anzeige + 2);
+                double nullvalue = Convert.ToDouble(nullText);
 
                 // Nur Nullen als dezimaler 0-Anteil in der normalen Kommazahl!
                 // splitValue ist Int-Wert => kein Komma
-                for (; nullvalue > 1; )
+                for (int digits = 0; digits < nullText.Length; digits++)
                 {
-                    // Divides until the value is at most 1, e.g. 92 becomes 9.2, then 0.92.
+                    // Divides once per digit, e.g. 92 becomes 9.2, then 0.92.
                     nullvalue = nullvalue / 10;
                 }
 
