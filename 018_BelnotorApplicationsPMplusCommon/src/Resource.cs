@@ -17,6 +17,8 @@ namespace Belnotor.Applications.PMplus.Common
 
         private string m_languageKey = "DE";  
 
+        private ToolTip m_replaceToolTip;
+
         public Resource(string languageKey)
         {
             // Only string.Empty keeps the default "DE". Null is stored as given and then adds
@@ -552,8 +554,11 @@ namespace Belnotor.Applications.PMplus.Common
                             resValue = tmpValue;
                         }
                         resValue = this.GetReplaceStringByList(resValue, strValues);
-                        ToolTip toolTip1 = new ToolTip();
-                        toolTip1.SetToolTip(ctl, resValue);
+                        if (m_replaceToolTip == null)
+                        {
+                            m_replaceToolTip = new ToolTip();
+                        }
+                        m_replaceToolTip.SetToolTip(ctl, resValue);
                     }
                 }
                 else
