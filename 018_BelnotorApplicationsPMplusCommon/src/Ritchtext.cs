@@ -647,10 +647,9 @@ namespace Belnotor.Applications.PMplus.Common
 
             try
             {
-                // Same rule as FormatTextByRtbCtl: the length comes from Lines[lineNo] and only
-                // the start is shifted by lineCorrection. Bold replaces underline when both are
-                // set.
-                rtbCtl.Select(rtbCtl.GetFirstCharIndexFromLine(lineNo + lineCorrection), rtbCtl.Lines[lineNo].Length);
+                // The start and the length both come from the line shifted by lineCorrection.
+                // Bold replaces underline when both are set.
+                rtbCtl.Select(rtbCtl.GetFirstCharIndexFromLine(lineNo + lineCorrection), rtbCtl.Lines[lineNo + lineCorrection].Length);
                 if (underLine)
                 {
                     rtbCtl.SelectionFont = new Font(rtbCtl.SelectionFont, FontStyle.Underline);
@@ -690,11 +689,11 @@ namespace Belnotor.Applications.PMplus.Common
                 int lineCount = rtbCtl.Lines.Length;
                 foreach (int lineNo in m_underLines)
                 {
-                    if (lineNo < lineCount)
+                    if (lineNo + lineCorrection < lineCount)
                     {
-                        // The length comes from Lines[lineNo], while only the start is shifted by
+                        // The start and the length both come from the line shifted by
                         // lineCorrection.
-                        rtbCtl.Select(rtbCtl.GetFirstCharIndexFromLine(lineNo + lineCorrection), rtbCtl.Lines[lineNo].Length);
+                        rtbCtl.Select(rtbCtl.GetFirstCharIndexFromLine(lineNo + lineCorrection), rtbCtl.Lines[lineNo + lineCorrection].Length);
                         rtbCtl.SelectionFont = new Font(rtbCtl.SelectionFont, FontStyle.Underline);
                         // Clears the selection so later input does not take this line's
                         // formatting.
@@ -703,18 +702,18 @@ namespace Belnotor.Applications.PMplus.Common
                 }
                 foreach (int lineNo in m_boldLines)
                 {
-                    if (lineNo < lineCount)
+                    if (lineNo + lineCorrection < lineCount)
                     {
-                        rtbCtl.Select(rtbCtl.GetFirstCharIndexFromLine(lineNo + lineCorrection), rtbCtl.Lines[lineNo].Length);
+                        rtbCtl.Select(rtbCtl.GetFirstCharIndexFromLine(lineNo + lineCorrection), rtbCtl.Lines[lineNo + lineCorrection].Length);
                         rtbCtl.SelectionFont = new Font(rtbCtl.SelectionFont, FontStyle.Bold);
                         rtbCtl.Select(0, 0);
                     }
                 }
                 foreach (int lineNo in m_colorLines.Keys)
                 {
-                    if (lineNo < lineCount)
+                    if (lineNo + lineCorrection < lineCount)
                     {
-                        rtbCtl.Select(rtbCtl.GetFirstCharIndexFromLine(lineNo + lineCorrection), rtbCtl.Lines[lineNo].Length);
+                        rtbCtl.Select(rtbCtl.GetFirstCharIndexFromLine(lineNo + lineCorrection), rtbCtl.Lines[lineNo + lineCorrection].Length);
                         rtbCtl.SelectionColor = m_colorLines[lineNo];
                         rtbCtl.Select(0, 0);
                     }
