@@ -969,6 +969,11 @@ namespace Belnotor.Applications.PMplus.Data
 								if (fldId == -1 || fi.Id == fldId)
 								{
 									string sqlDType = GetSqlDataType(fi.DataType);
+									// SQL Server takes a date as a quoted string, Access as a # date.
+									if (sqlDType == "D" && m_configData[activeConfig].DataSource != 1)
+									{
+										sqlDType = "C";
+									}
 									if (sqlQuery == string.Empty)
 									{
 										sqlQuery = fi.Fieldname + fi.Operator + GetSqlValueByDataType(fi.Attrib, sqlDType, true);
@@ -1073,6 +1078,10 @@ namespace Belnotor.Applications.PMplus.Data
 									if (sqlDType == "D")
 									{
 										sqlValue = GetDateStrValue(sqlValue);
+										if (m_configData[activeConfig].DataSource != 1)
+										{
+											sqlValue = DateTime.Parse(sqlValue, CultureInfo.InvariantCulture).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture);
+										}
 									}
 									if (sqlDType == "N")
 									{
