@@ -179,12 +179,11 @@ namespace Belnotor.Applications.Controls
             set
             {
                 m_showButton = value;
-                if (!m_showButton)
+                // Only an existing button is hidden here; it is shown again in
+                // ShowTextBoxButton.
+                if (!m_showButton && TextBoxButton != null)
                 {
-                    // Dropping the reference does not remove or hide an existing button from the
-                    // parent; it stays on the form until the visible change runs, and that then
-                    // finds no button to hide.
-                    TextBoxButton = null;
+                    TextBoxButton.Visible = false;
                 }
             }
         }
@@ -1123,7 +1122,7 @@ namespace Belnotor.Applications.Controls
 
                 if (TextBoxButton != null)
                 {
-                    TextBoxButton.Visible = true;
+                    TextBoxButton.Visible = this.Visible;
                     TextBoxButton.Size = new System.Drawing.Size(m_buttonWidth, m_buttonHeight);
                     TextBoxButton.Location = new System.Drawing.Point(this.Location.X + m_buttonDistanceLeft + this.Width, this.Location.Y + m_buttonDistanceTop);
                     TextBoxButton.BringToFront();
