@@ -182,6 +182,16 @@ namespace Belnotor.Applications.PMplus.Common.Tests
         }
 
         [Fact]
+        public void MapNamesOfASheetDividedOnOneAxisAndOfARestOfOneDigit()
+        {
+            var map = new MapTools();
+            map.GenerateAdjacentCoordinates(3456789.2, 5432109.7, 2000, 1000, 0, false);
+            Assert.Equal("AB5632B", map.GetMapNames("AB&_5_2_2", 2000, 1000, true)["C"]);
+            map.GenerateAdjacentCoordinates(3456491, 5432109.7, 1000, 1000, 0, false);
+            Assert.Equal("AB5632C", map.GetMapNames("AB&_5_2_2", 1000, 1000, true)["C"]);
+        }
+
+        [Fact]
         public void NeighbourCoordinatesFollowTheMapAngle()
         {
             var map = new MapTools();
@@ -213,6 +223,19 @@ namespace Belnotor.Applications.PMplus.Common.Tests
             Assert.Equal(9, combo.Items.Count);
             combo.SelectedValue = "10";
             Assert.Equal("Mitte zentriert", combo.Text);
+        }
+
+        [Fact]
+        public void SharedValuesOfRowsWithAnEmptyCell()
+        {
+            var dt = new DataTable();
+            dt.Columns.Add("layer");
+            dt.Columns.Add("color");
+            dt.Rows.Add(DBNull.Value, "rot");
+            dt.Rows.Add(DBNull.Value, "rot");
+            var shared = DataTools.GetUniqueDataByColumns(dt.Rows.Cast<DataRow>().ToList(), dt.Columns.Cast<DataColumn>().ToList());
+            Assert.Null(shared["layer"]);
+            Assert.Equal("rot", shared["color"]);
         }
 
         [Fact]

@@ -99,6 +99,26 @@ namespace Belnotor.Applications.Controls.Tests
         }
 
         [Fact]
+        public void ComboBox_TypedNumbersAreKeptInInvariantForm()
+        {
+            System.Globalization.CultureInfo culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            try
+            {
+                ExtendedComboBox scale = Show(new ExtendedComboBox { InputType = ExtendedComboBox.ValueType.Integer, Text = "2.5" });
+                ExtendedComboBox size = Show(new ExtendedComboBox { InputType = ExtendedComboBox.ValueType.Float, Text = "1.5" });
+                Assert.True(m_form.ValidateChildren());
+                Assert.True(m_form.ValidateChildren());
+                Assert.Equal("2.5", scale.Text);
+                Assert.Equal("1.5", size.Text);
+            }
+            finally
+            {
+                System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+            }
+        }
+
+        [Fact]
         public void ListView_SortsByColumnAndReversesOnSecondClick()
         {
             ExtendedListView lvw = Show(new ExtendedListView { View = View.Details });
@@ -137,6 +157,9 @@ namespace Belnotor.Applications.Controls.Tests
 
             menu.AddColumnMenuItems();
             Assert.Contains(menu.Items.OfType<ToolStripMenuItem>().SelectMany(i => i.DropDownItems.OfType<ToolStripItem>()), i => i.Text == "Lizenziert für:");
+            dgv.Columns.Add(new DataGridViewCheckBoxColumn { HeaderText = "" });
+            dgv.Columns.Add(new DataGridViewCheckBoxColumn { HeaderText = "" });
+            menu.AddColumnMenuItems();
 
             dgv.DataSourceFilter("Can", "Plotter");
             Assert.Equal(1, dgv.Rows.Cast<DataGridViewRow>().Count(r => !r.IsNewRow));

@@ -183,9 +183,10 @@ namespace Belnotor.Applications.PMplus.DataQuery.Tests
                 Q(2, 1, "", m_mdb, "Flurstuecke", "Gemarkung='Lindenau'"), F(2, "Nummer", 0), F(2, "Eigentuemer", 0),
                 Q(3, 0, "GISSRV", "Kataster", "Gemarkungen", "Schluessel=4712"), F(3, "Gemarkung", 0),
                 Q(4, 1, "", m_mdb, "Flurstuecke", "Nummer='99'"), F(4, "Flaeche", 0, "alt"),
-                Q(5, 1, "", m_mdb, "Abgaenge", "Nummer='7'"), F(5, "Datum", 0, "alt"));
+                Q(5, 1, "", m_mdb, "Abgaenge", "Nummer='7'"), F(5, "Datum", 0, "alt"),
+                Q(6, 0, "GISSRV", "Kataster", "Gemarkungen", "Schluessel="), F(6, "Gemarkung", 0, "alt"));
 
-            Assert.Equal(new[] { "1:1 ", "2:0 12/3 Müller, Anna", "3:0 Rotbach", "4:0 alt", "5:0 alt" }, res);
+            Assert.Equal(new[] { "1:1 ", "2:0 12/3 Müller, Anna", "3:0 Rotbach", "4:0 alt", "5:0 alt", "6:1 alt" }, res);
         }
 
         [Fact]
