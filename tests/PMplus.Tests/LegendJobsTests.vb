@@ -5,7 +5,7 @@ Imports Belnotor.Applications.PMplus.Data
 Imports Xunit
 
 ''' <summary>
-''' Issue 16, the legend jobs: each command is called on IApplication as the CAD program calls it, after a licensed
+''' The legend jobs: each command is called on IApplication as the CAD program calls it, after a licensed
 ''' start (ActiveLicense set as GetPMplusLicenses grants it). Dialogs are driven from a timer inside their modal loop;
 ''' results are read back from the CAD stand-in's drawing and from PMplusLegendSettings.xml.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports Belnotor.Applications.PMplus.CAD
 Imports Xunit
 
 ''' <summary>
-''' Issue 15: map sheets and coordinates. The add-in is started as the CAD program starts it, behind a granted
+''' Map sheets and coordinates. The add-in is started as the CAD program starts it, behind a granted
 ''' licence (ActiveLicense set as a licensed start sets it); dialogs are driven from a timer inside their modal
 ''' loop, picks in the drawing are typed on the CAD stand-in's command line (Console.In), and the results are
 ''' read back from the stand-in's drawing.

@@ -3,7 +3,7 @@ Imports Belnotor.Applications.PMplus.Data
 Imports Xunit
 
 ''' <summary>
-''' Issue 12: the start, settings, configuration, update, licence, info and help jobs of IApplication. Each test
+''' The start, settings, configuration, update, licence, info and help jobs of IApplication. Each test
 ''' starts the add-in on a fresh home folder as StartTests does; the dialogs a job opens are driven by queued steps
 ''' (one per dialog, by its type name) that a timer hands to the open modal form outside its own tick, so nested
 ''' dialogs get their turn; a dialog without a step is cancelled. Results are read back from the data files.
