@@ -83,20 +83,20 @@ namespace Belnotor.Applications.PMplus.Data
 		{
 			get
 			{
-				string dief = Path.Combine(LegendSettingsPath, "PMplusLegendSettings");
-				if (!Directory.Exists(dief))
-					Directory.CreateDirectory(dief);
-				return dief;
+				string folder = Path.Combine(LegendSettingsPath, "PMplusLegendSettings");
+				if (!Directory.Exists(folder))
+					Directory.CreateDirectory(folder);
+				return folder;
 			}
 		}
 		public string LegendSettingsDefaultFullPath
 		{
 			get
 			{
-				string dief = Path.Combine(Common.GenerateProgramDataPath(0), "PMplusLegendSettings");
-				if (!Directory.Exists(dief))
-					Directory.CreateDirectory(dief);
-				return dief;
+				string folder = Path.Combine(Common.GenerateProgramDataPath(0), "PMplusLegendSettings");
+				if (!Directory.Exists(folder))
+					Directory.CreateDirectory(folder);
+				return folder;
 			}
 		}
 		public string LegendSettingsFile
@@ -111,10 +111,10 @@ namespace Belnotor.Applications.PMplus.Data
 		{
 			get
 			{
-				string dief = Path.Combine(LegendSettingsFullPath, "LegendPreviews");
-				if (!Directory.Exists(dief))
-					Directory.CreateDirectory(dief);
-				return dief;
+				string folder = Path.Combine(LegendSettingsFullPath, "LegendPreviews");
+				if (!Directory.Exists(folder))
+					Directory.CreateDirectory(folder);
+				return folder;
 			}
 		}
 

@@ -397,7 +397,7 @@ namespace Belnotor.Applications.PMplus.Data
                 if (specRows.Length != 0)
                 {
                     PMplusPropertiesDs.PropertySpezificationsRow specRow = specRows[0];
-                    entPrp = this.GetPropertySpecoficationValues(specRow, objType);
+                    entPrp = this.GetPropertySpecificationValues(specRow, objType);
                 }
             }
             catch
@@ -415,7 +415,7 @@ namespace Belnotor.Applications.PMplus.Data
         /// <param name="row">Datenzeile der Tabelle</param>
         /// <param name="objType">Enumertionswert</param>
         /// <returns>Datenstruktur des EntityProperties</returns>
-        public EntityProperties GetPropertySpecoficationValues(PMplusPropertiesDs.PropertySpezificationsRow row, EntityProperties.CadObjectType objType)
+        public EntityProperties GetPropertySpecificationValues(PMplusPropertiesDs.PropertySpezificationsRow row, EntityProperties.CadObjectType objType)
         {
             EntityProperties entPrp = new EntityProperties();
             entPrp.CadObjectKey = objType;

@@ -196,11 +196,11 @@ namespace Belnotor.Applications.Controls
 
                 for (int i = 0; i <= ErrorType.MaxTime.GetHashCode(); i++)
                 {
-                    ErrorType haha = (ErrorType)i;
+                    ErrorType errType = (ErrorType)i;
 
-                    String temp =( m_startTagvalue + i).ToString() + ": " + haha.ToString();
+                    String temp =( m_startTagvalue + i).ToString() + ": " + errType.ToString();
 
-                    m_errStrings.Add(haha, temp);
+                    m_errStrings.Add(errType, temp);
                 }
 
             }

@@ -1949,15 +1949,15 @@ namespace Belnotor.Applications.Controls
         cmdAddGroup.Enabled = true;
         int selOne = -1;
         int selLast = -1;
-        for (int svar = 0; svar < lstSqlString.Items.Count; svar++)
+        for (int lineIndex = 0; lineIndex < lstSqlString.Items.Count; lineIndex++)
         {
-          if (selOne == -1 && lstSqlString.Items[svar].Selected == true)
+          if (selOne == -1 && lstSqlString.Items[lineIndex].Selected == true)
           {
-            selOne = svar;
+            selOne = lineIndex;
           }
-          if (lstSqlString.Items[svar].Selected == true)
+          if (lstSqlString.Items[lineIndex].Selected == true)
           {
-            selLast = svar;
+            selLast = lineIndex;
           }
         }
         // m_sqlLines is indexed by list position, relying on its keys matching the rows of
@@ -2049,18 +2049,18 @@ namespace Belnotor.Applications.Controls
       int GroupBalance = 0;
       // Deleting the first line of "(A" and "OR B)" leaves "(B)" with no connector.
       List<FilterLine> deletedResult = new List<FilterLine>();
-      for (int svar = 0; svar < lstSqlString.Items.Count; svar++)
+      for (int lineIndex = 0; lineIndex < lstSqlString.Items.Count; lineIndex++)
       {
-        if (lstSqlString.Items[svar].Selected == false)
+        if (lstSqlString.Items[lineIndex].Selected == false)
         {
-          FilterLine filterLine = m_sqlLines[svar];
+          FilterLine filterLine = m_sqlLines[lineIndex];
           deletedResult.Add(filterLine);
           GroupBalance = GroupBalance + filterLine.groupstart;
           GroupBalance = GroupBalance - filterLine.groupend;
         }
         else
         {
-          if (svar == 0)
+          if (lineIndex == 0)
           {
             FirstLine = true;
           }
@@ -2289,15 +2289,15 @@ namespace Belnotor.Applications.Controls
         {
           int groupStart = -1;
           int groupEnd = -1;
-          for (int svar = 0; svar < lstSqlString.Items.Count; svar++)
+          for (int lineIndex = 0; lineIndex < lstSqlString.Items.Count; lineIndex++)
           {
-            if (groupStart == -1 && lstSqlString.Items[svar].Selected == true)
+            if (groupStart == -1 && lstSqlString.Items[lineIndex].Selected == true)
             {
-              groupStart = svar;
+              groupStart = lineIndex;
             }
-            if (lstSqlString.Items[svar].Selected == true)
+            if (lstSqlString.Items[lineIndex].Selected == true)
             {
-              groupEnd = svar;
+              groupEnd = lineIndex;
             }
           }
           if (groupStart > -1 && groupEnd > -1)
@@ -2329,15 +2329,15 @@ namespace Belnotor.Applications.Controls
         {
           int groupStart = -1;
           int groupEnd = -1;
-          for (int svar = 0; svar < lstSqlString.Items.Count; svar++)
+          for (int lineIndex = 0; lineIndex < lstSqlString.Items.Count; lineIndex++)
           {
-            if (groupStart == -1 && lstSqlString.Items[svar].Selected == true)
+            if (groupStart == -1 && lstSqlString.Items[lineIndex].Selected == true)
             {
-              groupStart = svar;
+              groupStart = lineIndex;
             }
-            if (lstSqlString.Items[svar].Selected == true)
+            if (lstSqlString.Items[lineIndex].Selected == true)
             {
-              groupEnd = svar;
+              groupEnd = lineIndex;
             }
           }
           if (groupStart > -1 && groupEnd > -1)

@@ -33,7 +33,7 @@ namespace Belnotor.Applications.Controls
       }
     }
 
-    #region Interface IEctendedControl
+    #region Interface IExtendedControl
 
     //Interface
     public ResourceManager ResManager

@@ -214,12 +214,12 @@ Public Class CMapWizard
                 basWizard.CadLayout.GetExistsTempMaps()
                 If Not (basWizard.CadLayout.MapPolygons Is Nothing) Then
                     If (basWizard.CadLayout.MapPolygons.Count > 0) Then
-                        Dim warName As Boolean = False
-                        basWizard.CadLayout.SetTempMapsParentLayout(warName)
-                        ' When SetTempMapsParentLayout sets warName, the template page is
+                        Dim existTempMap As Boolean = False
+                        basWizard.CadLayout.SetTempMapsParentLayout(existTempMap)
+                        ' When SetTempMapsParentLayout sets existTempMap, the template page is
                         ' pointed at the layout's active viewport and the wizard opens at page
                         ' 5.
-                        If (warName = True) Then
+                        If (existTempMap = True) Then
                             m_fTemplate.GetViewportByLayout(basWizard.CadLayout.Bezeichnung, basWizard.CadLayout.ActiveViewport)
                             initPage = 5
                         End If

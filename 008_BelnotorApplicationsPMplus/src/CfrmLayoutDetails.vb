@@ -1046,12 +1046,12 @@ L0:
                         If lslselection.lvLayouts.CheckedItems.Count > 0 And lslselection.SelectMode Then
                             Dim kList As New List(Of String)
                             Dim fnd As Boolean = False
-                            Dim selectedVpRfes As List(Of String) = lslselection.GetSelectedLayoutRefs()
+                            Dim selectedVpRefs As List(Of String) = lslselection.GetSelectedLayoutRefs()
                             ' Unselected keys are collected first and removed after the loop,
                             ' because a Dictionary cannot be changed while it is enumerated.
                             For Each lref In lrefVpRefs.Keys
                                 fnd = False
-                                If selectedVpRfes.Contains(lrefVpRefs(lref)) Then
+                                If selectedVpRefs.Contains(lrefVpRefs(lref)) Then
                                     fnd = True
                                 End If
                                 If Not fnd Then kList.Add(lref)

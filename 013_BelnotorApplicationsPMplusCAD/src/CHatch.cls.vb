@@ -295,14 +295,14 @@ Public Class CHatch
                     Next entObjCounter
                     ' BorderLoops and CenterLoops are the whole loops whose combined bounding box
                     ' is largest or smallest.
-                    Dim bluA As Double = boundingData.Area
-                    If bluA > bordersArea Then
+                    Dim loopsArea As Double = boundingData.Area
+                    If loopsArea > bordersArea Then
                         m_borderLoops = allLoops
-                        bordersArea = bluA
+                        bordersArea = loopsArea
                     End If
-                    If centersArea = -1 Or bluA < centersArea Then
+                    If centersArea = -1 Or loopsArea < centersArea Then
                         m_centerLoops = allLoops
-                        centersArea = bluA
+                        centersArea = loopsArea
                     End If
 
                     If outerLoops.Count > 0 Then

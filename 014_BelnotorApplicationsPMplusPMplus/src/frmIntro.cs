@@ -325,26 +325,26 @@ namespace Belnotor.Applications.PMplus.PMplusIntro
           {
             if (ctlJ.GetType().Name == "ExtendedLabelMenuItem")
             {
-              ExtendedLabelMenuItem xEtrk = (ExtendedLabelMenuItem)ctlJ;
+              ExtendedLabelMenuItem labelItem = (ExtendedLabelMenuItem)ctlJ;
 
-              if (xEtrk.Tag != null)
+              if (labelItem.Tag != null)
               {
-                if (this.m_items.ContainsKey(xEtrk.Tag.ToString()))
+                if (this.m_items.ContainsKey(labelItem.Tag.ToString()))
                 {
-                  String xFile = this.m_items[xEtrk.Tag.ToString()];
+                  String xFile = this.m_items[labelItem.Tag.ToString()];
                   // "#" marks an item without a file. It shows its ImageOn picture and is disabled
                   // instead of getting a path.
                   if (xFile != "#")
                   {
-                    xFile = Path.Combine(Application.StartupPath, this.m_items[xEtrk.Tag.ToString()]);
-                    xEtrk.File = xFile;
-                    xEtrk.FileErrorInfo = this.m_fileErrorInfo;
-                    xEtrk.FileErrorTitle = this.m_fileErrorTitle;
+                    xFile = Path.Combine(Application.StartupPath, this.m_items[labelItem.Tag.ToString()]);
+                    labelItem.File = xFile;
+                    labelItem.FileErrorInfo = this.m_fileErrorInfo;
+                    labelItem.FileErrorTitle = this.m_fileErrorTitle;
                   }
                   else
                   {
-                    xEtrk.Image = xEtrk.ImageOn;
-                    xEtrk.Enabled = false;
+                    labelItem.Image = labelItem.ImageOn;
+                    labelItem.Enabled = false;
                   }
                 }
               }

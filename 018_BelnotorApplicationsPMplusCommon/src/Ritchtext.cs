@@ -565,7 +565,7 @@ namespace Belnotor.Applications.PMplus.Common
             return this.AddTextLineInRtbCtl(rtbCtl, textLine, false);
         }
 
-        public bool AddTextLineInRtbCtl(RichTextBox rtbCtl, string textLine, bool srcollToEnd)
+        public bool AddTextLineInRtbCtl(RichTextBox rtbCtl, string textLine, bool scrollToEnd)
         {
             bool blnErr = false;
             try
@@ -573,7 +573,7 @@ namespace Belnotor.Applications.PMplus.Common
                 // Assigning Text drops existing formatting. An empty control gets an empty first
                 // line, because the newline is always added.
                 rtbCtl.Text = rtbCtl.Text + System.Environment.NewLine + textLine;
-                if (srcollToEnd)
+                if (scrollToEnd)
                 {
                     this.ScrollToEnd(rtbCtl);
                 }
