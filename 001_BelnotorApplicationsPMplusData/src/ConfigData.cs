@@ -103,8 +103,7 @@ namespace Belnotor.Applications.PMplus.Data
 		{
 			get
 			{
-				string lsf = Path.Combine(LegendSettingsFullPath, "PMplusLegendSettings.xml");
-				return lsf;
+				return Path.Combine(LegendSettingsFullPath, "PMplusLegendSettings.xml");
 			}
 		}
 		public string LegendSettingsPreviewPath

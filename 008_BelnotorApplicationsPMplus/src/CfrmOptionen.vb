@@ -27,7 +27,7 @@ Public Class CfrmOptionen
         mfrmOptionen.m_cfrmOptionen = Me
 
         'Form-Resourcen füllen
-        basRessourcen.GetFormResStrings(CType(mfrmOptionen, Form))
+        basRessourcen.GetFormResStrings(mfrmOptionen)
 
         basMain.Def.UpdateLegenden()
 

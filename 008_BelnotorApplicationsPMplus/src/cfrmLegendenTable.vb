@@ -70,7 +70,7 @@ Public Class CfrmLegendenTable
             m_returnValue = Value
         End Set
         Get
-            Return CInt(m_returnValue)
+            Return m_returnValue
         End Get
     End Property
 

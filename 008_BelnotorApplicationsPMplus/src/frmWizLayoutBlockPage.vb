@@ -109,7 +109,7 @@ Public Class frmWizLayoutBlockPage
             If xTmp > 0 AndAlso Not CadLayout.StempelExists Then
                 ' The insert left no title block, so the selection is cleared before message 5160
                 ' is shown.
-                DirectCast(cboStempel, Windows.Forms.ListControl).SelectedValue = - 1
+                cboStempel.SelectedValue = - 1
                 msgBox.ReplaceValue = cboStempel.Text
                 msgBox.MsgBox(ExtendedMessageBox.MessageType.Info, 5160)
             End If
@@ -136,7 +136,7 @@ Public Class frmWizLayoutBlockPage
 
             'prüfe ob wirklich nicht übernommen
             If xTmp > 0 AndAlso Not CadLayout.NordpfeileExists Then
-                DirectCast(cboNord, Windows.Forms.ListControl).SelectedValue = - 1
+                cboNord.SelectedValue = - 1
                 msgBox.ReplaceValue = cboNord.Text
                 msgBox.MsgBox(ExtendedMessageBox.MessageType.Info, 5161)
             End If
@@ -371,20 +371,20 @@ Err:
         Dim selectedBlockId As Integer
         Dim newBlockId As Integer
 
-        selectedBlockId = CInt(DirectCast(cboStempel, Windows.Forms.ListControl).SelectedValue)
+        selectedBlockId = CInt(cboStempel.SelectedValue)
         newBlockId = GetBlockIdBySelectionForm(DefData.BlockTyp.Stempel, selectedBlockId)
 
-        If selectedBlockId <> newBlockId Then DirectCast(cboStempel, Windows.Forms.ListControl).SelectedValue = newBlockId
+        If selectedBlockId <> newBlockId Then cboStempel.SelectedValue = newBlockId
     End Sub
 
     Private Sub cmdNord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNord.Click
         Dim selectedBlockId As Integer
         Dim newBlockId As Integer
 
-        selectedBlockId = CInt(DirectCast(cboNord, Windows.Forms.ListControl).SelectedValue)
+        selectedBlockId = CInt(cboNord.SelectedValue)
         newBlockId = GetBlockIdBySelectionForm(DefData.BlockTyp.Nordpfeil, selectedBlockId)
 
-        If selectedBlockId <> newBlockId Then DirectCast(cboNord, Windows.Forms.ListControl).SelectedValue = newBlockId
+        If selectedBlockId <> newBlockId Then cboNord.SelectedValue = newBlockId
     End Sub
 
     Private Sub WizardControl_Load(sender As Object, e As EventArgs) Handles WizardControl.Load
@@ -525,8 +525,8 @@ Err:
                 ' Expects exactly two IDs, title block first and north arrow second, as
                 ' ReadJigIdList writes them.
                 If CadLayout.JigIdList.Count = 2 Then
-                    DirectCast(cboStempel, Windows.Forms.ListControl).SelectedValue = CadLayout.JigIdList.Item(0)
-                    DirectCast(cboNord, Windows.Forms.ListControl).SelectedValue = CadLayout.JigIdList.Item(1)
+                    cboStempel.SelectedValue = CadLayout.JigIdList.Item(0)
+                    cboNord.SelectedValue = CadLayout.JigIdList.Item(1)
                 End If
             End If
             ' Always cleared so saved IDs are never applied twice.

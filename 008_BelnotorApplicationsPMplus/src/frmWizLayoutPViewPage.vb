@@ -42,15 +42,15 @@ Public Class frmWizLayoutPViewPage
             ' once so a later Load fills the page normally.
             CadLayout.JigAction = CAD.CLayout.ObjectAction.None
             ' "##.##" keeps at most two decimals and writes 0 as empty text.
-            CType(txtBreite, TextBox).Text = CadLayout.JigCorner.Width.ToString("##.##")
-            CType(txtHoehe, TextBox).Text = CadLayout.JigCorner.Height.ToString("##.##")
+            txtBreite.Text = CadLayout.JigCorner.Width.ToString("##.##")
+            txtHoehe.Text = CadLayout.JigCorner.Height.ToString("##.##")
             ' The jig position includes the plotter offset. Subtracting it gives margins measured
             ' from the paper edge, and AddViewport receives the offset again to add it back.
             Dim coord As CAD.CKoordinate = CadLayout.GetVieportPositionByJigCorner
             coord.X -= m_plotOff(0)
             coord.Y -= m_plotOff(1)
-            CType(txtBottom, TextBox).Text = coord.Y.ToString("##.##")
-            CType(txtLeft, TextBox).Text = coord.X.ToString("##.##")
+            txtBottom.Text = coord.Y.ToString("##.##")
+            txtLeft.Text = coord.X.ToString("##.##")
             ' Bottom and left come from the jig, so H and W derive the opposite margins from the
             ' picked size.
             SetRectangleValues("H")
@@ -88,12 +88,12 @@ Public Class frmWizLayoutPViewPage
                     ' m_viewPorts holds only this layout's viewports with the name as value. A
                     ' name found in the drawing but not in m_viewPorts belongs to another layout
                     ' and blocks the close.
-                    If CadLayout.Parent.ViewportNames.ContainsKey(CType(cboName, ComboBox).Text) Then
-                        existName = CadLayout.Parent.ViewportNames(CType(cboName, ComboBox).Text)
+                    If CadLayout.Parent.ViewportNames.ContainsKey(cboName.Text) Then
+                        existName = CadLayout.Parent.ViewportNames(cboName.Text)
                         If m_viewPorts Is Nothing Then
                             nameExists = True
                         Else
-                            If Not m_viewPorts.ContainsValue(CType(cboName, ComboBox).Text) Then
+                            If Not m_viewPorts.ContainsValue(cboName.Text) Then
                                 nameExists = True
                             End If
                         End If
@@ -109,14 +109,14 @@ Public Class frmWizLayoutPViewPage
                         End If
                         Dim alertMsg = New Controls.ExtendedMessageBox(Wizard.WizardBase.Res.StrResManager)
                         Dim msgReplaceList As New List(Of String)
-                        msgReplaceList.Add(CType(cboName, ComboBox).Text)
+                        msgReplaceList.Add(cboName.Text)
                         msgReplaceList.Add(existLName)
                         alertMsg.ReplaceList = msgReplaceList
                         alertMsg.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Warning, 1509)
                         ' The name is reset to the default so the user can retry without the
                         ' conflicting entry.
-                        CType(cboName, ComboBox).SelectedValue = String.Empty
-                        CType(cboName, ComboBox).Text = m_defaultName
+                        cboName.SelectedValue = String.Empty
+                        cboName.Text = m_defaultName
                         allowed = False
                     End If
                 End If
@@ -125,7 +125,7 @@ Public Class frmWizLayoutPViewPage
                     ' A name already used on this layout means replacement. The user confirms
                     ' (1504 plan, 1505 overview), and on Yes the old viewport is deleted before
                     ' the new one is added.
-                    If m_viewPorts.ContainsValue(CType(cboName, ComboBox).Text) Then
+                    If m_viewPorts.ContainsValue(cboName.Text) Then
                         Dim msgId As Integer = 1504
                         Dim overView As Boolean = False
                         If Wizard.WizardBase.CurrentPage = 4 Then
@@ -136,7 +136,7 @@ Public Class frmWizLayoutPViewPage
                             overView = True
                         End If
                         Dim alertMsg = New Controls.ExtendedMessageBox(Wizard.WizardBase.Res.StrResManager)
-                        alertMsg.ReplaceValue = CType(cboName, ComboBox).Text
+                        alertMsg.ReplaceValue = cboName.Text
                         Dim dlgres = alertMsg.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Question, msgId)
                         If dlgres = DialogResult.No Then
                             allowed = False
@@ -145,10 +145,10 @@ Public Class frmWizLayoutPViewPage
                         If allowed Then
                             ' An entry picked from the list carries its key as SelectedValue.
                             ' Typed text has none, so the ref is looked up by name.
-                            If CType(cboName, ComboBox).SelectedValue IsNot Nothing Then
-                                CadLayout.DeleteViewport(CType(cboName, ComboBox).SelectedValue.ToString)
+                            If cboName.SelectedValue IsNot Nothing Then
+                                CadLayout.DeleteViewport(cboName.SelectedValue.ToString)
                             Else
-                                CadLayout.DeleteViewport(CadLayout.GetActiveOViewportRef(CType(cboName, ComboBox).Text, overView))
+                                CadLayout.DeleteViewport(CadLayout.GetActiveOViewportRef(cboName.Text, overView))
                             End If
                         End If
                     End If
@@ -156,12 +156,12 @@ Public Class frmWizLayoutPViewPage
                 ' CPosition takes the raw box texts in the order left, right, top, bottom, width,
                 ' height.
                 Dim coord As CAD.CPosition = New CAD.CPosition(
-                                            CType(txtLeft, TextBox).Text,
-                                            CType(txtRight, TextBox).Text,
-                                            CType(txtTop, TextBox).Text,
-                                            CType(txtBottom, TextBox).Text,
-                                            CType(txtBreite, TextBox).Text,
-                                            CType(txtHoehe, TextBox).Text)
+                                            txtLeft.Text,
+                                            txtRight.Text,
+                                            txtTop.Text,
+                                            txtBottom.Text,
+                                            txtBreite.Text,
+                                            txtHoehe.Text)
                 'Only Add Viewport id not all plausibility checks failed
                 Dim vpRef As String = String.Empty
                 If allowed Then
@@ -170,9 +170,9 @@ Public Class frmWizLayoutPViewPage
                     If Wizard.WizardBase.CurrentPage = 4 Then
                         ' The flag selects the overview type (False here, True on the overview
                         ' page). Both calls pass the plotter offsets.
-                        vpRef = CadLayout.AddViewport(CType(cboName, ComboBox).Text, coord, CType(cboLayer, ComboBox).Text, vpModel, False, m_plotOff(0), m_plotOff(1))
+                        vpRef = CadLayout.AddViewport(cboName.Text, coord, cboLayer.Text, vpModel, False, m_plotOff(0), m_plotOff(1))
                     Else
-                        vpRef = CadLayout.AddViewport(CType(cboName, ComboBox).Text, coord, CType(cboLayer, ComboBox).Text, vpModel, True, m_plotOff(0), m_plotOff(1))
+                        vpRef = CadLayout.AddViewport(cboName.Text, coord, cboLayer.Text, vpModel, True, m_plotOff(0), m_plotOff(1))
                     End If
                 End If
 
@@ -181,7 +181,7 @@ Public Class frmWizLayoutPViewPage
                     ' The frame uses the same position, layer and plotter offsets as the viewport,
                     ' with the line width from txtLBreite. It names its viewport as the one it lies on, so
                     ' that DeleteViewport removes it with a replaced viewport.
-                    Dim plRef As String = CadLayout.AddLayoutPolyline(CAD.CLayout.PolylineType.Rectangle, coord, CType(cboLayer, ComboBox).Text, GetDblValuebyTextBox(txtLBreite), m_plotOff(0), m_plotOff(1))
+                    Dim plRef As String = CadLayout.AddLayoutPolyline(CAD.CLayout.PolylineType.Rectangle, coord, cboLayer.Text, GetDblValuebyTextBox(txtLBreite), m_plotOff(0), m_plotOff(1))
                     If vpRef <> String.Empty And plRef <> String.Empty Then
                         CadLayout.Polylines(plRef).SecondViewportRef = vpRef
                         Dim xdata As New CAD.CXData(CadLayout.Polylines(plRef))
@@ -347,7 +347,7 @@ Public Class frmWizLayoutPViewPage
                 If CadLayout.ViewportExists(True) Then
                     chkNoView.Checked = False
                 End If
-                CType(cboMStab, ComboBox).SelectedValue = 0
+                cboMStab.SelectedValue = 0
 
             End If
         Catch ex As Exception
@@ -364,7 +364,7 @@ Public Class frmWizLayoutPViewPage
     Private Function FillAFenster(ByVal overView As Boolean) As Boolean
         Try
             'Füllen der ComboBox: Daten aus Dictionary
-            Dim layoutRef As String = CType(cboName, ComboBox).Text
+            Dim layoutRef As String = cboName.Text
             m_defaultName = String.Empty
 
 
@@ -386,15 +386,15 @@ Public Class frmWizLayoutPViewPage
                     ' list, so the combo keeps its previous source.
                     Dim bind As New BindingSource
                     bind.DataSource = m_viewPorts
-                    CType(cboName, ComboBox).DataSource = bind
-                    CType(cboName, ComboBox).ValueMember = "Key"
-                    CType(cboName, ComboBox).DisplayMember = "Value"
+                    cboName.DataSource = bind
+                    cboName.ValueMember = "Key"
+                    cboName.DisplayMember = "Value"
                 End If
             End If
             ' Clearing SelectedValue before setting Text keeps the default name shown instead of
             ' the first bound entry.
-            CType(cboName, ComboBox).SelectedValue = String.Empty
-            CType(cboName, ComboBox).Text = m_defaultName
+            cboName.SelectedValue = String.Empty
+            cboName.Text = m_defaultName
             Return False
         Catch ex As Exception
             Return True
@@ -432,10 +432,10 @@ Public Class frmWizLayoutPViewPage
                 If Def.Optionen.Breite <= 0.0 Then
                     ' Derives the size from the paper and margins when the option holds no
                     ' positive value. For example, width 420 - 20 - 10 = 390.
-                    CType(txtBreite, TextBox).Text = (papierGroesse.X - GetDblValuebyTextBox(txtLeft) - GetDblValuebyTextBox(txtRight)).ToString("##.##")
+                    txtBreite.Text = (papierGroesse.X - GetDblValuebyTextBox(txtLeft) - GetDblValuebyTextBox(txtRight)).ToString("##.##")
                 End If
                 If Def.Optionen.Hoehe <= 0 Then
-                    CType(txtHoehe, TextBox).Text = (papierGroesse.Y - GetDblValuebyTextBox(txtTop) - GetDblValuebyTextBox(txtBottom)).ToString("##.##")
+                    txtHoehe.Text = (papierGroesse.Y - GetDblValuebyTextBox(txtTop) - GetDblValuebyTextBox(txtBottom)).ToString("##.##")
                 End If
             End If
         Catch ex As Exception
@@ -477,9 +477,9 @@ Public Class frmWizLayoutPViewPage
                 If paperHeight > 0 Then
                     If chkLockingHeight.Checked Then
                         If inputValue = "T" Then
-                            CType(txtBottom, TextBox).Text = (paperHeight - topValue - heightValue).ToString("##.##")
+                            txtBottom.Text = (paperHeight - topValue - heightValue).ToString("##.##")
                         Else
-                            CType(txtTop, TextBox).Text = (paperHeight - bottomValue - heightValue).ToString("##.##")
+                            txtTop.Text = (paperHeight - bottomValue - heightValue).ToString("##.##")
                         End If
                     Else
                         Select Case inputValue
@@ -487,9 +487,9 @@ Public Class frmWizLayoutPViewPage
                                 ' Writing txtHoehe raises TextChanged, which re-enters this method
                                 ' with "H". That nested pass rewrites the top with the value it
                                 ' already has, so the result stays stable.
-                                CType(txtHoehe, TextBox).Text = (paperHeight - topValue - bottomValue).ToString("##.##")
+                                txtHoehe.Text = (paperHeight - topValue - bottomValue).ToString("##.##")
                             Case "B"
-                                CType(txtHoehe, TextBox).Text = (paperHeight - topValue - bottomValue).ToString("##.##")
+                                txtHoehe.Text = (paperHeight - topValue - bottomValue).ToString("##.##")
                             ' The top absorbs a height change unless bottom + height already
                             ' exceed the paper. Then the bottom absorbs it. If both margins are
                             ' too small, the top goes negative and is flagged below. For example,
@@ -498,12 +498,12 @@ Public Class frmWizLayoutPViewPage
                             Case "H"
                                 If (paperHeight - bottomValue - heightValue) < 0 Then
                                     If (paperHeight - topValue - heightValue) < 0 Then
-                                        CType(txtTop, TextBox).Text = (paperHeight - bottomValue - heightValue).ToString("##.##")
+                                        txtTop.Text = (paperHeight - bottomValue - heightValue).ToString("##.##")
                                     Else
-                                        CType(txtBottom, TextBox).Text = (paperHeight - topValue - heightValue).ToString("##.##")
+                                        txtBottom.Text = (paperHeight - topValue - heightValue).ToString("##.##")
                                     End If
                                 Else
-                                    CType(txtTop, TextBox).Text = (paperHeight - bottomValue - heightValue).ToString("##.##")
+                                    txtTop.Text = (paperHeight - bottomValue - heightValue).ToString("##.##")
                                 End If
                         End Select
                     End If
@@ -511,25 +511,25 @@ Public Class frmWizLayoutPViewPage
             ElseIf paperWidth > 0 Then
                 If chkLockingWidth.Checked Then
                     If inputValue = "R" Then
-                        CType(txtLeft, TextBox).Text = (paperWidth - rightValue - widthValue).ToString("##.##")
+                        txtLeft.Text = (paperWidth - rightValue - widthValue).ToString("##.##")
                     Else
-                        CType(txtRight, TextBox).Text = (paperWidth - leftValue - widthValue).ToString("##.##")
+                        txtRight.Text = (paperWidth - leftValue - widthValue).ToString("##.##")
                     End If
                 Else
                     Select Case inputValue
                         Case "R"
-                            CType(txtBreite, TextBox).Text = (paperWidth - rightValue - leftValue).ToString("##.##")
+                            txtBreite.Text = (paperWidth - rightValue - leftValue).ToString("##.##")
                         Case "L"
-                            CType(txtBreite, TextBox).Text = (paperWidth - rightValue - leftValue).ToString("##.##")
+                            txtBreite.Text = (paperWidth - rightValue - leftValue).ToString("##.##")
                         Case "W"
                             If (paperWidth - leftValue - widthValue) < 0 Then
                                 If (paperWidth - rightValue - widthValue) < 0 Then
-                                    CType(txtRight, TextBox).Text = (paperWidth - leftValue - widthValue).ToString("##.##")
+                                    txtRight.Text = (paperWidth - leftValue - widthValue).ToString("##.##")
                                 Else
-                                    CType(txtLeft, TextBox).Text = (paperWidth - rightValue - widthValue).ToString("##.##")
+                                    txtLeft.Text = (paperWidth - rightValue - widthValue).ToString("##.##")
                                 End If
                             Else
-                                CType(txtRight, TextBox).Text = (paperWidth - leftValue - widthValue).ToString("##.##")
+                                txtRight.Text = (paperWidth - leftValue - widthValue).ToString("##.##")
                             End If
                     End Select
                 End If
@@ -588,10 +588,10 @@ Public Class frmWizLayoutPViewPage
         End If
         ' Width and height are enabled here regardless of the locks. Load reapplies the locks with
         ' EnabledInputByLocking.
-        CType(cboName, ComboBox).Enabled = mode
+        cboName.Enabled = mode
         lblName.Enabled = mode
         chkRahmen.Enabled = mode
-        CType(cboMStab, ComboBox).Enabled = mode
+        cboMStab.Enabled = mode
         lblMStab.Enabled = mode
         txtTop.Enabled = mode
         txtBottom.Enabled = mode
@@ -668,12 +668,12 @@ Public Class frmWizLayoutPViewPage
     Private Sub cboName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cboName.Validating
         ' Dieser Programmteil bewirkt, dass bei Wechsel des Fensters, die Umrandung der Layoutobjekte
         ' entsprechend angezeigt wird
-        If CType(cboName, ComboBox).Items.Count > 0 And Wizard.WizardBase.CurrentPage = 4 Then
+        If cboName.Items.Count > 0 And Wizard.WizardBase.CurrentPage = 4 Then
             'Erweiterung für neue Plausiprüfung
-            If Not CType(cboName, ComboBox).SelectedValue Is Nothing Then
+            If Not cboName.SelectedValue Is Nothing Then
                 ' Only a bound entry with a nonempty key on the plan page activates its viewport,
                 ' so that its outline shows on the layout.
-                Dim plannameValue As String = CType(cboName, ComboBox).SelectedValue.ToString
+                Dim plannameValue As String = cboName.SelectedValue.ToString
                 If plannameValue <> String.Empty Then
                     CadLayout.ActiveViewport = plannameValue
                 End If

@@ -405,23 +405,19 @@ Public Class CXData
     End Property
 
     Public Function AddXDataItem(ByVal xType As Integer, ByVal xValue As Object) As Boolean
-        Dim ret As Boolean = AddXDataItem(xType, xValue, xType.ToString, False)
-        Return ret
+        Return AddXDataItem(xType, xValue, xType.ToString, False)
     End Function
 
     Public Function UpdateXDataItem(ByVal xType As Integer, ByVal xValue As Object) As Boolean
-        Dim ret As Boolean = AddXDataItem(xType, xValue, xType.ToString, True)
-        Return ret
+        Return AddXDataItem(xType, xValue, xType.ToString, True)
     End Function
 
     Public Function AddXDataItem(ByVal xType As Integer, ByVal xValue As Object, ByVal xKey As String) As Boolean
-        Dim ret As Boolean = AddXDataItem(xType, xValue, xKey, False)
-        Return ret
+        Return AddXDataItem(xType, xValue, xKey, False)
     End Function
 
     Public Function UpdateXDataItem(ByVal xType As Integer, ByVal xValue As Object, ByVal xKey As String) As Boolean
-        Dim ret As Boolean = AddXDataItem(xType, xValue, xKey, True)
-        Return ret
+        Return AddXDataItem(xType, xValue, xKey, True)
     End Function
 
     ''' <summary>
