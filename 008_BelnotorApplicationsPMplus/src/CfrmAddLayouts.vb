@@ -39,7 +39,7 @@ Public Class CfrmAddLayouts
     ''' count 3 gives "Plan 1", "Plan 2", "Plan 3"; count 1 gives "Plan".
     ''' </summary>
     Private Sub SelectPageClosing(sender As Object, e As FormClosingEventArgs)
-        If m_fSelect.WizardControl.ButtonValue <> 1 Then Return
+        If m_fSelect.WizardControl.ButtonValue <> PageButtons.Weiter Then Return
         If m_fSelect.optTemplate.Checked Then
             CommandLayoutNames = New List(Of String) From {m_fSelect.lblTemplateCommand.Text}
             m_fProtocol.TargetLayoutNames = New List(Of String)

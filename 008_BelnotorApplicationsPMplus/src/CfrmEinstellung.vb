@@ -163,25 +163,25 @@ TrapError:
         Config.LegendSettings = mfrmEinstellung.txtLegendSettings.Text
 
         'Assistent-Start
-        If mfrmEinstellung.chkAssistentStart.CheckState <> 0 Then
+        If mfrmEinstellung.chkAssistentStart.CheckState <> CheckState.Unchecked Then
             Config.AssistentStart = "1"
         Else
             Config.AssistentStart = "0"
         End If
         'Hinweis-Anzeige
-        If mfrmEinstellung.chkHinweis.CheckState <> 0 Then
+        If mfrmEinstellung.chkHinweis.CheckState <> CheckState.Unchecked Then
             Config.Hinweis = "1"
         Else
             Config.Hinweis = "0"
         End If
         'Startanzeige
-        If mfrmEinstellung.chkStartanzeige.CheckState <> 0 Then
+        If mfrmEinstellung.chkStartanzeige.CheckState <> CheckState.Unchecked Then
             Config.Startanzeige = "1"
         Else
             Config.Startanzeige = "0"
         End If
         'Startseite in PMplus Map und PMplus Tools
-        If mfrmEinstellung.chkStartseite.CheckState <> 0 Then
+        If mfrmEinstellung.chkStartseite.CheckState <> CheckState.Unchecked Then
             Config.Startseite = "0"
             Config.StartseiteMap = "0"
             Config.StartseiteTools = "0"

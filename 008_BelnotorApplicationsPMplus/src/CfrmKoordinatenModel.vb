@@ -370,7 +370,7 @@ ErrorHandler:
                     End If
                     m_msgObj.ReplaceList = Nothing
                 Else
-                    m_msgObj.MsgBox(CType(2, Controls.ExtendedMessageBox.MessageType), 6566)
+                    m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Warning, 6566)
                 End If
 				
 				blnContinue = True
@@ -554,7 +554,7 @@ ErrorHandler:
                     m_msgObj.ReplaceList = Nothing
 
                 Else
-                    m_msgObj.MsgBox(CType(2, Controls.ExtendedMessageBox.MessageType), 6560)
+                    m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Warning, 6560)
                 End If
 
             End If

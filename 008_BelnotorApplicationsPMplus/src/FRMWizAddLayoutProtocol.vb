@@ -18,9 +18,9 @@ Public Class frmWizAddLayoutProtocol
         SaveFormsettings(Me)
         ' ButtonValue 1 runs the copy. If GenerateLayouts resets it to 0 after a failed copy, the
         ' close is cancelled so the form stays open.
-        If WizardpageControlProto.ButtonValue = 1 Then
+        If WizardpageControlProto.ButtonValue = PageButtons.Weiter Then
             GenerateLayouts()
-            If WizardpageControlProto.ButtonValue = 0 Then
+            If WizardpageControlProto.ButtonValue = PageButtons.Abbrechen Then
                 e.Cancel = True
             End If
         End If

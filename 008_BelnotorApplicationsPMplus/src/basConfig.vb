@@ -46,13 +46,13 @@ Module basConfig
                     Dim addTxtLst As List(Of String) = New List(Of String)
                     addTxtLst.Add(Def.Optionen.Plotter)
                     addTxtLst.Add(Def.Optionen.Option)
-                    dlg.SetRichTextBoxResValues(m_res.StrResManager, 1398, addTxtLst, CType(1, Controls.ExtendedDialog.AddTextType))
+                    dlg.SetRichTextBoxResValues(m_res.StrResManager, 1398, addTxtLst, Controls.ExtendedDialog.AddTextType.NewLine)
                 End If
                 If plotstyleNotExiste Then
                     Dim addTxtLst As List(Of String) = New List(Of String)
                     addTxtLst.Add(Def.Optionen.Plotstil)
                     addTxtLst.Add(Def.Optionen.Option)
-                    dlg.SetRichTextBoxResValues(m_res.StrResManager, 1399, addTxtLst, CType(2, Controls.ExtendedDialog.AddTextType))
+                    dlg.SetRichTextBoxResValues(m_res.StrResManager, 1399, addTxtLst, Controls.ExtendedDialog.AddTextType.BlankLine)
                 End If
                 dlg.ShowDialogForm(Controls.ExtendedDialog.DialogType.Warning, Controls.ExtendedDialog.ButtonsType.OK, False, Nothing)
                 dlg = Nothing

@@ -20,9 +20,9 @@ Public Class ctlLegendenSpecification
 
 
     ''' <summary>
-    ''' Stays -1 until FillLegSpecData sets it, so no real object type is assumed before loading.
+    ''' Stays None until FillLegSpecData sets it, so no real object type is assumed before loading.
     ''' </summary>
-    Private m_prpObjTyp As CadObjectType = CType(-1, CadObjectType)
+    Private m_prpObjTyp As CadObjectType = CadObjectType.None
 
     ''' <summary>
     ''' Enthält Ressource-ID und den Namen des Eigenschaft
@@ -164,9 +164,9 @@ Public Class ctlLegendenSpecification
 
             Dim i As Integer = 0
             For Each cdef In prpLegSpec.CaptionDefItems
-                ' EntPrpType -1 marks a free text item, and any other value marks a property
+                ' EntPrpType None marks a free text item, and any other value marks a property
                 ' field.
-                If cdef.EntPrpType = -1 Then
+                If cdef.EntPrpType = EntityPropertyType.None Then
                     Dim lviText = lvCaptdionDef.Items.Add(cdef.CaptionStr)
                     ' Text items are named "TXT" plus a running number. The number only keeps
                     ' names unique; the caption order comes from the list order.

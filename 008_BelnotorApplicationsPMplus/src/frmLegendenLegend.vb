@@ -40,7 +40,7 @@ End Enum
 ''' </summary>
 Private Class PageDataGridViewFilters
     Private m_prpData As PropertyData
-    Private m_cadObjType As EntityProperties.CadObjectType = -1
+    Private m_cadObjType As EntityProperties.CadObjectType = EntityProperties.CadObjectType.None
     Private m_caption As String = String.Empty
     Private m_objTypes As List(Of String)
     Private m_dvFilter As String = String.Empty

@@ -26,7 +26,7 @@ Public Class frmWizAreaPageKS
 #End Region
     Private Sub frmWizAreaPageKS_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         basRessourcen.SaveFormsettings(Me)
-        If Me.WizardControl.ButtonValue = 1 Then
+        If Me.WizardControl.ButtonValue = PageButtons.Weiter Then
             ' AreaCorner is always six values: X1, Y1, 0, X2, Y2, 0. It is only written when the
             ' wizard button value is 1.
             Me.m_mapWizard.AreaCorner = New List(Of Double)

@@ -11,7 +11,7 @@ Public Class frmWizBlockFiles
         basRessourcen.SaveFormsettings(Me)
         ' Blocks are added only when ButtonValue is 1, after settings are saved; CfrmBibliothek
         ' must be assigned before the form closes.
-        If WizardpageControl.ButtonValue = 1 Then
+        If WizardpageControl.ButtonValue = PageButtons.Weiter Then
             Me.CfrmBibliothek.AddNewBlockDrawings(Me.WizardpageControl.ProtocolProgressBar)
         End If
     End Sub

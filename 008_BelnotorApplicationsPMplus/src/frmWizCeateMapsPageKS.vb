@@ -52,7 +52,7 @@ Public Partial Class frmWizCeateMapsPageKS
 
         ' Sheets are created only when the wizard reports button value 1. Every other close only
         ' saves the form settings.
-        If WizardControl.ButtonValue = 1 Then
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
             Dim shtMapPos As Short
             Dim lngNummerniert As Boolean
 

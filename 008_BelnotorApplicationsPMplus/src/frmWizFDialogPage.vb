@@ -9,7 +9,7 @@ Public Class frmWizFDialogPage
         SaveFormsettings(Me)
 
         'Falls alles OK, dann Feld überprüfen
-        If WizardControl.ButtonValue = 1 Then
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
             ' Runs while closing, so a converted XML path is set before the form disappears.
             ValidateFile()
         End If

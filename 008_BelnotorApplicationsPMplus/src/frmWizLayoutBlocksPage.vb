@@ -43,14 +43,14 @@ Public Class frmWizLayoutBlocksPage
         m_plotOff = GetPlotterOffsetValues(CadLayout.Plotter)
 
 
-        ' CloseMode 5 is set by cmdPktLegende_Click before it closes the page to position a
+        ' CloseMode Action is set by cmdPktLegende_Click before it closes the page to position a
         ' legend, so closing for that reason never sets the close question.
-        If WizardControl.ButtonValue = 0 And Not Wizard.WizardBase.CloseMode = 5 Then
-            Wizard.WizardBase.CloseMode = 0
+        If WizardControl.ButtonValue = PageButtons.Abbrechen And Not Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action Then
+            Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Message
             Wizard.WizardBase.CloseQuestionTextTag = "1501"
 
         End If
-        If WizardControl.ButtonValue = 1 Then
+        If WizardControl.ButtonValue = PageButtons.Weiter Then
             If m_navctl.IsItemEnabled(8) Then
                 Wizard.WizardBase.CurrentPage = 7
             Else
@@ -377,13 +377,13 @@ ErrExit:
                 CadLayout.JigPrompt = lblMove.Text
                 CadLayout.JigObjectHandle = currentLayoutHandle
 
-                Wizard.WizardBase.CloseMode = 5
+                Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action
 
                 CadLayout.JigAction = ObjectAction.Neuberechnen
             End If
 
         Catch ex As Exception
-            Wizard.WizardBase.CloseMode = 5
+            Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action
         End Try
 
         ' The page closes only when a jig object is set, including one left from an earlier call.

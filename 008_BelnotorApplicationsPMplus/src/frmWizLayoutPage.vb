@@ -134,7 +134,7 @@ Public Class frmWizLayoutPage
 
             SaveFormsettings(Me)
             ' Abbrechen after a layout change keeps Save, so the wizard asks and keeps or undoes the change.
-            If WizardBase.CloseMode <> WizardBase.PageCloseMode.Save OrElse Me.WizardControl.ButtonValue <> 0 Then LayoutChangeByClose()
+            If WizardBase.CloseMode <> WizardBase.PageCloseMode.Save OrElse Me.WizardControl.ButtonValue <> PageButtons.Abbrechen Then LayoutChangeByClose()
 
             ' The layout is shown and the paper units checked only when the page is left with
             ' Weiter. Exceptions during closing are swallowed.

@@ -50,11 +50,11 @@ Public Class frmWizLayoutPropertiesProtocol
 
         ' Button value 1 means the Start button closed the page. UpdateLayouts resets it to 0 on
         ' error or cancel, and the close is then cancelled so the page stays open with its report.
-        If wizPageCtl.ButtonValue = 1 Then
+        If wizPageCtl.ButtonValue = PageButtons.Weiter Then
             'Start Button
             UpdateLayouts()
 
-            If wizPageCtl.ButtonValue = 0 Then
+            If wizPageCtl.ButtonValue = PageButtons.Abbrechen Then
                 'Abbruch
                 e.Cancel = True
             End If

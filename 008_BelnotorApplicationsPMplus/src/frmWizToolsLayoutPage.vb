@@ -112,7 +112,7 @@ Public Class frmWizToolsLayoutPage
 
             ' The layout is hidden and the paper units are checked only when ButtonValue is 1.
             ' Errors here are swallowed so the form can still close.
-            If WizardControl.ButtonValue = 1 Then
+            If WizardControl.ButtonValue = PageButtons.Weiter Then
                 CadLayout.ShowLayout(False)
                 CheckPaperUnitsByResValue()
             End If

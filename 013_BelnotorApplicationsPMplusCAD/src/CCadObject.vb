@@ -6,7 +6,7 @@ Imports Belnotor.Applications.PMplus.Common.EntityProperties
 Public Class CCadObject
     Private m_entObj As Autodesk.AutoCAD.Interop.Common.AcadEntity = Nothing
 
-    Private m_entCadObjectType As CadObjectType = -1
+    Private m_entCadObjectType As CadObjectType = CadObjectType.None
     Private m_entObjType As String = String.Empty
     Private m_entObjHandle As String = String.Empty
 
