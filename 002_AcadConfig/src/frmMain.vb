@@ -108,11 +108,12 @@ Public Class frmMain
 
             If loadCua = True Then
                 If Not File.Exists(sCuaFile) Then
-                    ' A missing file is only reported; stdError stays False.
+                    ' A missing file is reported and counts as an error.
                     MessageBox.Show("Menüdatei: " & sCuaFile & " nicht vorhanden! " &
                     "Automatisches Laden der Menüdatei nicht möglich!",
                     "Abbruch der Konfiguration!",
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    stdError = True
                 Else
                     CType(AcadApp.MenuGroups, BricscadApp.IAcadMenuGroups).Load(sCuaFile)
                 End If
@@ -165,11 +166,10 @@ Public Class frmMain
                 End If
             Next
 
-            ' Every kept entry was prefixed with ';', so this drops the first one: entries A and B
-            ' give ";A;B", then "A;B". If nothing was kept this throws and the method reports an
-            ' error.
-            sUpdateLine = sUpdateLine.Substring(1)
             If addPMFolder Then sUpdateLine = sUpdateLine.ToString() & ";" & sNewSupportPath
+            ' Every entry, the appended startup folder too, was prefixed with ';', so this drops
+            ' the first one: entries A and B give ";A;B", then "A;B".
+            sUpdateLine = sUpdateLine.Substring(1)
 
             acadPreference.Files.SupportPath = sUpdateLine
 
@@ -282,7 +282,7 @@ Public Class frmMain
                 cancelProcedure = Me.AddSupportFolder()
                 ' m_sAcadProdID is 25, so the trusted-path step runs whenever chkSupport is
                 ' checked.
-                If m_sAcadProdID >= 20 Then cancelProcedure = Me.AddTrustFolder()
+                If m_sAcadProdID >= 20 Then cancelProcedure = Me.AddTrustFolder() Or cancelProcedure
             End If
             If chkMenu.Checked Then
                 Dim stdError As Boolean = Me.LoadMenuFile()
