@@ -87,7 +87,7 @@ Public Class frmMain
 
             If IsNothing(AcadApp) Then
 
-                AcadApp = GetObject(, "Autocad.Application." & CStr(19))
+                AcadApp = GetObject(, "Autocad.Application." & CStr(m_sAcadProdID))
 
             End If
 
@@ -171,11 +171,11 @@ Public Class frmMain
 
             If bLoadGroup Then
 
-                ' A missing menu file is reported only by a message box, and the function still
-                ' returns False.
+                ' A missing menu file is reported by a message box, and the function returns True.
                 If Not File.Exists(sCustomMenuFile) Then
 
                     MessageBox.Show("Menüdatei: " & sCustomMenuFile & " nicht vorhanden! Automatisches Laden der Menüdatei nicht möglich!", "Abbruch der Konfiguration!", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    bError = True
 
                 Else
 
@@ -251,14 +251,13 @@ Public Class frmMain
 
             Next
 
-            ' Every kept entry was prefixed with ";", so this drops the leading separator. If
-            ' every entry was dropped, sPath is empty, Substring(1) throws, and the function
-            ' returns True.
-            sPath = sPath.Substring(1)
-
             If bAddPath Then
                 sPath = sPath.ToString() + ";" + sAddPath
             End If
+
+            ' Every entry, the appended startup folder too, was prefixed with ";", so this drops
+            ' the leading separator.
+            sPath = sPath.Substring(1)
 
             oPrefs.Files.SupportPath = sPath
 
@@ -446,7 +445,7 @@ Public Class frmMain
 
                 If m_sAcadProdID >= 20 Then
                     ' Trusted paths are set only when m_sAcadProdID is 20 or higher.
-                    bError = AddTrustFolder()
+                    If AddTrustFolder() Then bError = True
                 End If
 
             End If
