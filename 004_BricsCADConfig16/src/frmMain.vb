@@ -123,7 +123,7 @@ Public Class frmMain
                                     "Automatisches Laden der Menüdatei nicht möglich!",
                                     "Abbruch der Konfiguration!",
                                     MessageBoxButtons.OK, MessageBoxIcon.Error)
-
+                    bError = True
                 Else
                     AcadApp.MenuGroups.Load(appMenuName)
                 End If
@@ -180,13 +180,13 @@ Public Class frmMain
             Next
 
             'Wenn der Suchpfad weitergeführt werden soll
-            sPath = sPath.Substring(1) 'das erste führende Semikolon entfernen
             ' The startup folder is appended at the end only when no entry already matched it.
             ' Example: "C:\A;D:\Old" becomes "C:\A;C:\App".
             If bAddFolder Then
                 'wenn der Suchpfad noch nicht vorhanden ist, diesen ergänzen
                 sPath = sPath.ToString + ";" + snPPath
             End If
+            sPath = sPath.Substring(1) 'das erste führende Semikolon entfernen
 
             'komplettes Suchpfad-Objekt an CAD übermitteln
             appPreferences.Files.SupportPath = sPath
