@@ -381,14 +381,14 @@ Public Class CLegendenItemLayouts
             GetWidthFactor()
             ctlPos = m_startPos
             'm_wdithFact bei Platz sparen
-            For Each kvc In Me.m_cellData.Values
+            For Each kvc In (From kv In Me.m_cellData Order By kv.Key Select kv.Value)
                 For Each layCell In kvc.Values
                     ' A width of 100 at factor 0.5 gives 50 px. CInt rounds each cell
                     ' separately, so the scaled widths may not add up exactly to m_widthCtls.
                     Dim comCfgItmWidth As Integer = CInt(layCell.Width * m_widthFact)
                     caption = layCell.CellDatatype.ToString
                     If (m_displTypeCaptions.ContainsKey(layCell.CellDatatype) = True) Then
-                        layCell.RbCtl.Text = m_displTypeCaptions.Item(layCell.CellDatatype)
+                        caption = m_displTypeCaptions.Item(layCell.CellDatatype)
                     End If
                     ' The caption shows the configured width, not the scaled pixel width.
                     caption = caption & Environment.NewLine & m_captionWidth & ": " & layCell.Width.ToString
