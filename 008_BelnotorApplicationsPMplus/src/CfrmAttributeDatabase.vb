@@ -597,6 +597,7 @@ ErrorHandler:
 
                 mfrmAttributeDatabase.txtSQL.Text = m_dataConnection.ConfigData.Item(testId).FilterString
             End If
+            frmDataField.Dispose()
             frmDataField = Nothing
 
             ' Rebuilding the field list drops the selection, so an edited mapping is re-selected
@@ -622,11 +623,13 @@ ErrorHandler:
                 testFldId = mfrmAttributeDatabase.lstDatafields.GetIdBySelectedItem()
 
                 DeleteField = m_dataConnection.RemoveFieldItem(testConId, testFldId)
-                ' The list row is removed directly instead of reloading the list, so the current
-                ' sort and the other rows stay as they are.
-                mfrmAttributeDatabase.lstDatafields.SelectedItems(0).Remove()
-                DeleteField = m_dataConnection.GenerateSqlFilterString(testConId, -1)
-                mfrmAttributeDatabase.txtSQL.Text = m_dataConnection.ConfigData.Item(testConId).FilterString
+                If DeleteField = False Then
+                    ' The list row is removed directly instead of reloading the list, so the current
+                    ' sort and the other rows stay as they are.
+                    mfrmAttributeDatabase.lstDatafields.SelectedItems(0).Remove()
+                    DeleteField = m_dataConnection.GenerateSqlFilterString(testConId, -1)
+                    mfrmAttributeDatabase.txtSQL.Text = m_dataConnection.ConfigData.Item(testConId).FilterString
+                End If
             End If
         Catch ex As Exception
             DeleteField = True
@@ -767,7 +770,9 @@ ErrorHandler:
             Else
                 ' Each query step runs only while the previous one reported success (False).
                 ExecuteDataTest = m_dataConnection.DeleteFieldValues(testConId)
-                ExecuteDataTest = m_dataConnection.SetFieldValues(testConId, testAttributes)
+                If ExecuteDataTest = False Then
+                    ExecuteDataTest = m_dataConnection.SetFieldValues(testConId, testAttributes)
+                End If
                 If ExecuteDataTest = False Then
                     ExecuteDataTest = m_dataConnection.FillSqlFilterString(testConId)
                 End If
