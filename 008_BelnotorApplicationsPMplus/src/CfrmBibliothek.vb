@@ -265,7 +265,9 @@ ErrExit:
          mfrmBibliothek.lblFile.Enabled = enabled
          mfrmBibliothek.txtFile.Enabled = enabled
 
+         Dim oldImage As Image = mfrmBibliothek.picBlock.Image
          mfrmBibliothek.picBlock.Image = Nothing
+         If oldImage IsNot Nothing Then oldImage.Dispose()
 
          mfrmBibliothek.cmdOpen.Enabled = enabled
          mfrmBibliothek.cmdDelete.Enabled = enabled
@@ -395,12 +397,14 @@ ErrExit:
    End Function
    Private Function ShowWmfFile(wmfFile As String) As Boolean
       Try
+         Dim oldImage As Image = mfrmBibliothek.picBlock.Image
          If IO.File.Exists(wmfFile) = False Then
             mfrmBibliothek.picBlock.Image = Nothing
          Else
-            ' Image.FromFile keeps the file open while the image is in use.
-            mfrmBibliothek.picBlock.Image = Image.FromFile(wmfFile)
+            ' The image is loaded from an in-memory copy, so the file is not kept open.
+            mfrmBibliothek.picBlock.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(wmfFile)))
          End If
+         If oldImage IsNot Nothing Then oldImage.Dispose()
       Catch ex As Exception
          ShowWmfFile = True
       End Try
@@ -569,8 +573,8 @@ ErrExit:
          If IO.Directory.Exists(filePath) Then
             mfrmBibliothek.openFileDlg.InitialDirectory = filePath
          End If
-         mfrmBibliothek.openFileDlg.ShowDialog()
-         If mfrmBibliothek.openFileDlg.FileName <> String.Empty And mfrmBibliothek.openFileDlg.FileName <> "*.dwg" Then
+         Dim dlgResult As DialogResult = mfrmBibliothek.openFileDlg.ShowDialog()
+         If dlgResult = DialogResult.OK And mfrmBibliothek.openFileDlg.FileName <> String.Empty And mfrmBibliothek.openFileDlg.FileName <> "*.dwg" Then
             Dim blockFile As String = IO.Path.Combine(filePath, m_block.Block & ".dwg")
             ' The copy does not overwrite: an existing target makes File.Copy throw and the
             ' function return True. In this class cmdSelect is made visible only when the block's
