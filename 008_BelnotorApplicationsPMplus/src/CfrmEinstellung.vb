@@ -280,6 +280,7 @@ TrapError:
         Next
 
         Def.ActivePlotterList = New List(Of PMplusDefDs.PlotterRow)
+        mfrmEinstellung.tscFilterPlotter.Items.Clear()
         If Def.PlotterList.Count > 0 Then
             For Each _plotter In Def.PlotterList
                 ' The dictionary is searched with the upper-cased name. Matches become active and
@@ -481,12 +482,11 @@ TrapError:
             End If
             'Copy all the files & - keep the previews here
 
-            If asked Then
+            If asked And Directory.Exists(legendPath) Then
                 src = legendPath
                 srcDir = New DirectoryInfo(src)
                 dstDir = New DirectoryInfo(dst)
-                ' If the old legend folder does not exist, GetFiles throws. Control then jumps to
-                ' TrapError, so Config.LegendSettings and the user data are not written.
+                ' Files are copied only when the old legend folder exists.
                 files = srcDir.GetFiles()
                 For Each f In files
                     f.CopyTo(Path.Combine(dstDir.FullName, f.Name), True)
@@ -513,8 +513,8 @@ TrapError:
         Config.LegendSettings = mfrmEinstellung.txtLegendSettings.Text
         SaveWerte = WriteConfigUserData()
 
-        ' The function returns the result of WriteDefData.
-        Return WriteDefData()
+        ' The function returns True when either write fails.
+        Return WriteDefData() Or SaveWerte
 
 TrapError:
         MsgBox(ErrorToString)
