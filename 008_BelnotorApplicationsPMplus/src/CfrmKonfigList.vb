@@ -345,7 +345,11 @@ KonfigKill_Error:
                 ' Edit mode needs a selected row.
                 listelement = mfrmKonfig.lstKonfigView.SelectedItems(0)
                 listelement.Text = Def.Optionen.Option
-                listelement.SubItems(1).Text = Def.Optionen.Beschreibung
+                If Not Def.Optionen.IsBeschreibungNull Then
+                    listelement.SubItems(1).Text = Def.Optionen.Beschreibung
+                Else
+                    listelement.SubItems(1).Text = String.Empty
+                End If
                 If Not Def.Optionen.IsDatumNull Then
                     listelement.SubItems(2).Text = Def.Optionen.Datum.ToString("dd.MM.yyyy")
                 Else
