@@ -290,6 +290,7 @@ L0:
                     m_msgBox.MsgBox(MessageType.Warning, 5196)
                 End If
             End If
+            mapLaps.Dispose()
             mapLaps = Nothing
 
         Catch ex As System.Exception
@@ -781,6 +782,7 @@ L0:
             EnableControls()
 
         Catch ex As System.Exception
+            DeleteViewport = True
         End Try
     End Function
     Public Function RenameViewport(ByVal vpName As String) As Boolean
@@ -865,7 +867,7 @@ L0:
         MapRotation = MapJigAction(CLayout.ObjectAction.ObjRotation)
     End Function
     ''' <summary>
-    ''' Needs a selected viewport. Without one, the exception is swallowed, False is returned and
+    ''' Needs a selected viewport. Without one, the exception is caught, True is returned and
     ''' the dialog stays open.
     ''' </summary>
     Private Function MapJigAction(ByVal actionType As CLayout.ObjectAction) As Boolean
@@ -909,6 +911,8 @@ L0:
                 mfrmLayDetails.Close()
             End If
         Catch ex As System.Exception
+            MapJigAction = True
+            AcadObj.Layout.ClearJigData()
         End Try
     End Function
     Public Function MapExtensions() As Boolean
@@ -918,7 +922,7 @@ L0:
             If mfrmLayDetails.lstViewports.SelectedItems.Count > 0 Then
                 ' Order: set the area, refresh the list row, then redraw the plan polylines. Each
                 ' result replaces the one before. True is returned when nothing is selected, and
-                ' exceptions give False.
+                ' exceptions give True.
                 MapExtensions = AcadObj.Layout.SetViewportMapExtentsArea(mfrmLayDetails.lstViewports.SelectedItems(0).Name)
                 MapExtensions = UpdateViewportData()
                 MapExtensions = AcadObj.Layout.SetViewportPlanPolylines(mfrmLayDetails.lstViewports.SelectedItems(0).Name)
@@ -927,6 +931,7 @@ L0:
             End If
 
         Catch ex As System.Exception
+            MapExtensions = True
         End Try
     End Function
     Public Function DocExtensions() As Boolean
@@ -942,6 +947,7 @@ L0:
             End If
 
         Catch ex As System.Exception
+            DocExtensions = True
         End Try
     End Function
     ''' <summary>
@@ -979,6 +985,8 @@ L0:
             End If
 
         Catch ex As System.Exception
+            CornerArea = True
+            AcadObj.Layout.ClearJigData()
         End Try
     End Function
     Private Function UpdateModelPolylineInfo() As Boolean
@@ -1065,6 +1073,7 @@ L0:
                         Else
                             lrefVpRefs = New Dictionary(Of String, String)
                         End If
+                        lslselection.Dispose()
                         lslselection = Nothing
                         If lrefVpRefs.Count > 0 Then
                             Dim result As Integer = AcadObj.Layout.SetModelAreaByPViewport(vpRef, lrefVpRefs)
@@ -1144,11 +1153,11 @@ L0:
         GetAttribValueByText = False
 
         Try
-            AcadObj.Layout.JigAction = CLayout.ObjectAction.ObjAttributText
             ' The current grid row is stored with the jig so that OpenForm can write the picked
             ' text into this row. If there is no current row, this line throws and the dialog
             ' stays open.
             AcadObj.Layout.JigWizadPage = mfrmLayDetails.dgvAttrib.CurrentRow.Index
+            AcadObj.Layout.JigAction = CLayout.ObjectAction.ObjAttributText
 
             ' The viewport reference is optional here. It only lets FillData reselect the item
             ' after the pick.
