@@ -71,7 +71,7 @@ L0:
         'aktuelle Daten einlesen und anzeigen
         FillKonfigListe()
         ' A True result counts as an error, and the dialog is not shown.
-        If basMain.Def.SelectOptionen(basMain.Config.AktKonfigId) Then Exit Function
+        If basMain.Def.SelectOptionen(basMain.Config.AktKonfigId) Then Return True
 
         basCommon.SelectCboItembyValue(mfrmOptionen.cboKonfigurationen, basMain.Def.Optionen.Option)
 
@@ -90,6 +90,7 @@ L0:
         Exit Function
 
 L0:
+        OpenForm = True
         MsgBox("Fehler beim Formular-Start!", MsgBoxStyle.Critical, AppTitle)
 
     End Function
@@ -120,16 +121,16 @@ L0:
         On Error GoTo L0
 
         'Daten zwischenspeichern
-        SaveData(True)
+        If SaveData(True) Then Return True
 
         'DefDaten aktualisieren
         SaveFormData = basMain.Def.UpdateOptionen
-        SaveFormData = basMain.Def.UpdateLegenden
-        SaveFormData = basMain.WriteConfigUserData
-        ' Each assignment overwrites the one before, so only the result of WriteDefData is
-        ' returned and the three earlier results are dropped. The order still matters:
+        SaveFormData = basMain.Def.UpdateLegenden Or SaveFormData
+        SaveFormData = basMain.WriteConfigUserData Or SaveFormData
+        ' Each result is combined with the ones before, so a failure in any step is
+        ' returned. The order still matters:
         ' Optionen and Legenden are updated in Def before anything is written out.
-        SaveFormData = basMain.WriteDefData
+        SaveFormData = basMain.WriteDefData Or SaveFormData
 
         'Form schließen
         If closeForm Then mfrmOptionen.Close()
