@@ -318,6 +318,8 @@ Err:
         End If
         mfrmPlotten.cmdAbbruch.Text = mfrmPlotten.lblClose.Text
 
+        layPropForm.Dispose()
+        layPropsProtocolForm.Dispose()
         layPropForm = Nothing
         layPropsProtocolForm = Nothing
 
