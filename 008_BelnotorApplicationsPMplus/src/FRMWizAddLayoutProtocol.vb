@@ -49,6 +49,7 @@ Public Class frmWizAddLayoutProtocol
                 Me.ControlBox = False
                 Dim MsgFilter As New Common.MyMessageFilter(Config.Language)
                 Application.AddMessageFilter(MsgFilter)
+                Try
                 WizardpageControlProto.ShowProgressBar = True
                 WizardpageControlProto.ProtocolProgressBar.Minimum = 0
                 WizardpageControlProto.ProtocolProgressBar.Value = iCountLayoutsOld
@@ -72,7 +73,9 @@ Public Class frmWizAddLayoutProtocol
                         End If
                     End If
                 Next
-                Application.RemoveMessageFilter(MsgFilter)
+                Finally
+                    Application.RemoveMessageFilter(MsgFilter)
+                End Try
             End If
             ' Only a failed copy leads here. Next stays disabled, so the user can only go back or
             ' cancel.
@@ -89,6 +92,14 @@ Public Class frmWizAddLayoutProtocol
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            WizardpageControlProto.EnabledBackButton = True
+            WizardpageControlProto.EnabledHelpButton = True
+            WizardpageControlProto.EnabledCancelButton = True
+            Me.ControlBox = True
+            WizardpageControlProto.ButtonValue = 0
+            PMplus.Wizard.WizardBase.CloseMode = PMplus.Wizard.WizardBase.PageCloseMode.Cancel
+            PMplus.Wizard.WizardBase.FormReturnValue = 0
             Return True
         End Try
 
