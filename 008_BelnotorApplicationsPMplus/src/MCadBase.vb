@@ -87,7 +87,7 @@ L0:
             End If
 
             If blkTxt <> String.Empty Then
-                mfrmBlkSelection.lblBloecke.Text = frmTxt & ":"
+                mfrmBlkSelection.lblBloecke.Text = blkTxt
                 mfrmBlkSelection.lstBlocks.Columns.Item(0).Text = blkTxt
             End If
 
@@ -218,6 +218,7 @@ L0:
     ''' <returns>True if on error, otherwise False</returns>
     Public Function ShowWmfFile() As Boolean
         Try
+            Dim oldImage As Image = mfrmBlkSelection.picBlock.Image
             If mfrmBlkSelection.lstBlocks.SelectedItems.Count > 0 Then
                 ' The preview is "<SubItems(1) text>.wmf" in m_filePath. A missing file clears the
                 ' picture instead of failing.
@@ -232,6 +233,7 @@ L0:
             Else
                 mfrmBlkSelection.picBlock.Image = Nothing
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         Catch ex As Exception
             Return True
         End Try
