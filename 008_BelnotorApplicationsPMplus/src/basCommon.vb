@@ -127,6 +127,7 @@ L0:
 
         FillBlockComboBox = False
         Try
+            cbBlock.DataSource = Nothing
             cbBlock.Items.Clear()
             bCol = Def.GetBlockDictionaryByTypenId(blkTyp, String.Empty, True)
             ' Matches the key -1 entry added below.
@@ -161,6 +162,7 @@ L0:
 
         FillBlockComboBox = False
         Try
+            cbBlock.DataSource = Nothing
             cbBlock.Items.Clear()
             bCol = Def.GetBlockDictionaryByTypenId(blkTyp, String.Empty, True)
 
@@ -210,6 +212,7 @@ L0:
             If borderItem AndAlso Not sList.ContainsKey(0) Then
                 sList.Add(0, GetResStringByTag("3400"))
             End If
+            cbMStab.DataSource = Nothing
             cbMStab.Items.Clear()
             cbMStab.DataSource = New BindingSource(sList, Nothing)
             cbMStab.ValueMember = "Key"
