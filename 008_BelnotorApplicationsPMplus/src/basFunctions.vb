@@ -26,6 +26,7 @@ Module basFunctions
 ErrorHandler:
         boolErr = True
         MsgBox("Fehler bei der Listenerstellung der Ausgabegeräte!", MsgBoxStyle.Critical, AppTitle)
+        Return boolErr
     End Function
 
     Public Function FillPlotstilListeToComboBox(ByVal cboObj As ExtendedComboBox) As Boolean
@@ -44,6 +45,7 @@ ErrorHandler:
 ErrorHandler:
         boolErr = True
         MsgBox("Fehler bei der Listenerstellung der Plotstiltabellen!", MsgBoxStyle.Critical, AppTitle)
+        Return boolErr
     End Function
 
     Public Function FillLayoutListeToComboBox(ByVal cboObj As ExtendedComboBox) As Boolean
@@ -62,6 +64,7 @@ ErrorHandler:
 ErrorHandler:
         boolErr = True
         MsgBox("Fehler bei der Listenerstellung der Layouts!", MsgBoxStyle.Critical, AppTitle)
+        Return boolErr
     End Function
 
     Public Function FillFormatListeToComboBox(ByVal cboObj As ExtendedComboBox, ByVal plotter As String, ByVal labelCtl As System.Windows.Forms.Label) As Boolean
@@ -93,6 +96,7 @@ ErrorHandler:
 ErrorHandler:
         boolErr = True
         MsgBox("Fehler bei der Listenerstellung der Blattformate!", MsgBoxStyle.Critical, AppTitle)
+        Return boolErr
     End Function
 
     ''' <summary>
@@ -216,9 +220,9 @@ ErrorHandler:
         Dim rtnValue As Double = 0
         Try
             If txtValue <> String.Empty Then
-                ' Commas become dots first, so "1,5" is parsed as "1.5". The result still depends
-                ' on the current culture's separators.
-                rtnValue = Convert.ToDouble(Replace(txtValue, ",", "."))
+                ' Commas become dots first, so "1,5" is parsed as "1.5". Parsing uses the
+                ' invariant culture, so the dot is always the decimal separator.
+                rtnValue = Convert.ToDouble(Replace(txtValue, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
             End If
         Catch ex As Exception
             rtnValue = 0
