@@ -71,7 +71,7 @@ Friend Module basMain
                 intDiff = -1
                 If Not manCheck Then
                     Dim checkDate As DateTime = Convert.ToDateTime(Config.CheckDate)
-                    intDiff = DateDiff(DateInterval.Day, checkDate, DateTime.Now)
+                    intDiff = DateDiff(DateInterval.Day, checkDate.Date, DateTime.Now.Date)
                 End If
                 If (intDiff >= Config.CheckDays) Or manCheck Then
                     ' The new check date is stored before the updater starts, so a failed launch
