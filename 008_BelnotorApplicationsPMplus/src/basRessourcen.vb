@@ -98,8 +98,9 @@ Module basRessourcen
             strValue1 = ""
             strValue2 = ""
             If GetResValueById(CInt(frmObj.Tag), strValue1, strValue2) = False Then
-                ' resOption is only checked for the form title. The control texts and tooltips
-                ' below are applied whatever resOption is.
+                ' The form title is set only with resOption 0: the wizard pages pass 1 and keep
+                ' the caption that WizardBase.SetResValues gave them. Below, resOption decides
+                ' whether the control texts and tooltips are applied.
                 If strValue1 <> "" And resOption = 0 Then
                     frmObj.Text = strValue1
                 End If
@@ -226,11 +227,11 @@ Module basRessourcen
                 If GetResValueById(CInt(ctl.Tag), strValue1, strValue2) = False Then
                     ' A tooltip is set for any control type. Text is replaced only on the display
                     ' types listed, so input controls keep their content.
-                    If strValue2 <> "" Then ttip.SetToolTip(ctl, strValue2)
+                    If strValue2 <> "" And resOption <> 1 Then ttip.SetToolTip(ctl, strValue2)
                     'Testen um welche Art von Steuerelement es sich handelt (test auf nicht Eingabeelement)
                     If TypeOf ctl Is Label Or TypeOf ctl Is GroupBox Or TypeOf ctl Is Button Or TypeOf ctl Is CheckBox Or _
                        TypeOf ctl Is RadioButton Or TypeOf ctl Is TabPage Then
-                        If strValue1 <> "" Then ctl.Text = strValue1
+                        If strValue1 <> "" And resOption <> 2 Then ctl.Text = strValue1
                     End If
                 End If
             End If
@@ -267,8 +268,8 @@ Module basRessourcen
                     If tabPage.Tag <> "" Then
                         'TAG-Eigenschaft aufrufen, Text auslesen
                         If GetResValueById(CInt(tabPage.Tag), strValue1, strValue2) = False Then
-                            tabPage.Text = strValue1
-                            tabPage.ToolTipText = strValue2
+                            If resOption <> 2 Then tabPage.Text = strValue1
+                            If resOption <> 1 Then tabPage.ToolTipText = strValue2
                         End If
 
                     End If
@@ -504,23 +505,23 @@ Err_:
             ' The file lies next to the executing assembly and is overwritten on each call. Each
             ' control line reads "Form;Type;Name;Text;TabIndex;TabStop", with TabStop written as 1
             ' or 0. A line "FormName;-" starts each form.
-            Dim swr As New System.IO.StreamWriter(StrFilePath, False)
-            For Each frmObj As Form In fOs
-                swr.WriteLine(frmObj.Name + ";-")
-                For Each objControl As Control In CollectedControls(frmObj)
-                    'Control tagres überspringen
-                    If objControl.Name <> "tagres" Then
-                        'Status raussuchen
-                        Dim tabStop As String = "1"
-                        If (objControl.TabStop = False) Then
-                            tabStop = "0"
-                        End If
+            Using swr As New System.IO.StreamWriter(StrFilePath, False)
+                For Each frmObj As Form In fOs
+                    swr.WriteLine(frmObj.Name + ";-")
+                    For Each objControl As Control In CollectedControls(frmObj)
+                        'Control tagres überspringen
+                        If objControl.Name <> "tagres" Then
+                            'Status raussuchen
+                            Dim tabStop As String = "1"
+                            If (objControl.TabStop = False) Then
+                                tabStop = "0"
+                            End If
 
-                        swr.WriteLine(frmObj.Name + ";" + objControl.GetType.Name + ";" + objControl.Name + ";" + objControl.Text + ";" + objControl.TabIndex.ToString + ";" + tabStop)
-                    End If
+                            swr.WriteLine(frmObj.Name + ";" + objControl.GetType.Name + ";" + objControl.Name + ";" + objControl.Text + ";" + objControl.TabIndex.ToString + ";" + tabStop)
+                        End If
+                    Next
                 Next
-            Next
-            swr.Close()
+            End Using
             MessageBox.Show(StrFilePath + " erstellt!")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
