@@ -68,6 +68,7 @@ PROC_ERR:
           Case ProductValidateTypeEnum.Short
             Try
               Dim test As Short = CShort(val)
+              If CDbl(val) <> test Then errText = "Ganzzahlige Eingabe erforderlich!"
             Catch ex As Exception
               errText = "Eingabe liegt nicht im zulässigen Wertebereich!"
             End Try
@@ -75,12 +76,14 @@ PROC_ERR:
           Case ProductValidateTypeEnum.Int
             Try
               Dim test As Integer = CInt(val)
+              If CDbl(val) <> test Then errText = "Ganzzahlige Eingabe erforderlich!"
             Catch ex As Exception
               errText = "Eingabe liegt nicht im zulässigen Wertebereich!"
             End Try
           Case ProductValidateTypeEnum.Long
             Try
               Dim test As Long = CLng(val)
+              If CDbl(val) <> test Then errText = "Ganzzahlige Eingabe erforderlich!"
             Catch ex As Exception
               errText = "Eingabe liegt nicht im zulässigen Wertebereich!"
             End Try
