@@ -548,6 +548,10 @@ Public Class CfrmLegendenOptionen
                 m_frmLegOpt.ctlLegTemplates.EditValue = False
             End If
 
+            ' Schreiben Grunddaten Legendenkonfiguration\Legendenabschnitt
+            ' A failed write (True) leaves the changes pending, so closing still asks to save them.
+            If m_prpData.WriteDefXml(basMain.Config.LegendSettingsFile) Then Return True
+
             ' Änderungen übernehmen
             m_prpData.PropertyDs.PropertySpezifications.AcceptChanges()
             ' Once changes are accepted, RejectDbValues and IsOptionDataChanged no longer see the
@@ -555,9 +559,6 @@ Public Class CfrmLegendenOptionen
             m_prpData.PropertyDs.PropertyOptions.AcceptChanges()
             m_prpData.PropertyDs.PropertyOptionItems.AcceptChanges()
             m_prpData.PropertyDs.PropertySections.AcceptChanges()
-
-            ' Schreiben Grunddaten Legendenkonfiguration\Legendenabschnitt
-            m_prpData.WriteDefXml(basMain.Config.LegendSettingsFile)
 
             ' config.dat aktualisieren
             basMain.AcadObj.CustomConfigId("PMplusMapSectionId", secId)
@@ -816,7 +817,7 @@ Public Class CfrmLegendenOptionen
             ' Section
             If m_frmLegOpt.txtLegSection.Text.Trim.ToUpper <> m_frmLegOpt.cboLegSection.Text.Trim.ToUpper Then
                 ' Prüfen des Inhalts auf Validität
-                If m_frmLegOpt.txtLegSection.Text = String.Empty Then
+                If m_frmLegOpt.txtLegSection.Text.Trim = String.Empty Then
                     retValue = True
                     Beep()
                     m_frmLegOpt.errProv.SetError(m_frmLegOpt.txtLegSection, m_missingDesig)
@@ -850,7 +851,7 @@ Public Class CfrmLegendenOptionen
             If m_frmLegOpt.txtDesignation.Text.Trim.ToUpper <> m_frmLegOpt.cboDesignation.Text.Trim.ToUpper Then
 
                 ' Prüfen des Inhalts auf Validität
-                If m_frmLegOpt.txtDesignation.Text = String.Empty Then
+                If m_frmLegOpt.txtDesignation.Text.Trim = String.Empty Then
                     retValue = True
                     Beep()
                     m_frmLegOpt.errProv.SetError(m_frmLegOpt.txtDesignation, m_missingDesig)
@@ -2434,8 +2435,9 @@ Public Class CfrmLegendenOptionen
                 Dim msgResult As DialogResult = newMsgBox.MsgBox(Belnotor.Applications.Controls.ExtendedMessageBox.MessageType.Question, 4715)
                 If msgResult = DialogResult.Yes Then
 
-                    ' merken der 1. Sektion in cboSection
+                    ' merken der 1. verbleibenden Sektion in cboSection
                     Dim oldSelLayoutId As Integer = CType(m_prpData.PropertyDs.PropertySections.Rows(0), Data.PMplusPropertiesDs.PropertySectionsRow).SectionId
+                    If oldSelLayoutId = m_curSectionRow.SectionId Then oldSelLayoutId = CType(m_prpData.PropertyDs.PropertySections.Rows(1), Data.PMplusPropertiesDs.PropertySectionsRow).SectionId
                     deleteCfg = m_prpData.DeletePropertySectionRow(m_curSectionRow.SectionId)
                     If deleteCfg = True Then
                         ' The row is marked deleted and removed for good by the AcceptChanges in
