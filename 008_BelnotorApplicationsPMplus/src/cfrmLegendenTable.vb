@@ -333,6 +333,7 @@ Public Class CfrmLegendenTable
 
                 m_frmLegTable.cboDesignation.Items.Clear()
                 m_frmLegTable.cboDesignation.Items.AddRange(m_tableIdents.Keys.ToArray)
+                m_frmLegTable.cboDesignation.SelectedItem = "Standard"
 
                 EnabledDesignationControls()
                 EnabledControls()
@@ -385,6 +386,7 @@ Public Class CfrmLegendenTable
                     End If
                 End If
             End If
+            frmRenDesignation.Dispose()
 
         Catch ex As Exception
             nError = True
@@ -524,6 +526,7 @@ Public Class CfrmLegendenTable
 
         Catch ex As Exception
             nError = True
+            MsgBox(ex.Message, MsgBoxStyle.Critical, basMain.AppTitle)
         End Try
 
         Return nError
@@ -561,7 +564,7 @@ Public Class CfrmLegendenTable
 
             ' InitLegTableData creates "Standard" with a title row (-1) and four columns
             ' (0–3).
-            If Not m_tableIdents.ContainsKey("Standard") Then
+            If IsNothing(m_tableIdents) OrElse Not m_tableIdents.ContainsKey("Standard") Then
                 ' Wenn die Identifier-Liste keinen Eintrag "Standard" beinhaltet,
                 ' wurde die Datenbank nicht richtig angelegt. Sie muss also aufgebaut werden.
                 InitLegTableData()
@@ -1314,9 +1317,9 @@ Public Class CfrmLegendenTable
             Dim txtCtl As ExtendedTextBox = Nothing
 
             If tableItem Then
-                ' With multi-selection, the value goes to every selected column. Otherwise it
-                ' goes to the column in m_selColInx, or to the title row (-1) when titleCtl is
-                ' set.
+                ' Title values go to the title row (-1) when titleCtl is set. Otherwise, with
+                ' multi-selection, the value goes to every selected column, else to the column
+                ' in m_selColInx.
                 If m_tableItemsData.ContainsKey(m_selColInx) Or m_frmLegTable.lsbColumns.SelectedItems.Count > 1 Then
 
                     Dim itemCol As Integer = m_selColInx
@@ -1325,7 +1328,7 @@ Public Class CfrmLegendenTable
                     End If
 
                     Dim actColInx As New List(Of Integer)
-                    If m_frmLegTable.lsbColumns.SelectedItems.Count > 1 Then
+                    If Not titleCtl AndAlso m_frmLegTable.lsbColumns.SelectedItems.Count > 1 Then
                         For Each colInx As Integer In m_frmLegTable.lsbColumns.SelectedIndices
                             actColInx.Add(colInx)
                         Next
@@ -1628,7 +1631,7 @@ Public Class CfrmLegendenTable
             Dim nWidth As Double = 0
             GetTableSize(False, nHeight, nWidth)
 
-            If setHeight Then
+            If setHeight AndAlso nHeight <> 0 Then
                 ' neue Höhe
                 Dim rHeight As Double = m_frmLegTable.txtHeight.DoubleValue / nHeight
 
@@ -1646,7 +1649,7 @@ Public Class CfrmLegendenTable
                 End If
             End If
 
-            If setWidth Then
+            If setWidth AndAlso nWidth <> 0 Then
                 ' neue Breite
                 Dim rWidth As Double = m_frmLegTable.txtWidth.DoubleValue / nWidth
 
