@@ -446,6 +446,9 @@ Public Class ctlLegendenSpecification
     Private Sub cmdSpecText_Click(sender As Object, e As EventArgs) Handles cmdSpecText.Click
         SpecText_Click()
         Me.ActiveControl = lvCaptdionDef
+        lvCaptdionDef.SelectedItems.Clear()
+        lvCaptdionDef.Items(lvCaptdionDef.Items.Count - 1).Selected = True
+        EnabledButtons()
         Rename_Click()
     End Sub
 
