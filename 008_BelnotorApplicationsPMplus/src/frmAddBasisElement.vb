@@ -70,6 +70,7 @@ Public Class frmAddBasisElement
         If m_checkDesignation Then
             If Utils.IsStringInvalid(txtDesignation.Text) Then
                 bError = True
+                MsgBox(m_invalidDesignation, MsgBoxStyle.Exclamation)
             Else
                 bError = False
             End If
@@ -110,8 +111,9 @@ Public Class frmAddBasisElement
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
-        AddItem()
-        Me.Close()
+        If Not AddItem() Then
+            Me.Close()
+        End If
     End Sub
 
     ''' <summary>
