@@ -60,7 +60,7 @@ Public Class frmKonfigProperties
             ' together.
             bError = SetErrorByString(txtKonfig, errProvider, ValidateStringValues(txtKonfig.Text, 0, 125, False))
         End If
-        errProvider.SetError(txtBeschreibung, ValidateStringValues(txtBeschreibung.Text, 0, 1000, True))
+        If SetErrorByString(txtBeschreibung, errProvider, ValidateStringValues(txtBeschreibung.Text, 0, 1000, True)) Then bError = True
 
         If Not bError Then
             Dim bAdded As Boolean
