@@ -24,6 +24,11 @@ Public Class frmLayoutProperties
                 FillPlotstilListeToComboBox(Me.cboPlotstil)         ' und welche Plot-Stile es gibt
             End If
 
+            ' Übergebene Werte in den Comboboxen vorwählen
+            Me.cboPlotter.Text = plotter
+            Me.cboFormat.Text = pformat
+            Me.cboPlotstil.Text = plotstil
+
             ' Zeichnungsausrichtung laut übergebenem Wert einstellen
             Select Case ausrichtung
                 ' Any other value leaves the current choice, which after the designer is "Keine
