@@ -144,7 +144,8 @@ Public Class frmLayoutSelection
                 m_filterMng.CtlFilter.FilteredListviewItems(Me.lvLayouts)
             Else
                 cmdFilter.FilterState = False
-                cmdFilter.Enabled = False
+                cmdFilter.Enabled = True
+                m_filterMng.CtlFilter.FilteredListviewItems(Me.lvLayouts, False)
             End If
         End If
         lvLayouts.AddStripColor()
