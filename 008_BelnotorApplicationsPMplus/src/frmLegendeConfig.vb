@@ -133,6 +133,8 @@ Public Class CfrmLegendenLayout
 
     Public Function UpdateCboData() As Boolean
         Dim ret As Boolean = False
+        ' Nothing after a failed first build: ShowLegLayoutForm builds the form anew.
+        If IsNothing(m_frmLegLayout) Then Return ret
         Try
             m_validateCtl = False
             Dim selTemplateFile As String = m_frmLegLayout.cboTemplateFile.Text
@@ -229,7 +231,12 @@ Public Class CfrmLegendenLayout
             ' The form is built only on the first call; later calls only refresh the language
             ' strings, so entries and selections are kept between openings.
             If IsNothing(m_frmLegLayout) = True Then
-                Call Me.InitLayoutOptions()
+                If Me.InitLayoutOptions() = True Then
+                    m_frmLegLayout = Nothing
+                    m_validateCtl = True
+                    ret = True
+                    Return ret
+                End If
             Else
                 Call GetFormResStrings(m_frmLegLayout)
             End If
@@ -378,7 +385,7 @@ Public Class CfrmLegendenLayout
                 Return ret
             End If
             If frmSave.ReturnValue = Common.frmSaveQuestion.SaveAction.yes Then
-                Call Me.SaveLegLayout()
+                If Me.SaveLegLayout() = True Then ret = True
             End If
         End If
         Return ret
