@@ -63,7 +63,8 @@ End Sub
 Private Sub dgvLayer_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles dgvLayer.MouseDown
 Dim ht As DataGridView.HitTestInfo = dgvLayer.HitTest(e.X, e.Y)
 Dim rowindex As Integer = ht.RowIndex
-' Starts a copy drag on every mouse press; the index is -1 when the press misses a row.
+' Starts a copy drag only when the press hits a row.
+If rowindex < 0 Then Exit Sub
 dgvLayer.DoDragDrop(rowindex, DragDropEffects.Copy)
 End Sub
 
@@ -74,8 +75,11 @@ End Sub
 
 'Layerliste - Zeile hinzugefügt
 Private Sub dgvExclude_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles dgvExclude.DragDrop
+If Not e.Data.GetDataPresent(GetType(Integer)) Then Exit Sub
+Dim rowindex As Integer = CInt(e.Data.GetData(GetType(Integer)))
+If Not dgvLayer.Rows(rowindex).Selected Then dgvLayer.CurrentCell = dgvLayer.Rows(rowindex).Cells(dgvLayer.Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index)
 If IsNothing(dgvLayer.CurrentRow) Then Exit Sub
-' The dragged index is not read; the current row of dgvLayer is what gets added.
+' A dragged row outside the selection is selected alone; the selected rows of dgvLayer are added.
 m_cfrmLegenden.AddLegLayerBySelectedRow()
 End Sub
 
