@@ -331,7 +331,7 @@ Public Class frmLegendenOptionen
         '               [Eng]		
         '-----------------------------------------------------------------------------
         If IsNothing(m_cfrmLegOpt) = False Then
-            m_cfrmLegOpt.ValidateLegOptionValue(chkMText)
+            m_cfrmLegOpt.ValidateLegOptionValue(sender)
         End If
     End Sub
 
