@@ -82,6 +82,16 @@ Public Class frmMapLaps
     End Sub
 
     Private Sub cmdOK_Click(sender As System.Object, e As System.EventArgs) Handles cmdOK.Click
+        If Not optNoLap.Checked Then
+            If Not IsNumeric(txtLapX.Text) Then
+                txtLapX.Focus()
+                Exit Sub
+            End If
+            If Not IsNumeric(txtLapY.Text) Then
+                txtLapY.Focus()
+                Exit Sub
+            End If
+        End If
         ReturnValue = True
         Me.Close()
     End Sub
