@@ -134,6 +134,9 @@ Public Class frmRenameDesignation
     End Sub
 
     Private Sub frmRenameDesignation_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If m_returnValue <> 1 Then
+            m_returnValue = -1
+        End If
         SaveFormsettings(Me)
     End Sub
 #End Region
