@@ -29,12 +29,27 @@ Public Class frmWizAreaPageKS
         If Me.WizardControl.ButtonValue = PageButtons.Weiter Then
             ' AreaCorner is always six values: X1, Y1, 0, X2, Y2, 0. It is only written when the
             ' wizard button value is 1.
+            Dim ep1X, ep1Y, ep2X, ep2Y As Double
+            Try
+                ep1X = Convert.ToDouble(Me.txtEP1X.Text)
+                ep1Y = Convert.ToDouble(Me.txtEP1Y.Text)
+                ep2X = Convert.ToDouble(Me.txtEP2X.Text)
+                ep2Y = Convert.ToDouble(Me.txtEP2Y.Text)
+            Catch Exc As Exception
+                MsgBox(Exc.Message)
+                ' The wizard's own close check runs after this handler and keeps the page open only so.
+                e.Cancel = True
+                WizardControl.ButtonValue = PageButtons.Abbrechen
+                Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Cancel
+                Wizard.WizardBase.FormReturnValue = 0
+                Return
+            End Try
             Me.m_mapWizard.AreaCorner = New List(Of Double)
-            Me.m_mapWizard.AreaCorner.Add(Convert.ToDouble(Me.txtEP1X.Text))
-            Me.m_mapWizard.AreaCorner.Add(Convert.ToDouble(Me.txtEP1Y.Text))
+            Me.m_mapWizard.AreaCorner.Add(ep1X)
+            Me.m_mapWizard.AreaCorner.Add(ep1Y)
             Me.m_mapWizard.AreaCorner.Add(0)
-            Me.m_mapWizard.AreaCorner.Add(Convert.ToDouble(Me.txtEP2X.Text))
-            Me.m_mapWizard.AreaCorner.Add(Convert.ToDouble(Me.txtEP2Y.Text))
+            Me.m_mapWizard.AreaCorner.Add(ep2X)
+            Me.m_mapWizard.AreaCorner.Add(ep2Y)
             Me.m_mapWizard.AreaCorner.Add(0)
             Me.m_mapWizard.SetActionState(CMapWizard.ObjectActionState.Areaset, True)
         End If
