@@ -212,6 +212,7 @@ Public Partial Class frmWizCeateMapsPageKS
 
                 ' Non-numeric text throws here and is reported below as an error.
                 dblTestLap = Convert.ToDouble(txtLap.Text)
+                Dim intTestNo As Integer = Convert.ToInt32(txtNo.Text)
                 ' Test, aus dieser Kombination von Überlappung und Höhe bzw. Breite kein endloser Pfad
                 If dblTestLap >= basWizard.CadLayout.ActiveViewportObj.HeightModel Or dblTestLap >= basWizard.CadLayout.ActiveViewportObj.WidthModel Then
                     booError = True
