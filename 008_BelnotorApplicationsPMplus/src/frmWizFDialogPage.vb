@@ -37,18 +37,22 @@ Public Class frmWizFDialogPage
             'Datei einstellen
             If FDialog.ShowDialog = DialogResult.OK Then
                 'Konvertierungsprogramm aufrufen
-                Process.Start(IO.Path.Combine(IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location), "PMplusDbToXML.exe"), " ""/s" & TextBoxFData.Text & """ ""/t" & FDialog.FileName & """ /a").WaitForExit()
+                Dim dtOldWrite As DateTime = IO.File.GetLastWriteTimeUtc(FDialog.FileName)
+                Using objProc As Process = Process.Start(IO.Path.Combine(IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location), "PMplusDbToXML.exe"), " ""/s" & TextBoxFData.Text & """ ""/t" & FDialog.FileName & """ /a")
+                    objProc.WaitForExit()
+                End Using
 
                 'Test, ob DB konvertiert wurde, ansonsten Formular schließen
-                If IO.File.Exists(FDialog.FileName) Then 'XML-Datei vorhanden, DB scheint korrekt umgesetzt worden zu sein.
+                If IO.File.Exists(FDialog.FileName) AndAlso IO.File.GetLastWriteTimeUtc(FDialog.FileName) <> dtOldWrite Then 'XML-Datei vorhanden, DB scheint korrekt umgesetzt worden zu sein.
                     'MDB-Pfad mit XML-Pfad ersetzen
                     TextBoxFData.Text = FDialog.FileName
                 Else 'Datenbank konnte nicht konvertiert werden
-                    ' Success is judged only by the output file existing; the converter's exit
-                    ' code is not read.
+                    ' Success is judged only by the output file existing and having been
+                    ' rewritten; the converter's exit code is not read.
                     WizardControl.CloseForm(True)
                 End If
             End If
+            FDialog.Dispose()
         End If
     End Function
     Private Sub txtFData_TextChanged(sender As Object, e As EventArgs) Handles TextBoxFData.TextChanged
