@@ -43,7 +43,7 @@ Public Class frmWizLayoutAttribPage
         ' Seite weiter
         If WizardControl.ButtonValue = PageButtons.Weiter Then
 
-            ' Any error while saving is swallowed, so closing the page never stops on it.
+            ' Any error while saving is reported, but closing the page never stops on it.
             Try
                 ' Attributwerte speichern
                 CadLayout.Stempel.SaveAttribData()
@@ -58,6 +58,7 @@ Public Class frmWizLayoutAttribPage
                 m_attribValues.SetAttributeValues(Def.Optionen.OptionsId, newAttributeValues)
                 m_attribValues.WriteAttributeValues()
             Catch ex As System.Exception
+                MsgBox(ex.Message)
             End Try
 
         End If
@@ -72,6 +73,7 @@ Public Class frmWizLayoutAttribPage
             dgvAttrib.SetColumnTagList(columnList)
         Catch ex As System.Exception
             MsgBox(ex.Message)
+            Return True
         End Try
     End Function
 
