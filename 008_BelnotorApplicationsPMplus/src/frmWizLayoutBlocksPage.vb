@@ -156,6 +156,7 @@ Public Class frmWizLayoutBlocksPage
             FillBlockListe()
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return True
         End Try
 
     End Function
@@ -275,9 +276,11 @@ ErrExit:
             Dim LegendenId As Integer = -1
 
             If Not dgvLegenden.CurrentCell Is Nothing Then
-                ' A null cell makes CInt throw. The empty Catch below then swallows it, and
-                ' nothing changes.
-                LegendenId = CInt(dgvLegenden.CurrentCell.Value)
+                ' The id is read from the row's LegendenId cell. An empty or non-numeric value
+                ' leaves LegendenId at -1.
+                If Not Integer.TryParse(Convert.ToString(dgvLegenden.CurrentRow.Cells("LegendenId").Value), LegendenId) Then
+                    LegendenId = -1
+                End If
             End If
 
             Dim blockid As Integer = GetBlockIdBySelectionForm(BlockType.Legende, LegendenId)
@@ -286,7 +289,7 @@ ErrExit:
             ' When the selection form returns the same id, the grid and table stay unchanged.
             If LegendenId <> blockid Then
                 If Not dgvLegenden.CurrentCell Is Nothing Then
-                    dgvLegenden.CurrentCell.Value = blockid
+                    dgvLegenden.CurrentRow.Cells("LegendenId").Value = blockid
                 Else
                     ' LegendenId starts at -1, so with no current cell a row is added only for a
                     ' positive chosen id.
@@ -356,6 +359,7 @@ ErrExit:
                 If currentLayoutHandle = String.Empty Then
                     'ja, dann wird sie jetzt eingefügt...
                     Def.SelectBloecke(LegendenId)
+                    m_plotOff = GetPlotterOffsetValues(CadLayout.Plotter)
                     currentLayoutHandle = CadLayout.InsertBlock(BlockType.Legende, LegendenId, 1, 0, optionslegendenid, m_plotOff(0), m_plotOff(1))
                 Else
                     If LegendenId <> CadLayout.Legenden.Item(currentLayoutHandle).DbId Then
