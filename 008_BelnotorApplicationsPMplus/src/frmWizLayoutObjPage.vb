@@ -132,9 +132,10 @@ Public Class frmWizLayoutObjPage
             txtTop.Text = Def.Optionen.FMarke_VertLaenge.ToString("##.##")
             txtBottom.Text = Def.Optionen.FMarke_VertLaenge.ToString("##.##")
             txtLeft.Text = Def.Optionen.FMarke_HorzLaenge.ToString("##.##")
-            txtRight.Text = Def.Optionen.FMarke_VertLaenge.ToString("##.##")
+            txtRight.Text = Def.Optionen.FMarke_HorzLaenge.ToString("##.##")
         Catch Ex As Exception
             MsgBox(Ex.Message)
+            Return True
         End Try
 
     End Function
@@ -357,6 +358,7 @@ Public Class frmWizLayoutObjPage
     Private Sub chkRahmen_CheckedChanged(sender As Object, e As EventArgs) Handles chkRahmen.CheckedChanged
         'Aktivierung der Eingabeelemente wenn Rahmen aktiviert wird
         EnabledLayoutControls(chkRahmen.Checked)
+        EnabledInputByLocking()
         EnabledWizardControls()
     End Sub
 
@@ -412,11 +414,10 @@ Public Class frmWizLayoutObjPage
     End Sub
 
     ''' <summary>
-    ''' Height recomputes on every text change, including writes from code in the "T" and "B" cases.
-    ''' That nested "H" run finds the values already balanced and rewrites the top margin with the
-    ''' same number up to rounding.
+    ''' Height recomputes on Validated, only after focus leaves the box. Writes from code in the
+    ''' "T" and "B" cases do not trigger it.
     ''' </summary>
-    Private Sub txtHoehe_TextChanged(sender As Object, e As EventArgs) Handles txtHoehe.TextChanged
+    Private Sub txtHoehe_Validated(sender As Object, e As EventArgs) Handles txtHoehe.Validated
         SetRectangleValues("H")
     End Sub
 
@@ -450,13 +451,13 @@ Public Class frmWizLayoutObjPage
         If chkLockingWidth.Checked Then
             txtBreite.Enabled = False
         Else
-            txtBreite.Enabled = True
+            txtBreite.Enabled = chkRahmen.Checked
         End If
 
         If chkLockingHeight.Checked Then
             txtHoehe.Enabled = False
         Else
-            txtHoehe.Enabled = True
+            txtHoehe.Enabled = chkRahmen.Checked
         End If
     End Function
 
