@@ -177,7 +177,7 @@ Public Class frmWizLayoutPViewPage
                 End If
 
                 'Layoutumrandungslinie erzeugen
-                If chkRahmen.Checked Then
+                If allowed And chkRahmen.Checked Then
                     ' The frame uses the same position, layer and plotter offsets as the viewport,
                     ' with the line width from txtLBreite. It names its viewport as the one it lies on, so
                     ' that DeleteViewport removes it with a replaced viewport.
@@ -227,6 +227,7 @@ Public Class frmWizLayoutPViewPage
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return True
         End Try
     End Function
 
@@ -380,10 +381,11 @@ Public Class frmWizLayoutPViewPage
 
             m_viewPorts = CadLayout.GetViewportNames(overView)
 
+            cboName.DataSource = Nothing
             If Not m_viewPorts Is Nothing Then
                 If m_viewPorts.Count > 0 Then
                     ' Keys are viewport refs and values are names. Binding is skipped for an empty
-                    ' list, so the combo keeps its previous source.
+                    ' list, so the combo stays without entries.
                     Dim bind As New BindingSource
                     bind.DataSource = m_viewPorts
                     cboName.DataSource = bind
@@ -484,9 +486,6 @@ Public Class frmWizLayoutPViewPage
                     Else
                         Select Case inputValue
                             Case "T"
-                                ' Writing txtHoehe raises TextChanged, which re-enters this method
-                                ' with "H". That nested pass rewrites the top with the value it
-                                ' already has, so the result stays stable.
                                 txtHoehe.Text = (paperHeight - topValue - bottomValue).ToString("##.##")
                             Case "B"
                                 txtHoehe.Text = (paperHeight - topValue - bottomValue).ToString("##.##")
@@ -586,8 +585,8 @@ Public Class frmWizLayoutPViewPage
                 picBoxRaender.Image = imgListWizard.Images(2)
             End If
         End If
-        ' Width and height are enabled here regardless of the locks. Load reapplies the locks with
-        ' EnabledInputByLocking.
+        ' Width and height are enabled here regardless of the locks. Load and chkNoView reapply the
+        ' locks with EnabledInputByLocking.
         cboName.Enabled = mode
         lblName.Enabled = mode
         chkRahmen.Enabled = mode
@@ -632,6 +631,7 @@ Public Class frmWizLayoutPViewPage
 
     Private Sub chkNoView_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNoView.CheckedChanged
         EnabledLayoutControls(chkNoView.Checked) 'Kennung Layoutobjekte
+        EnabledInputByLocking()
     End Sub
 
     Private Sub txtTop_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTop.Validated
@@ -655,10 +655,10 @@ Public Class frmWizLayoutPViewPage
     End Sub
 
     ''' <summary>
-    ''' Unlike the other fields, the height reacts on every text change, including writes made by
-    ''' SetRectangleValues itself.
+    ''' Like the other fields, the height recomputes on Validated, only after focus leaves the box;
+    ''' writes made by SetRectangleValues itself do not trigger it.
     ''' </summary>
-    Private Sub txtHoehe_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHoehe.TextChanged
+    Private Sub txtHoehe_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHoehe.Validated
         SetRectangleValues("H")
     End Sub
 
