@@ -60,6 +60,7 @@ Public Class frmWizLayoutPage
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return True
         End Try
 
 
@@ -242,6 +243,7 @@ Public Class frmWizLayoutPage
 
         Catch ex As Exception
 
+            m_userEdit = False
             lblPageX.Text = String.Empty
             lblPageY.Text = String.Empty
             lblPrintAreaX.Text = String.Empty
@@ -554,7 +556,7 @@ Public Class frmWizLayoutPage
         'GC_CAD_FELD_1
         Dim formatvorher As String
 
-        formatvorher = cboFormat.Text
+        formatvorher = CadLayout.Format
         If (Not cboFormat.Text = String.Empty And m_userEdit = False) Then
             CadLayout.Format = cboFormat.Text
         End If
