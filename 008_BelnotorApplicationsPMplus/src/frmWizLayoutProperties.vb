@@ -6,7 +6,6 @@ Partial Public Class frmWizLayoutProperties
     Public Function ShowDialogByLocation(ByVal location As System.Drawing.Point) As Boolean
         If Not IsNothing(location) Then
             Me.Location = location
-            MsgBox(location.X.ToString)
         End If
 
 
@@ -45,6 +44,11 @@ Partial Public Class frmWizLayoutProperties
             If basFunctions.FillPlotterListeToComboBox(cboPlotter) = False Then
                 basFunctions.FillPlotstilListeToComboBox(cboPlotstil)
             End If
+
+			'Vorhandene Werte vorbelegen
+			Me.cboPlotter.Text = plotter
+			Me.cboFormat.Text = pformat
+			Me.cboPlotstil.Text = plotstil
 
 			'Ausrichtung bestimmen
 			Select Case ausrichtung
