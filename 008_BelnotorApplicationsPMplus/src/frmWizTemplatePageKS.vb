@@ -56,6 +56,7 @@ Public Class frmWizTemplatePageKS
         Catch ex As Exception
 
             MsgBox(ex.Message)
+            InitData = True
 
         End Try
 
@@ -128,9 +129,8 @@ Public Class frmWizTemplatePageKS
 
         If WizardControl.ButtonValue = PageButtons.Weiter Then
             ' On Next, this checks whether the chosen layout or viewport differs from the one
-            ' active in CadLayout. It reads the selected viewport before checking that one is
-            ' selected.
-            If (cboLayout.Text <> CadLayout.Bezeichnung) Or (CadLayout.ActiveViewport <> lstViewports.SelectedItems(0).Name) Then
+            ' active in CadLayout. No selected viewport counts as a change.
+            If (cboLayout.Text <> CadLayout.Bezeichnung) OrElse (lstViewports.SelectedItems.Count = 0) OrElse (CadLayout.ActiveViewport <> lstViewports.SelectedItems(0).Name) Then
                 ' False keeps the new choice and writes it to CadLayout. True restores the earlier
                 ' choice, and the page goes on with a save result.
                 If Not (ChangeTemplateSelection()) Then
