@@ -52,6 +52,7 @@ Public Class frmWizToolsLayoutPage
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return True
         End Try
 
     End Function
@@ -221,6 +222,7 @@ Public Class frmWizToolsLayoutPage
             SetBlattInformationen()
 
         Catch ex As Exception
+            m_userEdit = False
             lblPageX.Text = String.Empty
             lblPageY.Text = String.Empty
             lblPrintAreaX.Text = String.Empty
