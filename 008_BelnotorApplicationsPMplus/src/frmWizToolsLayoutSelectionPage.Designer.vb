@@ -193,7 +193,7 @@ Partial Class frmWizToolsLayoutSelectionPage
         Me.cmdReturn.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.cmdReturn.Size = New System.Drawing.Size(87, 25)
         Me.cmdReturn.TabIndex = 161
-        Me.cmdReturn.Tag = "4003"
+        Me.cmdReturn.Tag = ""
         Me.cmdReturn.Text = "Umkehren"
         Me.cmdReturn.UseVisualStyleBackColor = False
         '
