@@ -143,13 +143,12 @@ Public Class frmWizToolsLayoutSelectionPage
         m_filterMng.ShowDialog()
 
         If m_filterMng.QueryButtonResult Then
-            ' An empty condition switches the filter off and disables the filter button.
+            ' An empty condition switches the filter off; that state change shows all rows again.
             If m_filterMng.CtlFilter.SqlText <> String.Empty Then
                 cmdFilter.FilterState = True
                 m_filterMng.CtlFilter.FilteredListviewItems(lvLayouts)
             Else
                 cmdFilter.FilterState = False
-                cmdFilter.Enabled = False
             End If
             ' Row stripes are redone because filtering changes which rows are shown.
             lvLayouts.AddStripColor()
