@@ -25,6 +25,7 @@ Public Class frmWizToolsMoveObjsPage
             cboPaperUnits.SelectedIndex = 1
         Catch ex As System.Exception
             MsgBox(ex.Message)
+            Return True
         End Try
     End Function
 
