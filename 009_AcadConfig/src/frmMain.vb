@@ -113,6 +113,7 @@ Public Class frmMain
                     ' Menüdatei nicht vorhanden, Abbruch...!
                     MessageBox.Show("Menüdatei: " + menuFile + " nicht vorhanden! Automatisches Laden der Menüdatei nicht möglich!", _
                                       "Abbruch der Konfiguration!", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    err = True
                 Else
                     ' Quoted because a space on the AutoCAD command line ends the input, and the
                     ' path may contain spaces.
@@ -142,10 +143,14 @@ Public Class frmMain
             Dim paths As AcadPreferences = AcadDoc.Application.Preferences
             Dim supportPathFiles As String = paths.Files.SupportPath
             Dim startupPath As String = Application.StartupPath
-            ' Appends the program folder itself, not its Support subfolder. The existing list is
-            ' not checked, so each run adds the folder once more.
+            ' Appends the program folder itself, not its Support subfolder, unless the list
+            ' already holds it (compared case-insensitively).
+            Dim alreadyListed As Boolean = False
+            For Each p As String In supportPathFiles.Split(";"c)
+                If p.ToUpper() = startupPath.ToUpper() Then alreadyListed = True
+            Next
             Dim allSupportPath As String = supportPathFiles.ToString + ";" + startupPath
-            paths.Files.SupportPath = allSupportPath
+            If Not alreadyListed Then paths.Files.SupportPath = allSupportPath
         Catch ex As Exception
             err = True
         End Try
