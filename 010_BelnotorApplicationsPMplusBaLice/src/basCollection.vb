@@ -185,8 +185,8 @@ headerr:
         'alle Items durchlaufen und vergleichen.
         'Der erste übereinstimmende Index wird zurückgegeben.
         For idx = 1 To col.Count()
-            ' Matching follows Equals_Renamed: items for which IsReference is true match only the
-            ' very same instance.
+            ' Matching follows Equals_Renamed: items for which IsReference is true, other than
+            ' strings, match only the very same instance.
             If Equals_Renamed(col.Item(idx), item) Then
                 GetIndexInCollection = idx
                 Exit For
@@ -217,7 +217,7 @@ headerr:
 
     '''*    Summary:      Rückgabe des Index des ersten Items in col, das item gleich ist
     '''*    Description:  Key wird nicht berücksichtigt, nur die Values werden als Strings betrachtet.
-    '''*                  Ist Object Referenz, dann wird das Item übersprungen
+    '''*                  Ist Object Referenz (ausser String), dann wird das Item übersprungen
     ''' <summary>
     ''' Rückgabe des Index des ersten Items in col, das item gleich ist
     ''' Key wird nicht berücksichtigt, nur die Values werden als Strings betrachtet.
@@ -243,8 +243,8 @@ headerr:
 
         For idx = 1 To col.Count()
 
-            ' Items for which IsReference is true are never matched.
-            If (IsReference(col.Item(idx))) Then
+            ' Items for which IsReference is true, other than strings, are never matched.
+            If (IsReference(col.Item(idx))) And Not TypeOf col.Item(idx) Is String Then
                 Continue For
             End If
 
@@ -371,8 +371,8 @@ headerr:
 
         If IsReference(var1) And IsReference(var2) Then
             'Können nur Referenzen verglichen werden, dann ist der Vergleich von unterschiedlichen
-            'Werte-Objekten gleichen Typs immer "False".
-            Equals_Renamed = (var1 Is var2)
+            'Werte-Objekten gleichen Typs (ausser Strings) immer "False".
+            Equals_Renamed = (var1 Is var2) OrElse (TypeOf var1 Is String AndAlso TypeOf var2 Is String AndAlso CStr(var1) = CStr(var2))
         ElseIf Not IsReference(var1) And Not IsReference(var2) Then
             'Können nur Variablen verglichen werden, dann muß auf DBNull geprüft werden.
             If IsDBNull(var1) Or IsDBNull(var2) Then
