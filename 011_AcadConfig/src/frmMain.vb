@@ -116,6 +116,7 @@ Public Class frmMain
                 If Not File.Exists(strCUIFile) Then
                     MessageBox.Show("Menüdatei: " & strCUIFile & " nicht vorhanden! Automatisches Laden der Menüdatei nicht möglich!",
                                     "Abbruch der Konfiguration!", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    LoadMenuFile = True
                 Else
                     AcadApp.MenuGroups.Load(strCUIFile)
                 End If
@@ -166,16 +167,15 @@ Public Class frmMain
                     End If
                 End If
             Next
-            ' newPath is built with a separator in front of every kept folder, so the first
-            ' character is dropped. For example, "C:\A;C:\B" becomes ";C:\A;C:\B" and then
-            ' "C:\A;C:\B". If no folder is kept, newPath is empty, Substring throws, and the Catch
-            ' returns True.
-            newPath = newPath.Substring(1)
-
             ' fehlenden Programmpfad hinzufügen
             If bPathExist = True Then
                 newPath = newPath.ToString & ";" & Str
             End If
+
+            ' newPath is built with a separator in front of every folder, the appended program
+            ' folder too, so the first character is dropped. For example, "C:\A;C:\B" becomes
+            ' ";C:\A;C:\B" and then "C:\A;C:\B".
+            newPath = newPath.Substring(1)
             acPref.Files.SupportPath = newPath
         Catch ex As Exception
             AddSupportFolder = True
