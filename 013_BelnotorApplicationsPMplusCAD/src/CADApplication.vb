@@ -354,7 +354,7 @@ Public Class CADApplication
                 layoutItem.RenameLayout(nameValue)
             End If
         Catch ex As Exception
-            UpdateLayoutByValues = String.Empty
+            UpdateLayoutByValues = True
         End Try
     End Function
 
