@@ -233,7 +233,11 @@ Public Class CAttribute
 	Public Property InsertPoint() As Double()      										' Lesen / Schreiben.
 		Set (value As Double())
 			If m_attribObj IsNot Nothing Then
-				m_attribObj.TextAlignmentPoint = value
+				If m_attribObj.Alignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentLeft Then
+					m_attribObj.InsertionPoint = value
+				Else
+					m_attribObj.TextAlignmentPoint = value
+				End If
 			End If
 		End Set
 		Get
@@ -251,7 +255,7 @@ Public Class CAttribute
 			Return m_attribObj.Alignment
 		End Get
 		Set(value As Autodesk.AutoCAD.Interop.Common.AcAlignment)
-			SetTextAlignment(value)
+			If SetTextAlignment(value) Then Throw New InvalidOperationException("Alignment could not be set.")
 		End Set
 	End Property
 
@@ -429,6 +433,10 @@ Public Class CAttribute
 						newpos = new CKoordinate(bound.MidPointX,bound.KoordinateA.Y)
 					Case Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentBottomRight
 						newpos = new CKoordinate(bound.KoordinateB.X,bound.KoordinateA.Y)
+					Case Else
+						Dim anchor() As Double = m_attribObj.TextAlignmentPoint
+						If insertAlignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentLeft Then anchor = m_attribObj.InsertionPoint
+						newpos = new CKoordinate(anchor(0),anchor(1))
 				End Select
 				' Move shifts by insertPoint minus newpos. Example: newpos (4,1) to
 				' insertPoint (10,10) shifts by (6,9), so the top-right corner ends on
@@ -491,8 +499,9 @@ Public Class CAttribute
 	End Function	'DeleteAttribute
 
 	''' <summary>
-	''' Changing the alignment alone would shift the text. Reading TextAlignmentPoint first and
-	''' writing it back keeps that anchor fixed while the text reflows around it.
+	''' Changing the alignment alone would shift the text. Reading the current anchor first
+	''' (InsertionPoint when left-aligned, else TextAlignmentPoint) and writing it back as the
+	''' new alignment's anchor keeps that anchor fixed while the text reflows around it.
 	''' </summary>
 	Public Function SetTextAlignment(ByVal textAlignment As Autodesk.AutoCAD.Interop.Common.AcAlignment) As Boolean
 		Dim fcode As Boolean
@@ -500,10 +509,12 @@ Public Class CAttribute
 			If m_attribObj IsNot Nothing Then
  					' Kept as Object because the COM property returns a Variant array.
  					Dim pos As Object = m_attribObj.TextAlignmentPoint
+				If m_attribObj.Alignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentLeft Then pos = m_attribObj.InsertionPoint
 				m_attribObj.Alignment	= textAlignment
-				m_attribObj.TextAlignmentPoint	= pos
+				If textAlignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentLeft Then m_attribObj.InsertionPoint = pos Else m_attribObj.TextAlignmentPoint	= pos
 			End If
 		Catch ex As Exception
+			fcode = True
 		End Try
 		Return fcode
 	End Function

@@ -5,6 +5,7 @@ namespace Autodesk.AutoCAD.Interop.Common
     public enum AcSelect { acSelectionSetAll = 5, acSelectionSetWindowPolygon = 6, acSelectionSetCrossingPolygon = 7 }
     public enum AcAlignment
     {
+        acAlignmentLeft = 0,
         acAlignmentTopLeft = 6, acAlignmentTopCenter = 7, acAlignmentTopRight = 8,
         acAlignmentMiddleLeft = 9, acAlignmentMiddleCenter = 10, acAlignmentMiddleRight = 11,
         acAlignmentBottomLeft = 12, acAlignmentBottomCenter = 13, acAlignmentBottomRight = 14
