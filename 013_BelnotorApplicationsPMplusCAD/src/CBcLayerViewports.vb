@@ -77,6 +77,7 @@ Public Class CBcLayerViewports
         Catch
             bAddLayer = True
         End Try
+        Return bAddLayer
     End Function
     Public Function AddVpIntoLayerViewports(layerRef As String, afRef As String, overview As Boolean) As Boolean
         Dim bAddLayer As Boolean = False
@@ -100,6 +101,7 @@ Public Class CBcLayerViewports
         Catch
             bAddLayer = True
         End Try
+        Return bAddLayer
     End Function
 
     Public Function DeleteLayoutFromLayerViewports(layerRef As String) As Boolean
