@@ -399,7 +399,7 @@ Public Class CBlock
     Public Function AttributesExists() As Boolean
         If m_blockRef Is Nothing Then
             AttributesExists = False
-        ElseIf UBound(m_blockRef.GetAttributes) <= 0 Then
+        ElseIf UBound(m_blockRef.GetAttributes) < 0 Then
             AttributesExists = False
         Else
             AttributesExists = True
@@ -419,7 +419,7 @@ Public Class CBlock
             Else
                 Dim atti As Object = m_blockRef.GetAttributes()
                 attribExists = False
-                If UBound(atti) > 0 Then
+                If UBound(atti) >= 0 Then
                     Dim tagName As String
                     For attIdx As Integer = LBound(atti) To UBound(atti)
                         tagName = atti(attIdx).TagString
@@ -587,7 +587,8 @@ Public Class CBlock
                 ' The replacement is inserted before the old reference is deleted. The old
                 ' position, scales and rotation are still readable at that point, and a failed
                 ' insert leaves the original in place.
-                Dim blockRef_insert As AcadBlockReference = basMain.AcadDoc.ModelSpace.InsertBlock(m_blockRef.InsertionPoint, fileName, m_blockRef.XScaleFactor * insertfactor, m_blockRef.YScaleFactor * insertfactor, m_blockRef.ZScaleFactor * insertfactor, m_blockRef.Rotation)
+                Dim ownerBlock As AcadBlock = basCommon.VbObjectIdToObject32(CObj(m_blockRef).OwnerID32)
+                Dim blockRef_insert As AcadBlockReference = ownerBlock.InsertBlock(m_blockRef.InsertionPoint, fileName, m_blockRef.XScaleFactor * insertfactor, m_blockRef.YScaleFactor * insertfactor, m_blockRef.ZScaleFactor * insertfactor, m_blockRef.Rotation)
                 If blockRef_insert IsNot Nothing Then
                     m_blockRef.Delete()
                     m_blockRef = blockRef_insert
@@ -903,7 +904,7 @@ Public Class CBlock
 
                     Dim newRow = m_attribDt.NewRow
                     newRow(0) = attTag
-                    attPrompt = attribKeyVals.Item(attTag)
+                    If attribKeyVals.ContainsKey(attTag) Then attPrompt = attribKeyVals.Item(attTag) Else attPrompt = String.Empty
                     If attPrompt <> String.Empty Then newRow(1) = attPrompt Else newRow(1) = attTag
                     newRow(2) = ""
                     Select Case attTag
