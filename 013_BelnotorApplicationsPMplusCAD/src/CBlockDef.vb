@@ -64,8 +64,8 @@ Public Class CBlockDef
                 For Each ent As AcadEntity In blkEntities
                     ents.Add(ent)
                 Next
-                ' False keeps the definition's current contents, including what was just copied.
-                InsertBlock = AddBlockEntities(ents, False, delEntities)
+                ' True clears what was just copied, so each entity ends up in the definition once.
+                InsertBlock = AddBlockEntities(ents, True, delEntities)
             Else
                 InsertBlock = True
             End If
