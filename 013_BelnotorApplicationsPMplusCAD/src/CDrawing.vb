@@ -18,10 +18,13 @@ Public Class CDrawing
   Private m_viewportNames As Dictionary(Of String, String)
   ''' <summary>
   ''' Lookup of existing coordinate objects, key to handle. SelectKoordSymbols, SelectKoordPolys
-  ''' and SelectKoordTexts each replace it with their own kind. The Insert methods load it only
-  ''' while it is Nothing, so whichever of them runs first fills it for this instance.
+  ''' and SelectKoordTexts each add their own kind. Each Insert method loads its kind once for
+  ''' this instance.
   ''' </summary>
   Private m_existsCoords As Dictionary(Of String, String) = Nothing
+  Private m_symbolsLoaded As Boolean = False
+  Private m_polysLoaded As Boolean = False
+  Private m_textsLoaded As Boolean = False
   ''' <summary>
   ''' Handles of symbols and frames inserted through this instance; DeleteKoordBlocks removes
   ''' exactly these. Texts from InsertKoordTexte are not added.
@@ -379,9 +382,10 @@ Public Class CDrawing
         m_coordBlock = VbGetKoordSymbolName(m_folderBlocks)
       End If
 
-      'if exists coords = nothing select all exists coords symbols
-      If m_existsCoords Is Nothing Then
+      'if exists coords symbols not loaded select all exists coords symbols
+      If Not m_symbolsLoaded Then
         SelectKoordSymbols()
+        m_symbolsLoaded = True
       End If
 
       ' Example: (3500123.456789, 5700321.1) gives "P3500123.45679-5700321.10000". Formatting
@@ -452,9 +456,10 @@ Public Class CDrawing
         m_createdCoords = New List(Of String)
       End If
 
-      'if exists coords = nothing select all exists coords symbols
-      If m_existsCoords Is Nothing Then
+      'if exists coords frames not loaded select all exists coords frames
+      If Not m_polysLoaded Then
         SelectKoordPolys()
+        m_polysLoaded = True
       End If
 
       ' The side length is part of the key, so a frame of another size at the same point counts
@@ -509,9 +514,10 @@ Public Class CDrawing
         m_createdCoords = New List(Of String)
       End If
 
-      'if exists coords = nothing select all exists coords symbols
-      If m_existsCoords Is Nothing Then
+      'if exists coords texts not loaded select all exists coords texts
+      If Not m_textsLoaded Then
         SelectKoordTexts()
+        m_textsLoaded = True
       End If
 
       'DIM DEFAULT VALUES;
@@ -730,7 +736,7 @@ Public Class CDrawing
     SelectKoordPolys = False
 
     Try
-      m_existsCoords = New Dictionary(Of String, String)
+      If m_existsCoords Is Nothing Then m_existsCoords = New Dictionary(Of String, String)
 
       Dim selectExists As CSelection = Nothing
       Dim selFilterType(2) As Int16
@@ -799,7 +805,7 @@ Public Class CDrawing
     SelectKoordSymbols = False
 
     Try
-      m_existsCoords = New Dictionary(Of String, String)
+      If m_existsCoords Is Nothing Then m_existsCoords = New Dictionary(Of String, String)
 
       Dim selectExists As CSelection = Nothing
       Dim selFilterType(3) As Int16
@@ -860,7 +866,7 @@ Public Class CDrawing
     SelectKoordTexts = False
 
     Try
-      m_existsCoords = New Dictionary(Of String, String)
+      If m_existsCoords Is Nothing Then m_existsCoords = New Dictionary(Of String, String)
 
       Dim selectExists As CSelection = Nothing
       Dim selFilterType(2) As Int16
