@@ -255,9 +255,9 @@ Public Class CFigure
                                 l.EndPoint = line.KoordinateB.Point
 
                             Case "AcDb2dPolyline"
-                                Dim pl2d As AcadLWPolyline = DirectCast(retObjs(0), AcadLWPolyline)
+                                Dim pl2d As AcadPolyline = DirectCast(retObjs(0), AcadPolyline)
                                 pl2d.Closed = False
-                                pl2d.Coordinates = newPol.GetLineVertexList
+                                pl2d.Coordinates = newPol.Get3dLineVertexList
                             Case "AcDbPolyline"
                                 Dim pl As AcadLWPolyline = DirectCast(retObjs(0), AcadLWPolyline)
                                 pl.Closed = False
@@ -360,10 +360,10 @@ Public Class CFigure
 
                             'change the border loop coordinates into a rectangle and add the entities into the global list
                             Dim pList As New List(Of CKoordinate)
-                            pList.Add(New CKoordinate(CDbl(m_recOptions.Width) * -0.5, CDbl(m_recOptions.Scale) * -0.5, 0))
-                            pList.Add(New CKoordinate(CDbl(m_recOptions.Width) * 0.5, CDbl(m_recOptions.Scale) * -0.5, 0))
-                            pList.Add(New CKoordinate(CDbl(m_recOptions.Width) * 0.5, CDbl(m_recOptions.Scale) * 0.5, 0))
-                            pList.Add(New CKoordinate(CDbl(m_recOptions.Width) * -0.5, CDbl(m_recOptions.Scale) * 0.5, 0))
+                            pList.Add(New CKoordinate(CDbl(m_recOptions.Width) * -0.5, CDbl(m_recOptions.Height) * -0.5, 0))
+                            pList.Add(New CKoordinate(CDbl(m_recOptions.Width) * 0.5, CDbl(m_recOptions.Height) * -0.5, 0))
+                            pList.Add(New CKoordinate(CDbl(m_recOptions.Width) * 0.5, CDbl(m_recOptions.Height) * 0.5, 0))
+                            pList.Add(New CKoordinate(CDbl(m_recOptions.Width) * -0.5, CDbl(m_recOptions.Height) * 0.5, 0))
 
                             Dim newPol2 As New CPolyline()
                             newPol2.PointList = pList
@@ -399,6 +399,16 @@ Public Class CFigure
                             ' The border line is not put into retObjs; CreateFigureBlock picks it
                             ' up through m_borderLineRf.
                             m_borderLineRf = DrawBorderLine(loopHandle, Nothing)
+                            If drawBorder = False Then
+                                Dim tmpPol As New CPolyline(New List(Of CKoordinate) From {
+                                    New CKoordinate(m_recOptions.Width * -0.5, m_recOptions.Height * -0.5, 0),
+                                    New CKoordinate(m_recOptions.Width * 0.5, m_recOptions.Height * -0.5, 0),
+                                    New CKoordinate(m_recOptions.Width * 0.5, m_recOptions.Height * 0.5, 0),
+                                    New CKoordinate(m_recOptions.Width * -0.5, m_recOptions.Height * 0.5, 0)})
+                                tmpPol.AddPolyline(False)
+                                tmpPol.Polyline.Closed = True
+                                m_borderLineRf = tmpPol.Polyline.Handle
+                            End If
 
                             Dim patAssoc As Boolean = False
                             Dim drawHatchPattern As Boolean = True
@@ -418,6 +428,7 @@ Public Class CFigure
                             retObjs.Add(figHatch2.HatchObj)
                             If drawBorder = False Then
                                 VbHandleToObject(m_borderLineRf).Delete()
+                                m_borderLineRf = String.Empty
                             End If
                         End If
 
