@@ -235,6 +235,7 @@ Public Class CHatch
 
         Try
             m_loopObjects = New Dictionary(Of String, CHatchLoop)(StringComparer.OrdinalIgnoreCase)
+            m_centerLoop = Nothing
             m_outerLoops = New Dictionary(Of Integer, List(Of AcadEntity))
             m_innerLoops = New Dictionary(Of Integer, List(Of AcadEntity))
             Dim borderArea As Double = -1
