@@ -488,7 +488,7 @@ Public Class CKoordinaten
             End If
 
         Catch ex As Exception
-            IsPointInArea = True
+            IsPointInArea = False
         End Try
     End Function
 
