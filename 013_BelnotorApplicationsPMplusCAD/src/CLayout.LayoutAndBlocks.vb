@@ -256,7 +256,9 @@ Partial Public Class CLayout
     Public Function GetVieportPositionByJigCorner() As CKoordinate
         Dim vpLowerLeftCornerPosition As CKoordinate
         ' Read outside the Try, so an unset m_jigCorner throws to the caller.
-        vpLowerLeftCornerPosition = m_jigCorner.KoordinateA
+        vpLowerLeftCornerPosition = New CKoordinate
+        vpLowerLeftCornerPosition.X = m_jigCorner.KoordinateA.X
+        vpLowerLeftCornerPosition.Y = m_jigCorner.KoordinateA.Y
 
 
         Try
@@ -795,8 +797,8 @@ Partial Public Class CLayout
 
         Try
             ' True if any single deletion reported failure. A missing dictionary also yields True
-            ' through the catch.
-            For Each legendeBlock In m_legenden.Values
+            ' through the catch. A copy is walked, as each deletion removes its entry.
+            For Each legendeBlock In New List(Of CBlock)(m_legenden.Values)
                 If DeleteBlock(BlockType.Legende, legendeBlock.Handle) Then
                     ret = True
                 End If
