@@ -70,8 +70,8 @@ Partial Public Class CLayout
                             For Each keyLayout As String In delList
                                 If m_legenden.ContainsKey(keyLayout) Then
                                     m_legenden.Remove(keyLayout)
-                                    If keyLayout = refValue Then
-                                        refValue = String.Empty
+                                    If keyLayout = m_legendeRef Then
+                                        m_legendeRef = String.Empty
                                     End If
                                 End If
                             Next
@@ -80,11 +80,11 @@ Partial Public Class CLayout
 
                             'angezeigte Legende löschen
                             If m_legenden.ContainsKey(refValue) Then
-                                If m_legenden.Item(refValue).DeleteBlock() Then
+                                If m_legenden.Item(refValue).DeleteBlock() = False Then
                                     'aus Layout entfernen
                                     m_legenden.Remove(refValue)
 
-                                    If m_legendeRef = refValue Then refValue = String.Empty
+                                    If m_legendeRef = refValue Then m_legendeRef = String.Empty
 
                                 End If
                             Else
@@ -764,8 +764,8 @@ Partial Public Class CLayout
     ''' <returns>true=Fehler | false</returns>
     Public Function SetViewportPlanPolylines(ByVal pvRef As String) As Boolean
 
-        ' Returns False when pvRef is unknown. Otherwise each call overwrites the result, so it
-        ' reflects the last viewport pair handled.
+        ' Returns False when pvRef is unknown. Otherwise a failed call for any viewport pair sets
+        ' the result to True.
         Try
 
             If m_viewports.ContainsKey(pvRef) Then
@@ -788,7 +788,7 @@ Partial Public Class CLayout
                     For Each planBPV In m_viewports.Values
                         'nur Plan-Viewports
                         If planBPV.Overview = False Then
-                            SetViewportPlanPolylines = SetPlanPolylinesByViewports(planAPV, planBPV)
+                            If SetPlanPolylinesByViewports(planAPV, planBPV) Then SetViewportPlanPolylines = True
                         End If
                     Next
 
@@ -800,7 +800,7 @@ Partial Public Class CLayout
                     For Each planBPV In m_viewports.Values
                         'nur Panoramen
                         If planBPV.Overview = True Then
-                            SetViewportPlanPolylines = SetPlanPolylinesByViewports(planBPV, planAPV)
+                            If SetPlanPolylinesByViewports(planBPV, planAPV) Then SetViewportPlanPolylines = True
                         End If
                     Next
 
@@ -1080,10 +1080,10 @@ Partial Public Class CLayout
     ''' <returns>wenn true, dann Fehler!</returns>
     Public Function DeleteFaltmarkenPolylines() As Boolean
         ' Left and bottom fold marks share the EEDType Faltmarken, so this first call already
-        ' removes both kinds. The second call then finds nothing, and its result is the one
-        ' returned: False unless it throws.
-        DeletePolylines(PolylineType.FaltmarkenLinks)
-        Return DeletePolylines(PolylineType.FaltmarkenUnten)
+        ' removes both kinds. The second call then finds nothing; an error from either call
+        ' is returned.
+        Dim delError As Boolean = DeletePolylines(PolylineType.FaltmarkenLinks)
+        Return DeletePolylines(PolylineType.FaltmarkenUnten) Or delError
     End Function
 
     ''' <summary>Polyline-Typen löschen und danach aus der Polyline-Collection entfernen</summary>
@@ -1091,7 +1091,7 @@ Partial Public Class CLayout
     ''' <returns>wenn true, dann Fehler!</returns>
     Public Function DeletePolylines(ByVal polyType As PolylineType) As Boolean
 
-        ' Returns the result of the last DeletePolyline call, or True on an exception. Entries
+        ' Returns True when any DeletePolyline call fails, or on an exception. Entries
         ' leave m_polylines whatever DeletePolyline returns.
         DeletePolylines = False
 
@@ -1144,7 +1144,7 @@ Partial Public Class CLayout
                 'Polylinie löschen und aus Layout-Polyline-Liste löschen
                 For Each delHandle In delList
                     If m_polylines.ContainsKey(delHandle) Then
-                        DeletePolylines = m_polylines.Item(delHandle).DeletePolyline()
+                        If m_polylines.Item(delHandle).DeletePolyline() Then DeletePolylines = True
                         m_polylines.Remove(delHandle)
                     End If
                 Next
