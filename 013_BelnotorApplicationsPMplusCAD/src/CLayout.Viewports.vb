@@ -25,15 +25,16 @@ Partial Public Class CLayout
 
         Try
             Dim key As String
-            ' Each entity is deleted before its key is removed. An exception stops the loop,
-            ' and the remaining keys stay.
+            ' Each entity is deleted before its key is removed; a failed delete gives True. An
+            ' exception stops the loop, and the remaining keys stay.
             For Each key In keyList
                 If Me.m_polylines.ContainsKey(key) Then
-                    Me.m_polylines(key).DeletePolyline()
+                    If Me.m_polylines(key).DeletePolyline() Then success = True
                     Me.m_polylines.Remove(key)
                 End If
             Next
         Catch ex As Exception
+            success = True
         End Try
 
         Return success
