@@ -34,7 +34,7 @@ Partial Public Class CLayout
         Try
             Dim viewportPolylines As List(Of CPolyline) = GetViewportPlanPolylines(refViewport)
             For Each vpLine As CPolyline In viewportPolylines
-                isError = DeletePolyline(vpLine)
+                isError = isError Or DeletePolyline(vpLine)
             Next
         Catch eX As Exception
             isError = True
@@ -251,7 +251,7 @@ Partial Public Class CLayout
             ' another original whose copy handle is only known once every object has been copied.
             For Each xDataObj2 In m_hiddenObjects.Values
                 Dim hiddenObject As CXData = New Global.Belnotor.Applications.PMplus.CAD.CXData(xDataObj2.Handle)
-                isError = hiddenObject.UpdateXDataHandleValues(handleList, m_layout.Handle)
+                isError = isError Or hiddenObject.UpdateXDataHandleValues(handleList, m_layout.Handle)
             Next
 
             ' Copies are hidden only after their XData has been rewritten. The originals stay
@@ -260,7 +260,7 @@ Partial Public Class CLayout
                 xDataObj2.Visible = False
             Next
 
-            isError = AddHiddenPoint()
+            isError = isError Or AddHiddenPoint()
 
             ' A fresh backup matches the current state, so the layout counts as unedited.
             m_editLayout = False
@@ -397,6 +397,7 @@ Partial Public Class CLayout
     ''' objects are then deleted and the collections rebuilt before the copies are shown.
     ''' </summary>
     Public Function RestoreBackupLayout(ByVal layoutData As Boolean) As Boolean
+        Dim isError As Boolean = False
         Try
             If layoutData = True Then Me.RestoreLayoutData()
 
@@ -440,16 +441,19 @@ Partial Public Class CLayout
                 Me.VisibleModelPolylines()
             End If
 
-            If Not m_hiddenPoint Is Nothing Then _
+            If Not m_hiddenPoint Is Nothing Then
                 m_hiddenPoint.Delete()
+                m_hiddenPoint = Nothing
+            End If
 
             m_editLayout = False
 
         Catch eX As Exception
+            isError = True
         End Try
-        ' The empty catch above lets this run even after a failure. With no backup,
+        ' This runs even after a failure above, which still gives True. With no backup,
         ' m_hiddenObjects is Nothing, the loop throws, and the result is True.
-        Return VisibleHiddenObjects()
+        Return VisibleHiddenObjects() Or isError
 
     End Function
     Private Function VisibleHiddenObjects()
@@ -488,8 +492,10 @@ Partial Public Class CLayout
                     xDataObj2.Delete()
                 Next
             End If
-            If Not m_hiddenPoint Is Nothing Then _
+            If Not m_hiddenPoint Is Nothing Then
                 m_hiddenPoint.Delete()
+                m_hiddenPoint = Nothing
+            End If
 
             m_editLayout = False
 
