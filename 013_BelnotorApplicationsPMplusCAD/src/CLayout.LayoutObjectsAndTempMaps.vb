@@ -519,7 +519,7 @@ Partial Public Class CLayout
                     mapPoint = Nothing
                 Else
                     ' Eigentlich unnötig da nicht enthalten
-                    mapNewView = GetUniqueMapName(mapView, True, layMapViewNamesUsed, mapViewSerialNo)
+                    mapNewView = GetUniqueMapName(mapView, False, layMapViewNamesUsed, mapViewSerialNo)
                 End If
 
                 If mapNewView <> String.Empty Then
@@ -541,7 +541,7 @@ Partial Public Class CLayout
 
 
         Catch ex As System.Exception
-            bError = False
+            bError = True
         End Try
         Return bError
     End Function
@@ -568,6 +568,7 @@ Partial Public Class CLayout
         ' Temporäre Polygonfläche bilden, die sich auf dem Plan befindliche Planlinien werden damit aufgestanzt
         Dim bError As Boolean = False
         Dim mapFace As CPolyline = Nothing
+        Dim msgFilter As MyMessageFilter = Nothing
 
         Try
             If Me.m_mapPolygons IsNot Nothing Then
@@ -611,7 +612,7 @@ Partial Public Class CLayout
                 End If
 
                 ' Messagebox zuweisen
-                Dim msgFilter As MyMessageFilter = New MyMessageFilter(Config.Language)
+                msgFilter = New MyMessageFilter(Config.Language)
                 Application.AddMessageFilter(msgFilter)
 
                 Dim vp As CViewport
@@ -647,7 +648,7 @@ Partial Public Class CLayout
                     ' Abbruch wurde nicht vorgenommen
                     If msgFilter.bCanceled = False Then
                         ' Generieren der Polylinie
-                        Dim genP As Boolean
+                        Dim genP As Boolean = False
 
                         ' Frames that already have a drawn polyline are passed over: they are not
                         ' renamed, renumbered or removed.
@@ -733,7 +734,7 @@ Partial Public Class CLayout
                                     mapPoint = Nothing
                                 Else
                                     ' Eigentlich unnötig da nicht enthalten
-                                    mapNewView = GetUniqueMapName(mapView, True, layMapViewNamesUsed, mapViewSerialNo)
+                                    mapNewView = GetUniqueMapName(mapView, False, layMapViewNamesUsed, mapViewSerialNo)
                                 End If
 
                                 If mapNewView <> String.Empty Then
@@ -785,6 +786,7 @@ Partial Public Class CLayout
             bError = True
         End Try
         Try
+            If msgFilter IsNot Nothing Then Application.RemoveMessageFilter(msgFilter)
 
             If mapFace IsNot Nothing Then
                 mapFace.DeletePolyline()
@@ -1072,7 +1074,7 @@ Partial Public Class CLayout
             Else
                 bError = False
             End If
-            If Me.m_mapPolygons.Count = 0 Then Me.m_mapPolygons = Nothing
+            If Me.m_mapPolygons IsNot Nothing AndAlso Me.m_mapPolygons.Count = 0 Then Me.m_mapPolygons = Nothing
         Catch excp As System.Exception
             bError = True
         End Try
