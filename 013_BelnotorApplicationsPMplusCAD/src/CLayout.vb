@@ -318,9 +318,11 @@ Partial Public Class CLayout
         Get
             ' A fresh selection set is filled from every stored handle on each access.
             Dim selSet As New CSelection("_JIG_OBJECTS_FROM_HANDLES_")
-            For Each objHandle As String In m_jigObjectHandles
-                selSet.AddObjectToSelectionSetByHandle(objHandle)
-            Next
+            If m_jigObjectHandles IsNot Nothing Then
+                For Each objHandle As String In m_jigObjectHandles
+                    selSet.AddObjectToSelectionSetByHandle(objHandle)
+                Next
+            End If
             Return selSet.SelectionSet
         End Get
     End Property
@@ -701,7 +703,9 @@ Partial Public Class CLayout
         Try
             m_layout.SetCustomScale(numeratorValue, denominatorValue)
         Catch ex As Exception
+            Return True
         End Try
+        Return False
     End Function
 
     Public Function GetCustomScaleFactor() As Double
