@@ -298,7 +298,6 @@ Public Class CMapTemplate
         ' Exploding leaves the template's entities in the drawing, so the block reference itself
         ' can be removed.
         Dim blkSelSet As Object = vlgBlock.BlockRef.Explode()
-        vlgBlock.DeleteBlock()
 
         Dim maxArea As Double = 0.0
         Dim maxPline As AcadLWPolyline = Nothing
@@ -384,7 +383,7 @@ Public Class CMapTemplate
 
             Case "AcDbText"
               Dim acTxt As AcadText = DirectCast(entity, AcadText)
-              acTxt.TextString = GetTextValueByTextString(acTxt.TextString, prpItems(0))
+              acTxt.TextString = GetTextValueByTextString(acTxt.TextString, propItem)
               Dim xText As New CText(acTxt.Handle)
               xText.LegendenContext = contextId
               xText.LegendenItem = propItem.ItemId
@@ -392,7 +391,7 @@ Public Class CMapTemplate
               Dim blkTextData As New CXData(xText)
             Case "AcDbMText"
               Dim acMtxt As AcadMText = DirectCast(entity, AcadMText)
-              acMtxt.TextString = GetTextValueByTextString(acMtxt.TextString, prpItems(0))
+              acMtxt.TextString = GetTextValueByTextString(acMtxt.TextString, propItem)
               Dim xText As New CText(acMtxt.Handle, True)
               xText.LegendenContext = contextId
               xText.LegendenItem = propItem.ItemId
@@ -432,6 +431,7 @@ Public Class CMapTemplate
           xOffSet = blockExtends.Width
           yOffSet = blockExtends.Height
         End If
+        vlgBlock.DeleteBlock()
 
         ' With startColumn 1 and layoutCols 3, the second and third items each go one cell
         ' right. The fourth wraps to column 1 in a row yOffSet higher.
@@ -439,6 +439,7 @@ Public Class CMapTemplate
           startColumn += 1
           If startColumn > layoutCols Then
             startColumn = 1
+            basePoint.X = 0.0
             basePoint.Y += yOffSet
           Else
             basePoint.X += xOffSet
