@@ -440,9 +440,9 @@ Public Class CPolyline
         Try
 
             If basMain.AcadDoc.ActiveSpace = AcActiveSpace.acModelSpace Then
-                m_multiline = basMain.AcadDoc.ModelSpace.AddMLine(GetVertexList)
+                m_multiline = basMain.AcadDoc.ModelSpace.AddMLine(Get3dVertexList)
             Else
-                m_multiline = basMain.AcadDoc.PaperSpace.AddMLine(GetVertexList)
+                m_multiline = basMain.AcadDoc.PaperSpace.AddMLine(Get3dVertexList)
             End If
 
         Catch ex As Exception
@@ -533,6 +533,7 @@ Public Class CPolyline
                     If m_planPolylines.ContainsKey(m_polyline.Handle) Then m_planPolylines.Remove(m_polyline.Handle)
                 End If
                 m_polyline.Delete()
+                m_polyline = Nothing
             End If
         Catch ex As Exception
             retVal = True
