@@ -243,7 +243,11 @@ Public Class CText
         End Get
         Set(ByVal Value As Double())
             If Not m_textObj Is Nothing Then
-                m_textObj.TextAlignmentPoint = Value
+                If m_textObj.Alignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentLeft Then
+                    m_textObj.InsertionPoint = Value
+                Else
+                    m_textObj.TextAlignmentPoint = Value
+                End If
             End If
         End Set
     End Property
@@ -251,7 +255,10 @@ Public Class CText
     Property Alignment As Autodesk.AutoCAD.Interop.Common.AcAlignment
         Get
 
-            Return m_textObj.Alignment
+            Alignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentLeft
+            If Not m_textObj Is Nothing Then
+                Alignment = m_textObj.Alignment
+            End If
         End Get
         Set(value As Autodesk.AutoCAD.Interop.Common.AcAlignment)
             Call SetTextAlignment(value)
@@ -504,13 +511,14 @@ Public Class CText
                 ' The current alignment point is read before the alignment changes and written
                 ' back afterwards, so the text keeps its anchor position.
                 Dim point = m_textObj.TextAlignmentPoint
+                If m_textObj.Alignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentLeft Then point = m_textObj.InsertionPoint
 
                 m_textObj.Alignment = textAlignment
-                m_textObj.TextAlignmentPoint = point
+                If textAlignment = Autodesk.AutoCAD.Interop.Common.AcAlignment.acAlignmentLeft Then m_textObj.InsertionPoint = point Else m_textObj.TextAlignmentPoint = point
 
             End If
         Catch ex As Exception
-
+            SetTextAlignment = True
         End Try
 
     End Function
