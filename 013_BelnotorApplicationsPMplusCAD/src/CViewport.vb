@@ -439,9 +439,9 @@ Public Class CViewport
                     flgError = VbSetLayerDefault(Def.Optionen.PlanBezLayer, True)
                 End If
             End If
-            ' Each call overwrites flgError, so the result is that of the last layer call, or True
-            ' on an exception.
-            flgError = AddViewport(pointList)
+            ' Each layer call overwrites flgError, so the result is True when the viewport could
+            ' not be added, else that of the last layer call, or True on an exception.
+            Dim addError As Boolean = AddViewport(pointList)
             If m_overview = False Then
                 flgError = VbSetLayerDefault(Def.Optionen.PlanLayer, False)
                 flgError = VbSetLayerDefault(Def.Optionen.PlanBezLayer, False)
@@ -450,6 +450,7 @@ Public Class CViewport
                     flgError = VbSetLayerDefault(Def.Optionen.PlanBezLayer, False)
                 End If
             End If
+            If addError Then flgError = True
         Catch ex As Exception
             flgError = True
         End Try
@@ -1057,7 +1058,7 @@ Public Class CViewport
             Else
                 ' set active space
                 AcadDoc().ActiveSpace = Acad.AcActiveSpace.acPaperSpace
-                m_pviewport.TwistAngle = angleValue * (-1)
+                m_pviewport.TwistAngle = GetOppositeAngle(angelModel)
                 m_pviewport.Update()
             End If
         Catch ex As Exception
@@ -1074,7 +1075,7 @@ Public Class CViewport
                 If Not m_polylineModel Is Nothing Then
                     Return m_polylineModel.UpdateModelPolyline(m_pviewport.Width, _
                                                 m_pviewport.Height, _
-                                                m_pviewport.TwistAngle, _
+                                                GetOppositeAngle(m_pviewport.TwistAngle), _
                                                 m_pviewport.CustomScale, _
                                                 Nothing)
                 End If
