@@ -155,12 +155,12 @@ Public Class CXData
             GetXDataValues()
             ' Only objects that already carry a Parent entry are rewritten; all others are
             ' left untouched. The new entry has type 1 (Parent).
-            If m_xdataList.ContainsKey(EEDType.Parent.ToString) Then
-                Dim xValue As CXValue = m_xdataList(EEDType.Parent.ToString)
+            If m_xdataList.ContainsKey(CInt(EEDType.Parent).ToString) Then
+                Dim xValue As CXValue = m_xdataList(CInt(EEDType.Parent).ToString)
                 xValue = New CXValue
                 xValue.XType = 1
                 xValue.XValue = replaceRef
-                m_xdataList(EEDType.Parent.ToString) = xValue
+                m_xdataList(CInt(EEDType.Parent).ToString) = xValue
                 SetXDataValues()
             End If
         Catch ex As Exception
@@ -453,7 +453,7 @@ Public Class CXData
             For Each key As Integer In xKeys
                 keys.Add(key.ToString)
             Next
-            DeleteXDataItem(keys)
+            Return DeleteXDataItem(keys)
         Catch ex As Exception
             Return True
         End Try
@@ -463,7 +463,7 @@ Public Class CXData
         Try
             Dim keys As List(Of String) = New List(Of String)
             keys.Add(xKey.ToString)
-            DeleteXDataItem(keys)
+            Return DeleteXDataItem(keys)
         Catch ex As Exception
             Return True
         End Try
@@ -473,7 +473,7 @@ Public Class CXData
         Try
             Dim keys As List(Of String) = New List(Of String)
             keys.Add(xKey)
-            DeleteXDataItem(keys)
+            Return DeleteXDataItem(keys)
         Catch ex As Exception
             Return True
         End Try
@@ -702,8 +702,8 @@ Public Class CXData
     ''' </summary>
     Public Function SetAppXDataValues() As Boolean
         Try
-            Dim xDataType(3) As Short
-            Dim xDataValue(3) As Object
+            Dim xDataType(2) As Short
+            Dim xDataValue(2) As Object
             xDataType(0) = 1001 : xDataValue(0) = "PMplus"
             xDataType(1) = 1071 : xDataValue(1) = m_dataTypeNr
             xDataType(2) = 1000 : xDataValue(2) = m_typeNr
@@ -760,14 +760,14 @@ Public Class CXData
     End Function
 
     ''' <summary>
-    ''' Codes 1 to 99 hold object handles, except the viewport type flag (21) and the three
-    ''' database ids (71, 81, 91). A new code below 100 that holds no handle must be added to
-    ''' these exclusions. Otherwise it is written as 1005 and goes through the handle
-    ''' replacement in UpdateXDataHandleValues and ReplaceXDataRefValues. Codes from 100 up are
-    ''' always strings.
+    ''' Codes 1 to 99 hold object handles, except the viewport type flag (21), the plan border
+    ''' flag (22) and the three database ids (71, 81, 91). A new code below 100 that holds no
+    ''' handle must be added to these exclusions. Otherwise it is written as 1005 and goes
+    ''' through the handle replacement in UpdateXDataHandleValues and ReplaceXDataRefValues.
+    ''' Codes from 100 up are always strings.
     ''' </summary>
     Private Function IsRefXType(ByVal typeVal As Integer) As Boolean
-        If (typeVal > 0 And typeVal < 100 And typeVal <> EEDType.AFensterTyp _
+        If (typeVal > 0 And typeVal < 100 And typeVal <> EEDType.AFensterTyp And typeVal <> EEDType.PlanUmrandung _
             And typeVal <> EEDType.LegendeDbId And typeVal <> EEDType.StempelDbId And typeVal <> EEDType.NordpfeilDbId) Then
             Return True
         Else
