@@ -89,7 +89,7 @@ Partial Module basCommon
                                 If xrefList.Contains(objRef.Name, StringComparer.OrdinalIgnoreCase) Then
                                     validEntity = True
                                     'it is an xref
-                                    If Not inValidXRefs.Contains(objRef.Name, StringComparer.OrdinalIgnoreCase) And _
+                                    If (IsNothing(inValidXRefs) OrElse Not inValidXRefs.Contains(objRef.Name, StringComparer.OrdinalIgnoreCase)) And _
                                        Not xrefValidList.Contains(objRef.Name, StringComparer.OrdinalIgnoreCase) Then
                                         xrefValidList.Add(objRef.Name)
                                     End If
@@ -169,10 +169,11 @@ Partial Module basCommon
                                 Dim xRhKey As New Dictionary(Of String, EntityProperties.CadObjectType)(StringComparer.OrdinalIgnoreCase)
                                 For Each ssRef As AcadEntity In blkRef
                                     ' The entity's own type is mapped to the requested group type,
-                                    ' so entPrpCadObjTypes(xRef) finds the properties to read.
+                                    ' so entPrpCadObjTypes(xRef) finds the properties to read. A type
+                                    ' that is not requested maps to BlockRef, the enum's default.
                                     Dim xRef As EntityProperties.CadObjectType = entTypes.GetEntityNameType(ssRef.EntityName)
                                     xRef = entTypes.GetEntityGroupByType(xRef, keylist)
-                                    If IsNothing(xRef) Then
+                                    If Not entPrpCadObjTypes.ContainsKey(xRef) OrElse (xRef = CadObjectType.BlockRef AndAlso Not TypeOf ssRef Is AcadBlockReference) Then
                                         Continue For
                                     Else
                                         Dim validEntity As Boolean = False
@@ -575,14 +576,11 @@ Partial Module basCommon
                         'search all xref-blocks
                         If blkObj.IsXRef And Not isValidXrefSelection Then
                             If xrefDocs.Contains(blkObj.Name, StringComparer.OrdinalIgnoreCase) Then
-                                MsgBox("XREF start")
-                                MsgBox(blkObj.Path)
                                 isValidXrefSelection = VbAnalyzeDrawingEntitiesByTypeAndXRef(entPrp, _
                                                                                              selectedLayer, _
                                                                                              xrefSelectionEnts, _
                                                                                              retvals, _
                                                                                              blkObj)
-                                MsgBox("XREF ende")
                             End If
                         End If
                     Next
@@ -612,44 +610,18 @@ Partial Module basCommon
 
         Try
             For Each ssRef As AcadEntity In xrefBlkObj
-                Dim hostDoc As AcadDocument = xrefBlkObj.Document
-                MsgBox(hostDoc.FullName.Replace("dddd", "KKKK"))
-
                 'validate object by layer&type
                 If selectedLayer.Contains(ssRef.Layer, StringComparer.OrdinalIgnoreCase) AndAlso _
                     entNames.Contains(ssRef.EntityName, StringComparer.OrdinalIgnoreCase) Then
-                    MsgBox("entityname: " & ssRef.EntityName)
 
                     Dim cObjTmp As New CCadObject(ssRef)
 
-
-                    Dim newDoc As AcadDocument = AcadApp.Documents.Open(hostDoc.FullName.Replace("dddd", "KKKK"), True)
-
-                    'write to tmpObj to doc
-                    MsgBox("start sel")
-                    Dim tmpSel As AcadSelectionSet = hostDoc.SelectionSets.Add("test")
-                    MsgBox("add sel")
-                    Dim tmpEnts(0) As AcadEntity
-                    tmpEnts(0) = newDoc.HandleToObject(ssRef.Handle)
-                    MsgBox("obj sel")
-                    tmpSel.AddItems(tmpEnts)
-                    MsgBox("item sel")
-
-                    Dim pathStr As String = Path.Combine(hostDoc.Path, ssRef.Handle & ".dwg")
-                    MsgBox(pathStr)
-                    newDoc.CopyObjects(tmpEnts, AcadDoc.ModelSpace)
-                    newDoc.Wblock(pathStr, tmpSel)
-                    MsgBox("i0")
-
                     Dim propertyValues As String = cObjTmp.GetEntityPropertyValues(entPrp)
-                    MsgBox("i1")
                     If Not retVals.ContainsKey(propertyValues) Then
                         cObjTmp.AddPropertyValue(EntityPropertyType.DwgFile, AcadDoc.FullName)
                         cObjTmp.AddPropertyValue(EntityPropertyType.Block, xrefBlkObj.Name)
                         retVals.Add(propertyValues, cObjTmp.PropertyValues)
                     End If
-
-                    newDoc.Close(False)
                 End If
             Next
 
