@@ -378,7 +378,7 @@ Public Class CCadObject
                     If entPrp.Angle = True Then m_propertyValues.Add(EntityPropertyType.Angle, insertion.Rotation)
                     If entPrp.Width = True Then m_propertyValues.Add(EntityPropertyType.Width, insertion.YScaleFactor)
                 Case "AcDb2dPolyline", "AcDbPolyline"
-                    Dim Polyline As AcadLWPolyline = m_entObj
+                    Dim Polyline As Object = m_entObj
                     Dim widMin As Double
                     Dim widMax As Double
                     Dim widAvg As Double
@@ -466,7 +466,7 @@ Public Class CCadObject
                 Case "AcDbBlockReference"
 
                 Case "AcDb2dPolyline", "AcDbPolyline", "AcDb3DPolyline"
-                    Dim polyline As AcadLWPolyline = m_entObj
+                    Dim polyline As Object = m_entObj
                     If propertyValues.ContainsKey(EntityPropertyType.Scale) = True Then
                         polyline.ConstantWidth = propertyValues.Item(EntityPropertyType.Scale)
                     Else
