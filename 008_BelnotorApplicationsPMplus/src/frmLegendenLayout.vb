@@ -26,7 +26,10 @@ Public Class frmLegendenLayout
 	Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
 		' Set before saving and closing so that FormClosing skips ValidateFormClosing.
 		m_cfrmLegLay.ReturnValue = 1
-		m_cfrmLegLay.SaveLegLayout()
+		If m_cfrmLegLay.SaveLegLayout() = True Then
+			m_cfrmLegLay.ReturnValue = 0
+			Exit Sub
+		End If
 		Me.Close()
 	End Sub
 
