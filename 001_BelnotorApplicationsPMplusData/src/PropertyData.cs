@@ -244,16 +244,17 @@ namespace Belnotor.Applications.PMplus.Data
             bool iserr = false;
             try
             {
-                // Every table commits its pending changes before writing, so the XML holds current
-                // values only and no diffgram state.
+                // WriteXml writes the data only (current values, no inline schema or diffgram).
+                this.PropertyDs.WriteXml(prpXmlFile);
+
+                // The tables commit their changes only once the file is written, so a failed write
+                // leaves them pending.
                 foreach (DataTable table in this.PropertyDs.Tables)
                 {
                     table.AcceptChanges();
                 }
 
                 this.PropertyDs.AcceptChanges();
-                // WriteXml writes the data only, without an inline schema.
-                this.PropertyDs.WriteXml(prpXmlFile);
             }
             catch
             {
