@@ -20,7 +20,7 @@ Public Class frmFilterManager
         If (CtlFilter.ExtendedSqlLines()) Then
             ' SqlText existiert -> ExtendedFilter prüfen
             '
-            If (CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended) Then
+            If (CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Single) Then
                 ' für NativeText keine QueryList anzeigen, dann ExtendedList
                 CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended
             End If
@@ -83,7 +83,7 @@ ErrorHandler:
 
     Private Sub CtlFilter_OnExtendedButtonClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtlFilter.OnExtendedButtonClicked
         If (CtlFilter.QueryListType = Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended) Then
-            SetQueryListType(Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended, False)
+            SetQueryListType(Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Single, False)
         Else
             SetQueryListType(Belnotor.Applications.Controls.ExtendedFilterControl.ListType.Extended, False)
         End If
