@@ -47,6 +47,21 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
+    Public Sub SupportPath_OnlyOtherPMplusFolder_ReplacedByProgramFolder()
+        Dim old As String = Path.Combine(Folder, "PMnur")
+        Directory.CreateDirectory(old)
+        File.WriteAllText(Path.Combine(old, "PMplus.dll"), "")
+        File.WriteAllText(Path.Combine(old, "PMplus.Data.dll"), "")
+        UseSettings("SupportPath=" & old, "Var.TRUSTEDPATHS=/vertraut")
+        Using frm As frmMain = Started()
+            Ctl(Of CheckBox)(frm, "chkMenu").Checked = False
+            Click(frm, "btnStart", Press("No"))
+            Assert.True(frm.IsDisposed)
+            Assert.Equal(Startup, frm.AcadApp.Preferences.Files.SupportPath)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LoadMenu_GroupFromOtherFileUnloaded_ShippedMenuLoaded()
         UseSettings("MenuGroup.PM+=/alt/PMplus.cuix", "Var.FILEDIA=0")
         WithMenuFile("PMplus.cuix", True, Sub()
@@ -68,6 +83,7 @@ Public Class ConfigTests
                                     Ctl(Of CheckBox)(frm, "chkSupport").Checked = False
                                     Assert.Equal({"Konfiguration sichern", "Abbruch der Konfiguration!"}, Click(frm, "btnStart", Press("No"), Press("OK")))
                                     Assert.Empty(frm.AcadApp.MenuGroups.Cast(Of Object)())
+                                    Assert.False(frm.IsDisposed)
                                 End Using
                             End Sub)
     End Sub

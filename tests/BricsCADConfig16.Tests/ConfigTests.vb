@@ -39,6 +39,21 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
+    Public Sub SupportPath_OnlyOtherPMplusFolder_ReplacedByProgramFolder()
+        Dim old As String = Path.Combine(Folder, "PMnur")
+        Directory.CreateDirectory(old)
+        File.WriteAllText(Path.Combine(old, "PMplus.dll"), "")
+        File.WriteAllText(Path.Combine(old, "PMplus.Data.dll"), "")
+        UseSettings("SupportPath=" & old)
+        Using frm As frmMain = Started()
+            Ctl(Of CheckBox)(frm, "chkMenu").Checked = False
+            Click(frm, "btnStart", Press("No"))
+            Assert.True(frm.IsDisposed)
+            Assert.Equal(Startup, frm.AcadApp.Preferences.Files.SupportPath)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LoadMenu_GroupFromOtherFileUnloaded_ShippedCuiLoaded()
         UseSettings("MenuGroup.PM+=/alt/PMplus.cui")
         WithMenuFile("PMplus.cui", True, Sub()
@@ -49,6 +64,18 @@ Public Class ConfigTests
                                                  Assert.Equal(Path.Combine(Startup, "Support", "PMplus.cui"), frm.AcadApp.MenuGroups.Item("PM+").MenuFileName)
                                              End Using
                                          End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoadMenu_MissingFile_IsReportedAndDialogStaysOpen()
+        UseSettings()
+        WithMenuFile("PMplus.cui", False, Sub()
+                                              Using frm As frmMain = Started()
+                                                  Ctl(Of CheckBox)(frm, "chkSupport").Checked = False
+                                                  Assert.Equal({"Konfiguration sichern", "Abbruch der Konfiguration!"}, Click(frm, "btnStart", Press("No"), Press("OK")))
+                                                  Assert.False(frm.IsDisposed)
+                                              End Using
+                                          End Sub)
     End Sub
 
     <Fact>

@@ -63,6 +63,17 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
+    Public Sub Block_WithOneAttribute_HasAttributes()
+        Cad().SetActiveSpace(True)
+        Dim def As AcadBlock = Doc().Blocks.Add(New Double() {0, 0, 0}, "Kartenblatt")
+        def.AddAttribute(3, AcAttributeMode.acAttributeModeNormal, "Karte", New Double() {0, 0, 0}, "KARTE&_NR", "1")
+        Dim ref As AcadBlockReference = Doc().ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Kartenblatt", 1, 1, 1, 0)
+        Dim blk As New CBlock(ref.Handle)
+        Assert.True(blk.AttributesExists())
+        Assert.True(blk.MapNamesAttributesExists())
+    End Sub
+
+    <Fact>
     Public Sub ExportAndPlot_ReachTheCadProgram()
         Dim lay As CLayout = Cad().Layout
         Assert.False(lay.AddLayoutByName("Druckplan", True, True))

@@ -57,6 +57,41 @@ Public Class LayoutTests
         Assert.Equal("Nordteil", lay.GetTextByEntity(True))
     End Sub
 
+    <Fact>
+    Public Sub ChangeStamp_NewStampStaysInTheLayout()
+        Dim lay As CLayout = NewPlan("Plan E")
+        Dim oldHandle As String = lay.Stempel.Handle
+        Assert.False(lay.Stempel.ChangeBlockRef(Path.Combine(Folder, "Stempel"), "PM_Stempel"))
+        Dim newHandle As String = lay.Stempel.Handle
+        Assert.NotEqual(oldHandle, newHandle)
+        Assert.DoesNotContain(newHandle, Doc().ModelSpace.Cast(Of AcadEntity)().Select(Function(e) e.Handle))
+        Assert.Contains(newHandle, Doc().Layouts.Item("Plan E").Block.Cast(Of AcadEntity)().Select(Function(e) e.Handle))
+    End Sub
+
+    <Fact>
+    Public Sub ViewportAngle_WithoutModelOutline_TurnsTheViewByTheTypedDegrees()
+        Dim lay As CLayout = NewPlan("Plan W")
+        Dim vpRef As String = lay.GetViewportRefByName("Plan")
+
+        ' 30 degrees typed in the viewport list (AUNITS 0): the list shows the model angle, the opposite of the twist.
+        Assert.False(lay.UpdateByAngle(vpRef, 30))
+        Assert.Equal(Math.PI / 6, lay.GetViewportByRef(vpRef).AngleModel, 6)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteLegende_TakesTheShownLegendOutOfTheLayout()
+        Dim lay As CLayout = NewPlan("Plan L")
+        Directory.CreateDirectory(Path.Combine(Folder, "Legende"))
+        File.Copy(Path.Combine(Folder, "Stempel", "PM_Stempel.dwg"), Path.Combine(Folder, "Legende", "PM_Legende.dwg"), True)
+        Dim id As Integer = Cad().DefData.DefDs.Bloecke.AddBloeckeRow(7, "Legende A", "PM_Legende", 0, 0, 0, 0, 1, 1, 1).BlockId
+        Dim handle As String = lay.InsertBlock(CLayout.BlockType.Legende, id, 1, 0)
+        Assert.Equal(handle, lay.Legende.Handle)
+
+        Assert.False(lay.DeleteLegende(handle))
+        Assert.False(lay.Legenden.ContainsKey(handle))
+        Assert.Equal("", lay.LegendeRef)
+    End Sub
+
     Private Function ModelTexts() As List(Of String)
         Return Doc().ModelSpace.Cast(Of AcadEntity)().OfType(Of AcadText)().Select(Function(t) t.TextString).ToList()
     End Function

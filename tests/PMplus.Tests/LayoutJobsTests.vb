@@ -202,6 +202,83 @@ Public Class LayoutJobsTests
     End Sub
 
     <Fact>
+    Public Sub LayoutWizard_ViewportReplacementDeclined_DrawsNoFrame()
+        MakePlan("Plan 3")
+        Dim count As Integer = Objects(Layout("Plan 3"), "AcDbPolyline").Count
+        Dim tried As Boolean = False
+        Dim declined As Boolean = False
+        ' The plan page: a framed viewport named as the layout's own, its replacement declined (the page stays open);
+        ' then on without a viewport.
+        m_user("frmWizLayoutPViewPage") = Function(f As frmWizLayoutPViewPage)
+                                              f.chkNoView.Checked = Not tried AndAlso Wizard.WizardBase.CurrentPage = 4
+                                              If f.chkNoView.Checked Then tried = True : f.chkRahmen.Checked = True : f.cboName.Text = "Plan"
+                                              Return Clicked(f)
+                                          End Function
+        For Each page As String In {"frmWizLayoutBlockPage", "frmWizLayoutBlocksPage", "frmWizLayoutAttribPage"}
+            m_user(page) = Function(f As Form) Clicked(f)
+        Next
+        m_user("frmWizLayoutEndPage") = Function(f As Form) Clicked(f, "CancelButton")
+        ' No to the replacement question, Yes to any later one.
+        m_user("MessageBoxForm") = Function(f As Form)
+                                       Dim answer As DialogResult = If(tried AndAlso Not declined, DialogResult.No, DialogResult.Yes)
+                                       If tried Then declined = True
+                                       Return Answered(f, answer)
+                                   End Function
+        m_addin.PM_LayoutWizard(4)
+
+        Assert.True(declined)
+        Assert.Single(Objects(Layout("Plan 3"), "AcDbViewport"))
+        Assert.Equal(count, Objects(Layout("Plan 3"), "AcDbPolyline").Count)
+    End Sub
+
+    ''' <summary>A text typed into the box and the box left, as a user does (its Validated checks run).</summary>
+    Private Shared Sub Typed(box As Control, text As String)
+        box.Text = text
+        GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub LayoutWizard_FrameHeightTypedDigitByDigit_BottomMarginAbsorbsIt()
+        MakePlan("Plan 4")
+        Dim h As Integer = 0
+        Dim margins As String = ""
+        m_user("frmWizLayoutObjPage") = Function(f As frmWizLayoutObjPage)
+                                            f.chkRahmen.Checked = True : f.chkFaltmarken.Checked = False : f.chkBlattrand.Checked = False
+                                            f.chkLockingHeight.Checked = False
+                                            Typed(f.txtTop, "5")
+                                            Typed(f.txtBottom, "20")
+                                            ' A height 7 below the paper: with the top margin 5 it leaves a bottom margin of 2.
+                                            h = CInt(basWizard.CadLayout.Papiergroesse.Y) - 7
+                                            Dim digits As String = h.ToString()
+                                            For i As Integer = 1 To digits.Length - 1
+                                                f.txtHoehe.Text = digits.Substring(0, i)
+                                            Next
+                                            Typed(f.txtHoehe, digits)
+                                            margins = f.txtTop.Text & "/" & f.txtBottom.Text
+                                            ' Wrong margins: Abbrechen (Next may be disabled).
+                                            Return Clicked(f, If(margins = "5/2", "NextButton", "CancelButton"))
+                                        End Function
+        m_user("frmWizLayoutPViewPage") = Function(f As frmWizLayoutPViewPage)
+                                              f.chkNoView.Checked = False
+                                              Return Clicked(f)
+                                          End Function
+        For Each page As String In {"frmWizLayoutBlockPage", "frmWizLayoutBlocksPage", "frmWizLayoutAttribPage"}
+            m_user(page) = Function(f As Form) Clicked(f)
+        Next
+        m_user("frmWizLayoutEndPage") = Function(f As Form) Clicked(f, "CancelButton")
+        m_user("MessageBoxForm") = Function(f As Form) Answered(f, DialogResult.Yes)
+        m_addin.PM_LayoutWizard(3)
+
+        Assert.Equal("5/2", margins)
+        ' The frame: bottom margin 2 and the typed height.
+        Assert.Contains(Objects(Layout("Plan 4"), "AcDbPolyline"), Function(p)
+                                                                     Dim c As Double() = CType(p.Coordinates, Double())
+                                                                     Dim ys As Double() = Enumerable.Range(0, c.Length \ 2).Select(Function(i) c(2 * i + 1)).ToArray()
+                                                                     Return CBool(p.Closed) AndAlso Math.Abs(ys.Min() - 2) < 0.01 AndAlso Math.Abs(ys.Max() - ys.Min() - h) < 0.01
+                                                                 End Function)
+    End Sub
+
+    <Fact>
     Public Sub LayoutWizard_NewName_Cancel_LeavesDrawingAsItWas()
         Dim names As String = String.Join("|", m_cad.ActiveDocument.Layouts.Cast(Of AcadLayout)().Select(Function(l) l.Name & l.Block.Count))
         m_user("frmWizStartpage") = Function(f As Form) Clicked(f)
@@ -229,6 +306,26 @@ Public Class LayoutJobsTests
         m_addin.PM_LayoutTools()
 
         Assert.Contains("frmWizToolsEndpage", m_shown)
+    End Sub
+
+    <Fact>
+    Public Sub LayoutTools_FilterConfirmedWithoutCondition_FilterButtonStaysUsable()
+        Dim visits As Integer = 0
+        Dim usable As Boolean = False
+        m_user("frmWizStartpageKS") = Function(f As Form) Clicked(f)
+        ' The layout list's filter dialog opened and confirmed with its empty condition; then Abbrechen.
+        m_user("frmWizToolsLayoutSelectionPage") = Function(f As frmWizToolsLayoutSelectionPage)
+                                                       visits += 1
+                                                       If visits = 1 Then f.BeginInvoke(New Action(AddressOf f.cmdFilter.cmdFilter.PerformClick)) : Return True
+                                                       usable = f.cmdFilter.Enabled
+                                                       Return Clicked(f, "CancelButton")
+                                                   End Function
+        m_user("frmFilterManager") = Function(f As Form) Clicked(f, "cmdOK")
+        m_user("MessageBoxForm") = Function(f As Form) Answered(f, DialogResult.Yes)
+        m_addin.PM_LayoutTools()
+
+        Assert.Contains("frmFilterManager", m_shown)
+        Assert.True(usable)
     End Sub
 
     ''' <summary>Runs the command with the stand-in's console output captured.</summary>

@@ -209,6 +209,23 @@ Public Class LegendJobsTests
     End Sub
 
     <Fact>
+    Public Sub LegendTable_TitleTypedWithTwoColumnsSelected_GoesToTheTitleRow()
+        NewDrawing()
+        Answer(Of frmLegendenTable)(Sub(f)
+                                        f.lsbColumns.SelectedIndices.Add(0)
+                                        f.lsbColumns.SelectedIndices.Add(1)
+                                        f.txtTitle.Text = "Zeichenerklärung"
+                                        f.m_cfrmLegendenTable.TableItemsValidating(f.txtTitle, True, True)
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+
+        m_addin.PM_LegendTable()
+
+        Dim titles As List(Of String) = Settings().PropertyDs.Tables("PropertyTableItems").Rows.Cast(Of System.Data.DataRow)().Where(Function(r) CInt(r("ItemColNo")) = -1).Select(Function(r) CStr(r("Text"))).ToList()
+        Assert.Contains("Zeichenerklärung", titles)
+    End Sub
+
+    <Fact>
     Public Sub LegendPosition_Figure_InsertsTheTemplateBlockInTheLayout()
         ' The figure templates as an installation lays them beside the add-in (008's src/Support/Figures).
         Dim repo As String = Path.GetDirectoryName(GetType(IApplication).Assembly.Location)
@@ -268,6 +285,69 @@ Public Class LegendJobsTests
         Dim optionId As String = String.Empty
         basMain.AcadObj.CustomConfigId("PMplusMapOptionId", optionId)
         Assert.Equal("[Layer]|[Linetype]", Settings().GetPropertySpecificationData(CInt(optionId), EntityProperties.CadObjectType.BlockRef).CaptionDef)
+    End Sub
+
+    <Fact>
+    Public Sub LegendOptionen_SectionRenamedToBlanks_IsRefused()
+        NewDrawing()
+        Dim refused As Boolean = False
+        Answer(Of frmLegendenOptionen)(Sub(f)
+                                           f.cmdAddLayout.PerformClick()
+                                           f.txtLegSection.Text = "   "
+                                           refused = f.m_cfrmLegOpt.FinishDesignationEditor(True)
+                                           f.txtLegSection.Text = "Blatt B"
+                                           f.m_cfrmLegOpt.FinishDesignationEditor(True)
+                                           f.cmdOK.PerformClick()
+                                       End Sub)
+
+        m_addin.PM_LegendOptionen()
+
+        Assert.True(refused)
+        Assert.Null(Settings().GetPropertySectionRowByDesignation("   "))
+    End Sub
+
+    <Fact>
+    Public Sub LegendOptionen_SettingsFileNotWritable_ChangesStayPending()
+        NewDrawing()
+        Dim pending As Boolean = False
+        Answer(Of frmLegendenOptionen)(Sub(f)
+                                           f.cmdAddLayout.PerformClick()
+                                           f.txtLegSection.Text = "Blatt B"
+                                           f.m_cfrmLegOpt.FinishDesignationEditor(True)
+                                           ' The settings file cannot be written: a folder stands in its place.
+                                           Dim settingsFile As String = basMain.Config.LegendSettingsFile
+                                           File.Delete(settingsFile)
+                                           Directory.CreateDirectory(settingsFile)
+                                           f.cmdSave.PerformClick()
+                                           Directory.Delete(settingsFile)
+                                           pending = f.m_cfrmLegOpt.IsOptionDataChanged()
+                                           f.cmdOK.PerformClick()
+                                       End Sub)
+
+        m_addin.PM_LegendOptionen()
+
+        Assert.True(pending)
+    End Sub
+
+    <Fact>
+    Public Sub LegendOptionen_AreaSymbol_IsStoredForThePolluterIcons()
+        NewDrawing()
+        Dim chosen As Boolean
+        Answer(Of frmLegendenOptionen)(Sub(f)
+                                           f.trvLegOptions.SelectedNode = f.trvLegOptions.Nodes.Find("K_3_1_3", True)(0)
+                                           chosen = Not f.chkAreaSymbol.Checked
+                                           f.chkAreaSymbol.Checked = chosen
+                                           ' The box is left: its Validated event stores the value.
+                                           GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.chkAreaSymbol, {EventArgs.Empty})
+                                           f.cmdOK.PerformClick()
+                                       End Sub)
+
+        m_addin.PM_LegendOptionen()
+
+        Dim optionId As String = String.Empty
+        basMain.AcadObj.CustomConfigId("PMplusMapOptionId", optionId)
+        Dim item As PMplusPropertiesDs.PropertyOptionItemsRow = Settings().GetPropertyOptionItemsRows(CInt(optionId))("IconTextThematicPolluter")
+        Assert.Equal(chosen, item.AreaSymbol)
     End Sub
 
     <Fact>
@@ -338,5 +418,27 @@ Public Class LegendJobsTests
 
         Dim road As AcadEntity = doc.ModelSpace.Item(0)
         Assert.Equal(New String() {road.Handle}, found("|").EntityItems.Keys.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SelectionByFilter_XrefHoldingAnotherType_GivesTheRequestedOnes()
+        Dim doc As AcadDocument = NewDrawing()
+        Dim xref As AcadBlock = doc.Blocks.Add(New Double() {0, 0, 0}, "Nachbar")
+        xref.AddCircle(New Double() {1, 1, 0}, 1)
+        Dim edge As AcadEntity = xref.AddLightWeightPolyline(New Double() {0, 0, 5, 5})
+        doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Nachbar", 1, 1, 1, 0)
+        ' The stand-in takes a block as an xref from its drawing file.
+        Dim file As String = Path.Combine(m_home, "xref.dwg")
+        doc.SaveAs(file)
+        IO.File.WriteAllLines(file, IO.File.ReadAllLines(file).Select(Function(l) If(l.StartsWith("OBJ" & vbTab) AndAlso l.Split(CChar(vbTab))(2) = "Block" AndAlso l.Contains(vbTab & "Name=s:Nachbar"), l & vbTab & "IsXRef=b:1", l)))
+        CType(m_cad.Documents, Object).Open(file)
+        Dim types As New Dictionary(Of EntityProperties.CadObjectType, EntityProperties) From {
+            {EntityProperties.CadObjectType.Polyline, New EntityProperties(EntityProperties.CadObjectType.Polyline)},
+            {EntityProperties.CadObjectType.BlockRef, New EntityProperties(EntityProperties.CadObjectType.BlockRef)}}
+
+        Dim found As Dictionary(Of String, DocEntityItems) = basMain.AcadObj.SelectDrawingEntitiesByFilter(types, New List(Of String) From {"wald"}, New List(Of String), True)
+
+        Assert.NotNull(found)
+        Assert.Equal(New String() {edge.Handle}, found("Nachbar").EntityItems.Keys.ToArray())
     End Sub
 End Class

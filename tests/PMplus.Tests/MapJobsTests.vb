@@ -126,6 +126,74 @@ Public Class MapJobsTests
     End Sub
 
     <Fact>
+    Public Sub MapWizard_EmptyStartNumber_TheCreatePageStaysOpen()
+        AddTemplateLayout("Vorlage")
+        Dim stayed As Boolean = False
+        m_answer = Function(dlg)
+                       Select Case dlg.Name
+                           Case "frmWizTemplatePageKS"
+                               CType(dlg, frmWizTemplatePageKS).lstViewports.Items(0).Selected = True
+                           Case "frmWizAreaPageKS"
+                               Dim f As frmWizAreaPageKS = dlg
+                               f.txtEP1X.Text = "0" : f.txtEP1Y.Text = "0" : f.txtEP2X.Text = "250" : f.txtEP2Y.Text = "90"
+                           Case "frmWizCeateMapsPageKS"
+                               Dim f As frmWizCeateMapsPageKS = dlg
+                               f.txtLap.Text = "20"
+                               f.txtNo.Text = ""
+                               Try
+                                   f.WizardControl.NextButton.PerformClick()
+                                   ' Refused: the page is still open; the wizard is left with Abbrechen (its question cancelled).
+                                   stayed = f.Visible
+                               Catch ex As FormatException
+                               End Try
+                               If f.Visible Then f.WizardControl.CancelButton.PerformClick()
+                               Return True
+                           Case "frmWizStartpageKS"
+                           Case Else
+                               Return False
+                       End Select
+                       CType(dlg.Controls("WizardControl"), Object).NextButton.PerformClick()
+                       Return True
+                   End Function
+        m_addin.PM_MapWizard()
+
+        Assert.True(stayed)
+        Assert.DoesNotContain(m_doc.Layouts.Cast(Of AcadLayout)(), Function(l) l.Name.StartsWith("BLATT"))
+    End Sub
+
+    <Fact>
+    Public Sub MapWizard_EmptyCorner_TheAreaPageStaysOpen()
+        AddTemplateLayout("Vorlage")
+        Dim stayed As Boolean = False
+        m_answer = Function(dlg)
+                       Select Case dlg.Name
+                           Case "frmWizTemplatePageKS"
+                               CType(dlg, frmWizTemplatePageKS).lstViewports.Items(0).Selected = True
+                           Case "frmWizAreaPageKS"
+                               Dim f As frmWizAreaPageKS = dlg
+                               f.txtEP1X.Text = "0" : f.txtEP1Y.Text = "0" : f.txtEP2X.Text = "" : f.txtEP2Y.Text = "90"
+                               Try
+                                   f.WizardControl.NextButton.PerformClick()
+                                   ' Refused: the page is still open; the wizard is left with Abbrechen (its question cancelled).
+                                   stayed = f.Visible
+                               Catch ex As FormatException
+                               End Try
+                               If f.Visible Then f.WizardControl.CancelButton.PerformClick()
+                               Return True
+                           Case "frmWizStartpageKS"
+                           Case Else
+                               Return False
+                       End Select
+                       CType(dlg.Controls("WizardControl"), Object).NextButton.PerformClick()
+                       Return True
+                   End Function
+        m_addin.PM_MapWizard()
+
+        Assert.True(stayed)
+        Assert.DoesNotContain("frmWizCeateMapsPageKS", m_shown)
+    End Sub
+
+    <Fact>
     Public Sub MapNumbers_TwoInsertsInOneRun()
         Dim adds As Integer = 0
         m_answer = Function(dlg)
@@ -258,5 +326,21 @@ Public Class MapJobsTests
         Assert.False(lay.GenerateTempMapsByDoubleValues(area, Nothing, 1, 20, False))
         second = lay.MapPolygons(2).PointList(0)
         Assert.Equal({0.0, 10.0}, {second.X, second.Y})
+    End Sub
+
+    <Fact>
+    Public Sub DrawnSheets_DesignationsPassOverExistingViewportNames()
+        AddTemplateLayout("Raster")
+        Dim lay As New CLayout("Raster", False)
+        Assert.NotEmpty(lay.ActiveViewport)
+        Dim area As New List(Of Double) From {0, 0, 0, 250, 90, 0}
+        Assert.False(lay.GenerateTempMapsByDoubleValues(area, Nothing, 1, 20, True))
+        ' A viewport named as the first sheet view would be, in another layout.
+        AddTemplateLayout("Alt")
+        Dim old As New CLayout("Alt", False)
+        Assert.False(old.UpdateByName(old.ActiveViewport, "Ansicht1"))
+
+        Assert.False(lay.DrawTempMaps(area, Nothing, "Blatt", "Ansicht", 1, False))
+        Assert.Equal({"ANSICHT2", "ANSICHT3"}, lay.MapPolygons.Values.Take(2).Select(Function(p) p.Bezeichnung).ToArray())
     End Sub
 End Class

@@ -215,6 +215,60 @@ Public Class SetupJobsTests
     End Sub
 
     <Fact>
+    Public Sub System_NewLegendFolder_OldFolderMissing_SettingsAreSaved()
+        Directory.CreateDirectory(Path.Combine(m_addinDir, "Library", "Vorlage"))
+        Dim addin As IApplication = StartAddin()
+        Dim newDir As String = Path.Combine(m_home, "Legenden")
+        Directory.CreateDirectory(newDir)
+        ' The legend folder chosen earlier is gone (e.g. a share no longer there).
+        basMain.Config.LegendSettings = Path.Combine(m_home, "fehlt")
+        Answer(Of frmEinstellung)(Sub(f)
+                                     f.txtLegendSettings.Text = newDir
+                                     f.chkStartanzeige.Checked = False
+                                     f.cmdOK.PerformClick()
+                                 End Sub)
+        addin.PM_System(0)
+
+        Dim c As ConfigData = UserConfig()
+        Assert.Equal(newDir, c.LegendSettings)
+        Assert.Equal("0", c.Startanzeige)
+    End Sub
+
+    <Fact>
+    Public Sub System_PlotterListRefreshed_FilterListsEachPlotterOnce()
+        Directory.CreateDirectory(Path.Combine(m_addinDir, "Library", "Vorlage"))
+        Dim addin As IApplication = StartAddin()
+        Dim items As List(Of String) = Nothing
+        Answer(Of frmEinstellung)(Sub(f)
+                                     ' "Plotterliste aktualisieren" twice, as after the plotter manager.
+                                     f.cmdAktPlotterliste.PerformClick()
+                                     f.cmdAktPlotterliste.PerformClick()
+                                     items = f.tscFilterPlotter.Items.Cast(Of Object)().Select(Function(i) CStr(i)).ToList()
+                                     f.cmdAbbruch.PerformClick()
+                                 End Sub)
+        addin.PM_System(1)
+
+        Assert.Contains("DWG To PDF.pc3", items)
+        Assert.Equal(items.Distinct(), items)
+    End Sub
+
+    <Fact>
+    Public Sub Optionen_OK_NonNumericField_WritesNothing()
+        Dim addin As IApplication = StartAddin()
+        basMain.ActiveLicense = 1
+        Dim before As String = Rows("Optionen").Single()("FMarke_HorzLaenge").ToString()
+        Assert.NotEqual("123", before)
+        Answer(Of frmOptionen)(Sub(f)
+                                   f.txtFMarke_HorzLaenge.Text = "123"
+                                   f.txtHoehe.Text = "abc"
+                                   f.cmdOK.PerformClick()
+                               End Sub)
+        addin.PM_Optionen()
+
+        Assert.Equal(before, Rows("Optionen").Single()("FMarke_HorzLaenge").ToString())
+    End Sub
+
+    <Fact>
     Public Sub System_ChangedDefinitionFile_ConfigurationIsChosenAgain()
         Dim addin As IApplication = StartAddin()
         basMain.ActiveLicense = 1
@@ -387,6 +441,15 @@ Public Class SetupJobsTests
             basMain.Config.CheckDate = DateTime.Now.AddDays(-CInt(c(1))).ToString()
             Assert.Equal(CBool(c(2)), UpdaterRun(Sub() basMain.UpdateCheck(False)) IsNot Nothing)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub UpdateCheck_SevenCalendarDaysAgoLaterInTheDay_StartsTheUpdater()
+        Dim addin As IApplication = StartAddin()
+        basMain.Config.CheckDays = "7"
+        ' Seven calendar days ago at 23:59:59: the interval is due although not 7 x 24 hours have passed.
+        basMain.Config.CheckDate = DateTime.Today.AddDays(-7).AddSeconds(86399).ToString()
+        Assert.NotNull(UpdaterRun(Sub() basMain.UpdateCheck(False)))
     End Sub
 
     <Fact>
