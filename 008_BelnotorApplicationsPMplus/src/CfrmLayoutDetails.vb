@@ -120,7 +120,7 @@ L0:
 
                 OpenForm = FillInitListViewData()
                 OpenForm = FillData()
-                OpenForm = FillActiveVieport(True)
+                OpenForm = FillActiveViewport(True)
                 OpenForm = ShowTabValues()
                 'Öffne die Bildschirmblockmaske
                 OpenForm = SetAttributesValues()
@@ -136,7 +136,7 @@ L0:
 
         Catch ex As System.Exception
             ' Every method here returns True on failure and False on success. For example,
-            ' FillActiveVieport and SetActiveVieport rebind the grid only when the CAD call
+            ' FillActiveViewport and SetActiveViewport rebind the grid only when the CAD call
             ' returned False.
             OpenForm = True
             m_activeVpRef = String.Empty
@@ -360,7 +360,7 @@ L0:
                 'Fülle die Controldaten entsprechend des gewählten Layouts
                 ChangeLayoutByName = FillAttributeData(True)
                 ChangeLayoutByName = FillData()
-                ChangeLayoutByName = FillActiveVieport(True)
+                ChangeLayoutByName = FillActiveViewport(True)
                 ChangeLayoutByName = ShowTabValues()
 
                 If Not (mfrmLayDetails.dgvAttrib.Rows.Count > 0) Then
@@ -401,48 +401,48 @@ L0:
             FillInitListViewData = True
         End Try
     End Function
-    Private Function FillActiveVieport(ByVal updateValues As Boolean) As Boolean
-        FillActiveVieport = False
+    Private Function FillActiveViewport(ByVal updateValues As Boolean) As Boolean
+        FillActiveViewport = False
         Dim activeVP As String
 
         Try
             mfrmLayDetails.txtActivPV.Text = String.Empty
-            FillActiveVieport = AcadObj.Layout.GetActiveViewportByBlocks()
+            FillActiveViewport = AcadObj.Layout.GetActiveViewportByBlocks()
 
             activeVP = AcadObj.Layout.ActiveViewportObj.PViewportName
             ' The handle is kept so EnableControls can disable cmdActive when the selected item is
             ' already the active viewport.
             m_activeVpRef = AcadObj.Layout.ActiveViewportObj.Handle
             mfrmLayDetails.txtActivPV.Text = mfrmLayDetails.lblActiveVP.Text & " " & activeVP
-            FillActiveVieport = AcadObj.Layout.SetBlockValuesbyActiveViewport(updateValues)
+            FillActiveViewport = AcadObj.Layout.SetBlockValuesbyActiveViewport(updateValues)
             ' The grid is rebound only when the block values were set without error.
-            If Not FillActiveVieport Then
+            If Not FillActiveViewport Then
                 mfrmLayDetails.dgvAttrib.DataSourceVisualization(AcadObj.Layout.Stempel.AttribDt)
             End If
 
             RefreshStateIcons(activeVP)
 
         Catch ex As System.Exception
-            FillActiveVieport = True
+            FillActiveViewport = True
         End Try
     End Function
-    Public Function SetActiveVieport(ByVal updateValues As Boolean) As Boolean
-        SetActiveVieport = False
+    Public Function SetActiveViewport(ByVal updateValues As Boolean) As Boolean
+        SetActiveViewport = False
 
         Try
             ' Requires a selected item. Without one, SelectedItems(0) throws and True is returned.
             m_activeVpRef = mfrmLayDetails.lstViewports.SelectedItems(0).Name
-            SetActiveVieport = AcadObj.Layout.SetActiveViewportInBlocks(m_activeVpRef)
+            SetActiveViewport = AcadObj.Layout.SetActiveViewportInBlocks(m_activeVpRef)
             mfrmLayDetails.txtActivPV.Text = mfrmLayDetails.lblActiveVP.Text & " " & mfrmLayDetails.lstViewports.SelectedItems(0).Text
             RefreshStateIcons(mfrmLayDetails.lstViewports.SelectedItems(0).Text)
             mfrmLayDetails.cmdActive.Enabled = False
-            SetActiveVieport = AcadObj.Layout.SetBlockValuesbyActiveViewport(updateValues)
-            If Not SetActiveVieport Then
+            SetActiveViewport = AcadObj.Layout.SetBlockValuesbyActiveViewport(updateValues)
+            If Not SetActiveViewport Then
                 mfrmLayDetails.dgvAttrib.DataSourceVisualization(AcadObj.Layout.Stempel.AttribDt)
             End If
 
         Catch ex As System.Exception
-            SetActiveVieport = True
+            SetActiveViewport = True
         End Try
     End Function
     Private Function RefreshStateIcons(ByVal vpName As String) As Boolean

@@ -40,7 +40,7 @@ Partial Class ctlLegendenSpecification
         Me.lvProperties = New Belnotor.Applications.Controls.ExtendedListView()
         Me.colProperty = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.lblProperties = New System.Windows.Forms.Label()
-        Me.lvCaptdionDef = New Belnotor.Applications.Controls.ExtendedListView()
+        Me.lvCaptionDef = New Belnotor.Applications.Controls.ExtendedListView()
         Me.colParam = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.colParamTyp = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.lblCaptdionDef = New System.Windows.Forms.Label()
@@ -192,7 +192,7 @@ Partial Class ctlLegendenSpecification
         '
         'spcSpec.Panel2
         '
-        Me.spcSpec.Panel2.Controls.Add(Me.lvCaptdionDef)
+        Me.spcSpec.Panel2.Controls.Add(Me.lvCaptionDef)
         Me.spcSpec.Panel2.Controls.Add(Me.lblCaptdionDef)
         Me.spcSpec.Size = New System.Drawing.Size(511, 352)
         Me.spcSpec.SplitterDistance = 214
@@ -241,33 +241,33 @@ Partial Class ctlLegendenSpecification
         Me.lblProperties.Tag = "2203"
         Me.lblProperties.Text = "Eigenschaften zur Differenzierung:"
         '
-        'lvCaptdionDef
+        'lvCaptionDef
         '
-        Me.lvCaptdionDef.AllowColumnReorder = True
-        Me.lvCaptdionDef.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.lvCaptionDef.AllowColumnReorder = True
+        Me.lvCaptionDef.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.lvCaptdionDef.ColorDark = System.Drawing.SystemColors.GradientActiveCaption
-        Me.lvCaptdionDef.ColorLight = System.Drawing.SystemColors.Window
-        Me.lvCaptdionDef.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colParam, Me.colParamTyp})
-        Me.lvCaptdionDef.ContextMenuStrip = Me.cmsCaptionDef
-        Me.lvCaptdionDef.CorrectionLength = 0
-        Me.lvCaptdionDef.CorrectionX = 0
-        Me.lvCaptdionDef.CorrectionY = 0
-        Me.lvCaptdionDef.FullRowSelect = True
-        Me.lvCaptdionDef.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
-        Me.lvCaptdionDef.HideSelection = False
-        Me.lvCaptdionDef.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
-        Me.lvCaptdionDef.LabelEdit = True
-        Me.lvCaptdionDef.Location = New System.Drawing.Point(1, 21)
-        Me.lvCaptdionDef.MultiSelect = False
-        Me.lvCaptdionDef.Name = "lvCaptdionDef"
-        Me.lvCaptdionDef.Size = New System.Drawing.Size(289, 328)
-        Me.lvCaptdionDef.SqlLines = Nothing
-        Me.lvCaptdionDef.TabIndex = 18
-        Me.lvCaptdionDef.UniqueItemText = False
-        Me.lvCaptdionDef.UseCompatibleStateImageBehavior = False
-        Me.lvCaptdionDef.View = System.Windows.Forms.View.Details
+        Me.lvCaptionDef.ColorDark = System.Drawing.SystemColors.GradientActiveCaption
+        Me.lvCaptionDef.ColorLight = System.Drawing.SystemColors.Window
+        Me.lvCaptionDef.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colParam, Me.colParamTyp})
+        Me.lvCaptionDef.ContextMenuStrip = Me.cmsCaptionDef
+        Me.lvCaptionDef.CorrectionLength = 0
+        Me.lvCaptionDef.CorrectionX = 0
+        Me.lvCaptionDef.CorrectionY = 0
+        Me.lvCaptionDef.FullRowSelect = True
+        Me.lvCaptionDef.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
+        Me.lvCaptionDef.HideSelection = False
+        Me.lvCaptionDef.ItemToolTipNamePosition = Belnotor.Applications.Controls.ExtendedListView.PositionType.Left
+        Me.lvCaptionDef.LabelEdit = True
+        Me.lvCaptionDef.Location = New System.Drawing.Point(1, 21)
+        Me.lvCaptionDef.MultiSelect = False
+        Me.lvCaptionDef.Name = "lvCaptionDef"
+        Me.lvCaptionDef.Size = New System.Drawing.Size(289, 328)
+        Me.lvCaptionDef.SqlLines = Nothing
+        Me.lvCaptionDef.TabIndex = 18
+        Me.lvCaptionDef.UniqueItemText = False
+        Me.lvCaptionDef.UseCompatibleStateImageBehavior = False
+        Me.lvCaptionDef.View = System.Windows.Forms.View.Details
         '
         'colParam
         '
@@ -425,7 +425,7 @@ Partial Class ctlLegendenSpecification
     Friend WithEvents lvProperties As Controls.ExtendedListView
     Friend WithEvents colProperty As System.Windows.Forms.ColumnHeader
     Friend WithEvents lblProperties As System.Windows.Forms.Label
-    Friend WithEvents lvCaptdionDef As Controls.ExtendedListView
+    Friend WithEvents lvCaptionDef As Controls.ExtendedListView
     Friend WithEvents colParam As System.Windows.Forms.ColumnHeader
     Friend WithEvents colParamTyp As System.Windows.Forms.ColumnHeader
     Friend WithEvents lblCaptdionDef As System.Windows.Forms.Label

@@ -137,7 +137,7 @@ Public Class ctlLegendenSpecification
             bolRet = resMan.GetResDictValues(m_resDicPrp)
 
             lvProperties.Items.Clear()
-            lvCaptdionDef.Items.Clear()
+            lvCaptionDef.Items.Clear()
 
             Dim prpLegSpec = m_prpData.GetPropertySpecificationData(m_optionsId, m_prpObjTyp)
             If IsNothing(prpLegSpec) Then
@@ -167,7 +167,7 @@ Public Class ctlLegendenSpecification
                 ' EntPrpType None marks a free text item, and any other value marks a property
                 ' field.
                 If cdef.EntPrpType = EntityPropertyType.None Then
-                    Dim lviText = lvCaptdionDef.Items.Add(cdef.CaptionStr)
+                    Dim lviText = lvCaptionDef.Items.Add(cdef.CaptionStr)
                     ' Text items are named "TXT" plus a running number. The number only keeps
                     ' names unique; the caption order comes from the list order.
                     lviText.Name = "TXT" & i
@@ -175,7 +175,7 @@ Public Class ctlLegendenSpecification
                 Else
                     ' Throws if a stored property is not in m_resDicPrp for this object type; the
                     ' Catch then reports it and the method returns True.
-                    Dim lviProp = lvCaptdionDef.Items.Add(m_resDicPrp.Item(CInt(cdef.EntPrpType)))
+                    Dim lviProp = lvCaptionDef.Items.Add(m_resDicPrp.Item(CInt(cdef.EntPrpType)))
                     ' Property items are named "PRP<number>|<property key>". For example, the
                     ' third item showing property 14 gets "PRP2|14".
                     lviProp.Name = "PRP" & i & "|" & CInt(cdef.EntPrpType).ToString
@@ -183,7 +183,7 @@ Public Class ctlLegendenSpecification
                 End If
                 i += 1
             Next
-            lvCaptdionDef.AddStripColor()
+            lvCaptionDef.AddStripColor()
 
             ' Property names come from resources and must not be renamed by the user.
             lvProperties.LabelEdit = False
@@ -218,7 +218,7 @@ Public Class ctlLegendenSpecification
 
         ' The caption items are saved in the current list order, so moving items with Up and Down
         ' changes the stored order.
-        For Each lviCap As ListViewItem In lvCaptdionDef.Items
+        For Each lviCap As ListViewItem In lvCaptionDef.Items
             If lviCap.Name.Substring(0, 3) = "TXT" Then
                 prpLegSpec.AddCaptionDefItem(lviCap.Text)
             Else
@@ -255,7 +255,7 @@ Public Class ctlLegendenSpecification
     Public Function EnabledButtons() As Boolean
         cmdSpecProp.Enabled = False
         cmdRename.Enabled = False
-        lvCaptdionDef.LabelEdit = False
+        lvCaptionDef.LabelEdit = False
         cmdDelete.Enabled = False
         cmdUp.Enabled = False
         cmdDown.Enabled = False
@@ -263,18 +263,18 @@ Public Class ctlLegendenSpecification
         If lvProperties.SelectedItems.Count > 0 Then cmdSpecProp.Enabled = True
 
         ' ---[ Wenn Item selektiert ist, dann Buttons aktivieren ]----------------------------
-        If lvCaptdionDef.SelectedItems.Count > 0 Then
-            Dim lviSelected As ListViewItem = lvCaptdionDef.SelectedItems(0)
+        If lvCaptionDef.SelectedItems.Count > 0 Then
+            Dim lviSelected As ListViewItem = lvCaptionDef.SelectedItems(0)
 
             If lviSelected.Name.Substring(0, 3) = "TXT" Then
                 cmdRename.Enabled = True
                 ' Label editing is turned on only for text items, so property items cannot be
                 ' renamed in place.
-                lvCaptdionDef.LabelEdit = True
+                lvCaptionDef.LabelEdit = True
             End If
-            If lvCaptdionDef.Items.Count > 1 Then cmdDelete.Enabled = True
+            If lvCaptionDef.Items.Count > 1 Then cmdDelete.Enabled = True
             If lviSelected.Index > 0 Then cmdUp.Enabled = True
-            If lviSelected.Index < lvCaptdionDef.Items.Count - 1 Then cmdDown.Enabled = True
+            If lviSelected.Index < lvCaptionDef.Items.Count - 1 Then cmdDown.Enabled = True
         End If
         Return False
     End Function
@@ -318,15 +318,15 @@ Public Class ctlLegendenSpecification
     End Function
 
     Public Function MoveCaptionDef(moveUp As Boolean) As Boolean
-        If lvCaptdionDef.Items.Count > 1 AndAlso lvCaptdionDef.SelectedItems.Count > 0 Then
+        If lvCaptionDef.Items.Count > 1 AndAlso lvCaptionDef.SelectedItems.Count > 0 Then
 
-            Dim lviCap As ListViewItem = lvCaptdionDef.SelectedItems(0)
+            Dim lviCap As ListViewItem = lvCaptionDef.SelectedItems(0)
 
             Dim canPerform As Boolean = True
             If moveUp And lviCap.Index = 0 Then
                 canPerform = False
             End If
-            If Not moveUp And lviCap.Index = lvCaptdionDef.Items.Count - 1 Then
+            If Not moveUp And lviCap.Index = lvCaptionDef.Items.Count - 1 Then
                 canPerform = False
             End If
 
@@ -341,11 +341,11 @@ Public Class ctlLegendenSpecification
                 ' the names are exchanged.
                 lviCap.Name = "_tmp"
 
-                Dim lviSwap As ListViewItem = lvCaptdionDef.SelectedItems(0)
+                Dim lviSwap As ListViewItem = lvCaptionDef.SelectedItems(0)
                 If moveUp Then
-                    lviSwap = lvCaptdionDef.Items(lviCap.Index - 1)
+                    lviSwap = lvCaptionDef.Items(lviCap.Index - 1)
                 Else
-                    lviSwap = lvCaptdionDef.Items(lviCap.Index + 1)
+                    lviSwap = lvCaptionDef.Items(lviCap.Index + 1)
                 End If
 
                 Dim key2 = lviSwap.Name
@@ -380,8 +380,8 @@ Public Class ctlLegendenSpecification
         If lvProperties.SelectedItems.Count > 0 Then
             ' For example, with a largest caption number of 3 and the selected property "PRP14",
             ' the new item is named "PRP4|14".
-            idxCap = GetMaxListViewItemIndex(lvCaptdionDef) + 1
-            Dim lviCap As ListViewItem = lvCaptdionDef.Items.Add(lvProperties.SelectedItems(0).Text)
+            idxCap = GetMaxListViewItemIndex(lvCaptionDef) + 1
+            Dim lviCap As ListViewItem = lvCaptionDef.Items.Add(lvProperties.SelectedItems(0).Text)
             lviCap.Name = "PRP" & CStr(idxCap) & "|" & lvProperties.SelectedItems(0).Name.Substring(3)
             lviCap.SubItems.Add(m_frmLegSpecProp)
         End If
@@ -394,20 +394,20 @@ Public Class ctlLegendenSpecification
         Dim idxCap As Integer
         m_editValue = True
 
-        idxCap = GetMaxListViewItemIndex(lvCaptdionDef) + 1
-        lvCaptdionDef.Focus()
+        idxCap = GetMaxListViewItemIndex(lvCaptionDef) + 1
+        lvCaptionDef.Focus()
         ' A new text item starts with the default caption from resource 2214.
-        Dim lvicCap As ListViewItem = lvCaptdionDef.Items.Add(m_frmLegSpecNeu)
+        Dim lvicCap As ListViewItem = lvCaptionDef.Items.Add(m_frmLegSpecNeu)
         lvicCap.Name = "TXT" & CStr(idxCap)
         lvicCap.SubItems.Add(m_frmLegSpecText)
-        lvCaptdionDef.AddStripColor()
+        lvCaptionDef.AddStripColor()
         Return False
     End Function
 
     Private Function Rename_Click() As Boolean
         m_editValue = True
-        If lvCaptdionDef.SelectedItems.Count > 0 Then
-            Dim lviSel As ListViewItem = lvCaptdionDef.SelectedItems.Item(0)
+        If lvCaptionDef.SelectedItems.Count > 0 Then
+            Dim lviSel As ListViewItem = lvCaptionDef.SelectedItems.Item(0)
             If lviSel.Name.Substring(0, 3) = "TXT" Then
                 lviSel.BeginEdit()
             End If
@@ -418,9 +418,9 @@ Public Class ctlLegendenSpecification
     Private Function Delete_Click() As Boolean
         m_editValue = True
         ' The last remaining caption item cannot be removed.
-        If lvCaptdionDef.Items.Count > 1 And lvCaptdionDef.SelectedItems.Count > 0 Then
-            lvCaptdionDef.SelectedItems(0).Remove()
-            lvCaptdionDef.AddStripColor()
+        If lvCaptionDef.Items.Count > 1 And lvCaptionDef.SelectedItems.Count > 0 Then
+            lvCaptionDef.SelectedItems(0).Remove()
+            lvCaptionDef.AddStripColor()
         End If
         EnabledButtons()
         Return False
@@ -445,9 +445,9 @@ Public Class ctlLegendenSpecification
 
     Private Sub cmdSpecText_Click(sender As Object, e As EventArgs) Handles cmdSpecText.Click
         SpecText_Click()
-        Me.ActiveControl = lvCaptdionDef
-        lvCaptdionDef.SelectedItems.Clear()
-        lvCaptdionDef.Items(lvCaptdionDef.Items.Count - 1).Selected = True
+        Me.ActiveControl = lvCaptionDef
+        lvCaptionDef.SelectedItems.Clear()
+        lvCaptionDef.Items(lvCaptionDef.Items.Count - 1).Selected = True
         EnabledButtons()
         Rename_Click()
     End Sub
@@ -510,7 +510,7 @@ Public Class ctlLegendenSpecification
         EnabledButtons()
     End Sub
 
-    Private Sub lvCaptdionDef_AfterLabelEdit(sender As Object, e As LabelEditEventArgs) Handles lvCaptdionDef.AfterLabelEdit
+    Private Sub lvCaptionDef_AfterLabelEdit(sender As Object, e As LabelEditEventArgs) Handles lvCaptionDef.AfterLabelEdit
         ' e.Label is Nothing when the text was not changed, and IsNullOrWhiteSpace covers that
         ' case too, so a text item never ends up blank.
         If String.IsNullOrWhiteSpace(e.Label) Then
@@ -530,11 +530,11 @@ Public Class ctlLegendenSpecification
         EnabledButtons()
     End Sub
 
-    Private Sub lvCaptdionDef_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvCaptdionDef.Enter
+    Private Sub lvCaptionDef_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvCaptionDef.Enter
         EnabledButtons()
     End Sub
 
-    Private Sub lvCaptdionDef_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvCaptdionDef.SelectedIndexChanged
+    Private Sub lvCaptionDef_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvCaptionDef.SelectedIndexChanged
         EnabledButtons()
     End Sub
 

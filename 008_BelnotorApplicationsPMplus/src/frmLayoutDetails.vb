@@ -98,7 +98,7 @@ Public Class frmLayoutDetails
     End Sub
 
     Private Sub cmdActive_Click(sender As Object, e As EventArgs) Handles cmdActive.Click
-        m_cfrmLayDetails.SetActiveVieport(True)
+        m_cfrmLayDetails.SetActiveViewport(True)
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
@@ -180,7 +180,7 @@ Public Class frmLayoutDetails
     End Sub
 
     Private Sub cmdActiveC_Click(sender As Object, e As EventArgs) Handles cmdActiveC.Click
-        m_cfrmLayDetails.SetActiveVieport(True)
+        m_cfrmLayDetails.SetActiveViewport(True)
     End Sub
 
     Private Sub cmdDeleteC_Click(sender As Object, e As EventArgs) Handles cmdDeleteC.Click

@@ -41,7 +41,7 @@ Partial Class frmWizAreaPageKS
         Me.grpFang = New System.Windows.Forms.GroupBox()
         Me.cboFang = New Belnotor.Applications.Controls.ExtendedComboBox()
         Me.WizardControl = New Belnotor.Applications.PMplus.Wizard.WizardpageControl()
-        Me.cmdPolyine = New System.Windows.Forms.Button()
+        Me.cmdPolyline = New System.Windows.Forms.Button()
         Me.chkPoly = New System.Windows.Forms.CheckBox()
         Me.grpPolyline = New System.Windows.Forms.GroupBox()
         Me.grpEP1.SuspendLayout()
@@ -443,19 +443,19 @@ Partial Class frmWizAreaPageKS
         Me.WizardControl.TitleText = "Titel"
         Me.WizardControl.WizardpageImage = CType(resources.GetObject("WizardControl.WizardpageImage"), System.Drawing.Image)
         '
-        'cmdPolyine
+        'cmdPolyline
         '
-        Me.cmdPolyine.BackColor = System.Drawing.SystemColors.Control
-        Me.cmdPolyine.Cursor = System.Windows.Forms.Cursors.Default
-        Me.cmdPolyine.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.cmdPolyine.Location = New System.Drawing.Point(337, 242)
-        Me.cmdPolyine.Name = "cmdPolyine"
-        Me.cmdPolyine.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.cmdPolyine.Size = New System.Drawing.Size(97, 26)
-        Me.cmdPolyine.TabIndex = 143
-        Me.cmdPolyine.Tag = "4518"
-        Me.cmdPolyine.Text = "Polygon wählen"
-        Me.cmdPolyine.UseVisualStyleBackColor = False
+        Me.cmdPolyline.BackColor = System.Drawing.SystemColors.Control
+        Me.cmdPolyline.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cmdPolyline.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.cmdPolyline.Location = New System.Drawing.Point(337, 242)
+        Me.cmdPolyline.Name = "cmdPolyline"
+        Me.cmdPolyline.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdPolyline.Size = New System.Drawing.Size(97, 26)
+        Me.cmdPolyline.TabIndex = 143
+        Me.cmdPolyline.Tag = "4518"
+        Me.cmdPolyline.Text = "Polygon wählen"
+        Me.cmdPolyline.UseVisualStyleBackColor = False
         '
         'chkPoly
         '
@@ -489,7 +489,7 @@ Partial Class frmWizAreaPageKS
         Me.Controls.Add(Me.grpEP2)
         Me.Controls.Add(Me.grpEP1)
         Me.Controls.Add(Me.cmdSelect)
-        Me.Controls.Add(Me.cmdPolyine)
+        Me.Controls.Add(Me.cmdPolyline)
         Me.Controls.Add(Me.cmdExtend)
         Me.Controls.Add(Me.WizardControl)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -527,7 +527,7 @@ Partial Class frmWizAreaPageKS
     Friend WithEvents lblEP2X As System.Windows.Forms.Label
     Friend WithEvents grpFang As System.Windows.Forms.GroupBox
     Friend WithEvents cboFang As Controls.ExtendedComboBox
-    Public WithEvents cmdPolyine As System.Windows.Forms.Button
+    Public WithEvents cmdPolyline As System.Windows.Forms.Button
     Friend WithEvents chkPoly As System.Windows.Forms.CheckBox
     Friend WithEvents grpPolyline As System.Windows.Forms.GroupBox
 End Class

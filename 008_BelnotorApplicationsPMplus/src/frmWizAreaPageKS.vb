@@ -170,7 +170,7 @@ Public Class frmWizAreaPageKS
         Me.Close()
     End Sub
 
-    Private Sub cmdPolyine_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPolyine.Click
+    Private Sub cmdPolyline_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPolyline.Click
         basMain.AcadObj.SetActiveSpace(True)
         Wizard.WizardBase.CloseMode = Wizard.WizardBase.PageCloseMode.Action
         Me.m_mapWizard.WizAction = CMapWizard.ObjectAction.polygon

@@ -36,7 +36,7 @@ Public Class frmWizLayoutObjPage
             basWizard.CadLayout.JigAction = CAD.CLayout.ObjectAction.None
             txtBreite.Text = basWizard.CadLayout.JigCorner.Width.ToString("##.##")
             txtHoehe.Text = basWizard.CadLayout.JigCorner.Height.ToString("##.##")
-            Dim TopLeft As CKoordinate = basWizard.CadLayout.GetVieportPositionByJigCorner()
+            Dim TopLeft As CKoordinate = basWizard.CadLayout.GetViewportPositionByJigCorner()
             ' Position minus plotter offset gives the margin on the paper. Example: X 25 and
             ' offset 5 give a left margin of 20.
             TopLeft.X = TopLeft.X - m_plotOff(0)
@@ -212,7 +212,7 @@ Public Class frmWizLayoutObjPage
             Dim Left As Double
             Dim Right As Double
             Dim Width As Double
-            Dim Heigth As Double
+            Dim Height As Double
 
             Zeichenflaeche = basWizard.CadLayout.Papiergroesse() 'Zeichenflaeche mit den Breiten und Höhe der Fläche in einer Koordinate
 
@@ -227,16 +227,16 @@ Public Class frmWizLayoutObjPage
             Left = GetDblValuebyTextBox(txtLeft)
             Right = GetDblValuebyTextBox(txtRight)
             Width = GetDblValuebyTextBox(txtBreite)
-            Heigth = GetDblValuebyTextBox(txtHoehe)
+            Height = GetDblValuebyTextBox(txtHoehe)
 
             If inputValue = "T" Or inputValue = "B" Or inputValue = "H" Then
                 If Hoehe > 0 Then
                     'Werte der Höhe des Rahmens, wenn Abmessungen vorhanden 
                     If chkLockingHeight.Checked Then
                         If inputValue = "T" Then
-                            txtBottom.Text = (Hoehe - Top - Heigth).ToString("##.##")
+                            txtBottom.Text = (Hoehe - Top - Height).ToString("##.##")
                         Else
-                            txtTop.Text = (Hoehe - Bottom - Heigth).ToString("##.##")
+                            txtTop.Text = (Hoehe - Bottom - Height).ToString("##.##")
                         End If
                     Else
                         Select Case inputValue
@@ -244,19 +244,19 @@ Public Class frmWizLayoutObjPage
                                 txtHoehe.Text = (Hoehe - Top - Bottom).ToString("##.##")
                             Case "B" 'Bottom = unten
                                 txtHoehe.Text = (Hoehe - Top - Bottom).ToString("##.##")
-                            Case "H" 'Heigth = Höhe
+                            Case "H" 'Height = Höhe
                                 ' Normally the top margin absorbs the change. If that would go
                                 ' negative, the bottom absorbs it instead. Example: paper 297, top
                                 ' 5, bottom 20, height 285 gives bottom 7. If both would go
                                 ' negative, top gets the negative value and is flagged below.
-                                If (Hoehe - Bottom - Heigth) < 0 Then 'Rahmen würde negativ
-                                    If (Hoehe - Top - Heigth) < 0 Then 'Rahmen würde im Bottom-Wert negativ
-                                        txtTop.Text = (Hoehe - Bottom - Heigth).ToString("##.##")
+                                If (Hoehe - Bottom - Height) < 0 Then 'Rahmen würde negativ
+                                    If (Hoehe - Top - Height) < 0 Then 'Rahmen würde im Bottom-Wert negativ
+                                        txtTop.Text = (Hoehe - Bottom - Height).ToString("##.##")
                                     Else
-                                        txtBottom.Text = (Hoehe - Top - Heigth).ToString("##.##")
+                                        txtBottom.Text = (Hoehe - Top - Height).ToString("##.##")
                                     End If
                                 Else
-                                    txtTop.Text = (Hoehe - Bottom - Heigth).ToString("##.##")
+                                    txtTop.Text = (Hoehe - Bottom - Height).ToString("##.##")
                                 End If
                         End Select
                     End If

@@ -46,7 +46,7 @@ Public Class frmWizLayoutPViewPage
             txtHoehe.Text = CadLayout.JigCorner.Height.ToString("##.##")
             ' The jig position includes the plotter offset. Subtracting it gives margins measured
             ' from the paper edge, and AddViewport receives the offset again to add it back.
-            Dim coord As CAD.CKoordinate = CadLayout.GetVieportPositionByJigCorner
+            Dim coord As CAD.CKoordinate = CadLayout.GetViewportPositionByJigCorner
             coord.X -= m_plotOff(0)
             coord.Y -= m_plotOff(1)
             txtBottom.Text = coord.Y.ToString("##.##")

@@ -12,7 +12,7 @@ Public Class CPosition
     Private m_left As Double
     Private m_right As Double
     Private m_width As Double
-    Private m_heigth As Double
+    Private m_height As Double
 
     Public Sub New()
     End Sub
@@ -39,7 +39,7 @@ Public Class CPosition
             m_width = GetDblValuebyText(widthValue)
         End If
         If heightValue <> String.Empty Then
-            m_heigth = GetDblValuebyText(heightValue)
+            m_height = GetDblValuebyText(heightValue)
         End If
     End Sub
 
@@ -88,12 +88,12 @@ Public Class CPosition
         End Set
     End Property
 
-    Property Heigth() As Double
+    Property Height() As Double
         Get
-            Return m_heigth
+            Return m_height
         End Get
         Set(ByVal Value As Double)
-            m_heigth = Value
+            m_height = Value
         End Set
     End Property
 

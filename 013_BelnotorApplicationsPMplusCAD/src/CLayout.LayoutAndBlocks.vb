@@ -253,7 +253,7 @@ Partial Public Class CLayout
         Return koordinate
     End Function
 
-    Public Function GetVieportPositionByJigCorner() As CKoordinate
+    Public Function GetViewportPositionByJigCorner() As CKoordinate
         Dim vpLowerLeftCornerPosition As CKoordinate
         ' Read outside the Try, so an unset m_jigCorner throws to the caller.
         vpLowerLeftCornerPosition = New CKoordinate

@@ -80,9 +80,9 @@ Partial Module basCommon
     ''' <summary>
     ''' Returns True if the regeneration raised an error, otherwise False.
     ''' </summary>
-    Public Function VbRegenAcadDoc(ByVal allVieports As Boolean) As Boolean
+    Public Function VbRegenAcadDoc(ByVal allViewports As Boolean) As Boolean
         Try
-            If allVieports Then
+            If allViewports Then
                 AcadDoc.Regen(AcRegenType.acAllViewports)
             Else
                 AcadDoc.Regen(AcRegenType.acActiveViewport)

@@ -268,7 +268,7 @@ Public Class MapJobsTests
                                CType(dlg, frmWizTemplatePageKS).lstViewports.Items(0).Selected = True
                            Case "frmWizAreaPageKS"
                                Dim f As frmWizAreaPageKS = dlg
-                               If Not f.chkPoly.Checked Then f.cmdPolyine.PerformClick() : Return True
+                               If Not f.chkPoly.Checked Then f.cmdPolyline.PerformClick() : Return True
                            Case "frmWizCeateMapsPageKS"
                                Dim f As frmWizCeateMapsPageKS = dlg
                                f.txtLap.Text = "20"
