@@ -127,42 +127,19 @@ Public Class MapJobsTests
 
     <Fact>
     Public Sub MapWizard_EmptyStartNumber_TheCreatePageStaysOpen()
-        AddTemplateLayout("Vorlage")
-        Dim stayed As Boolean = False
-        m_answer = Function(dlg)
-                       Select Case dlg.Name
-                           Case "frmWizTemplatePageKS"
-                               CType(dlg, frmWizTemplatePageKS).lstViewports.Items(0).Selected = True
-                           Case "frmWizAreaPageKS"
-                               Dim f As frmWizAreaPageKS = dlg
-                               f.txtEP1X.Text = "0" : f.txtEP1Y.Text = "0" : f.txtEP2X.Text = "250" : f.txtEP2Y.Text = "90"
-                           Case "frmWizCeateMapsPageKS"
-                               Dim f As frmWizCeateMapsPageKS = dlg
-                               f.txtLap.Text = "20"
-                               f.txtNo.Text = ""
-                               Try
-                                   f.WizardControl.NextButton.PerformClick()
-                                   ' Refused: the page is still open; the wizard is left with Abbrechen (its question cancelled).
-                                   stayed = f.Visible
-                               Catch ex As FormatException
-                               End Try
-                               If f.Visible Then f.WizardControl.CancelButton.PerformClick()
-                               Return True
-                           Case "frmWizStartpageKS"
-                           Case Else
-                               Return False
-                       End Select
-                       CType(dlg.Controls("WizardControl"), Object).NextButton.PerformClick()
-                       Return True
-                   End Function
-        m_addin.PM_MapWizard()
-
-        Assert.True(stayed)
+        Assert.True(MapWizardStaysOnBlank("frmWizCeateMapsPageKS"))
         Assert.DoesNotContain(m_doc.Layouts.Cast(Of AcadLayout)(), Function(l) l.Name.StartsWith("BLATT"))
     End Sub
 
     <Fact>
     Public Sub MapWizard_EmptyCorner_TheAreaPageStaysOpen()
+        Assert.True(MapWizardStaysOnBlank("frmWizAreaPageKS"))
+        Assert.DoesNotContain("frmWizCeateMapsPageKS", m_shown)
+    End Sub
+
+    ''' <summary>Runs the map wizard with one field of the named page left blank (the area page's corner X, the
+    ''' create page's start number) and tells whether Weiter left that page open.</summary>
+    Private Function MapWizardStaysOnBlank(blankPage As String) As Boolean
         AddTemplateLayout("Vorlage")
         Dim stayed As Boolean = False
         m_answer = Function(dlg)
@@ -171,27 +148,32 @@ Public Class MapJobsTests
                                CType(dlg, frmWizTemplatePageKS).lstViewports.Items(0).Selected = True
                            Case "frmWizAreaPageKS"
                                Dim f As frmWizAreaPageKS = dlg
-                               f.txtEP1X.Text = "0" : f.txtEP1Y.Text = "0" : f.txtEP2X.Text = "" : f.txtEP2Y.Text = "90"
-                               Try
-                                   f.WizardControl.NextButton.PerformClick()
-                                   ' Refused: the page is still open; the wizard is left with Abbrechen (its question cancelled).
-                                   stayed = f.Visible
-                               Catch ex As FormatException
-                               End Try
-                               If f.Visible Then f.WizardControl.CancelButton.PerformClick()
-                               Return True
+                               f.txtEP1X.Text = "0" : f.txtEP1Y.Text = "0" : f.txtEP2X.Text = If(dlg.Name = blankPage, "", "250") : f.txtEP2Y.Text = "90"
+                           Case "frmWizCeateMapsPageKS"
+                               Dim f As frmWizCeateMapsPageKS = dlg
+                               f.txtLap.Text = "20"
+                               f.txtNo.Text = ""
                            Case "frmWizStartpageKS"
                            Case Else
                                Return False
                        End Select
-                       CType(dlg.Controls("WizardControl"), Object).NextButton.PerformClick()
+                       Dim wizard As Object = dlg.Controls("WizardControl")
+                       If dlg.Name <> blankPage Then
+                           wizard.NextButton.PerformClick()
+                           Return True
+                       End If
+                       Try
+                           wizard.NextButton.PerformClick()
+                           ' Refused: the page is still open; the wizard is left with Abbrechen (its question cancelled).
+                           stayed = dlg.Visible
+                       Catch ex As FormatException
+                       End Try
+                       If dlg.Visible Then wizard.CancelButton.PerformClick()
                        Return True
                    End Function
         m_addin.PM_MapWizard()
-
-        Assert.True(stayed)
-        Assert.DoesNotContain("frmWizCeateMapsPageKS", m_shown)
-    End Sub
+        Return stayed
+    End Function
 
     <Fact>
     Public Sub MapNumbers_TwoInsertsInOneRun()
