@@ -49,7 +49,7 @@ namespace Belnotor.Applications.PMplus.Versions
         /// $A$ is the visible link text. $B$ is the file name appended to the download base
         /// address.
         /// </summary>
-        private String m_htmLinkline = "<font size=#-1#><span style=#font-family: MS Sans Serif;#>&nbsp;&nbsp;&nbsp;<a href=#http://www.downloads.example/$B$#>$A$</a><br></span></font>";
+        private String m_htmLinkline = "<font size=#-1#><span style=#font-family: MS Sans Serif;#>&nbsp;&nbsp;&nbsp;<a href=#https://www.downloads.example/$B$#>$A$</a><br></span></font>";
         private String m_htmSubLine = "<font size=#-1#><span style=#font-family: MS Sans Serif;#>&nbsp;&nbsp;&nbsp;$A$<br></span></font>";
         private String m_htmLine = "<hr style=#width: 100%; height: 2px;#>";
 
@@ -212,7 +212,7 @@ namespace Belnotor.Applications.PMplus.Versions
         private void lblInternet_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
         {
             // Opens the homepage in the default browser.
-            Common.Helper.StartDocument("http://www.downloads.example");
+            Common.Helper.StartDocument("https://www.downloads.example");
         }
 
         protected override void Dispose(bool disposing)

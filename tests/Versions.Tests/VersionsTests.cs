@@ -155,8 +155,8 @@ namespace Belnotor.Applications.PMplus.Versions.Tests
             Assert.Equal(1, RunProgram(Click<frmUpdateControl>("cmdExecute"), Click<frmDownloads>("cmdClose")));
             string html = File.ReadAllText(Opened(1).Single());
             Assert.Contains("PM+ Update 3.1.2", html);
-            Assert.Contains("href=\"http://www.downloads.example/PMplus312_25.exe\"", html);
-            Assert.Contains("href=\"http://www.downloads.example/PMplus312_25.pdf\"", html);
+            Assert.Contains("href=\"https://www.downloads.example/PMplus312_25.exe\"", html);
+            Assert.Contains("href=\"https://www.downloads.example/PMplus312_25.pdf\"", html);
         }
 
         [Fact]

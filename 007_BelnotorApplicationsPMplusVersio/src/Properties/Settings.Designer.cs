@@ -17,7 +17,7 @@ namespace Belnotor.Applications.PMplus.Versions.Properties {
         /// </summary>
         [global::System.Configuration.ApplicationScopedSettingAttribute()]
         [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
-        [global::System.Configuration.DefaultSettingValueAttribute("http://updates.example/")]
+        [global::System.Configuration.DefaultSettingValueAttribute("https://updates.example/")]
         public string UpdateServer {
             get {
                 return ((string)(this["UpdateServer"]));
