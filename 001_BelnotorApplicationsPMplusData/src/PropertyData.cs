@@ -3080,7 +3080,7 @@ namespace Belnotor.Applications.PMplus.Data
                             {
                                 if (itemRow.ObjectType == "MText")
                                 {
-                                    itemRow.ObjectType = "MText";
+                                    itemRow.ObjectType = "Text";
                                 }
                             }
 

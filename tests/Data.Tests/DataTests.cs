@@ -172,6 +172,26 @@ namespace Belnotor.Applications.PMplus.Data.Tests
         }
 
         [Fact]
+        public void PropertyData_DisplayItemsTable_ClearedMTextStoresText()
+        {
+            ConfigData cfg = new ConfigData();
+            InitApp(new DefData(), cfg);
+            PropertyData prp = new PropertyData();
+            Assert.False(prp.ReadDefXml(cfg.LegendSettingsFile));
+            int contextId = -1;
+            Assert.False(prp.AddPropertyContext("Kontext 1", "DOC1", "plan.dwg", ref contextId));
+            List<string> layers = new List<string>(), styles = new List<string>();
+            var captions = new Dictionary<string, List<object>> { ["Titel"] = new List<object> { 1, "MText" } };
+            var table = prp.GetDataTableByDisplayItems(contextId, captions, ref layers, ref styles);
+            Assert.True((bool)table.Rows[0]["MText"]);
+
+            table.Rows[0]["MText"] = false;
+            Assert.False(prp.SaveByDisplayItemsByDataTable(contextId, table));
+            Assert.False((bool)prp.GetDataTableByDisplayItems(contextId, captions, ref layers, ref styles).Rows[0]["MText"]);
+            Assert.Equal("Text", prp.PropertyDs.PropertyItems[0].ObjectType);
+        }
+
+        [Fact]
         public void ControlData_FormAndColumnSettings_AreRestored()
         {
             IApplication app = InitApp(new DefData(), new ConfigData());
