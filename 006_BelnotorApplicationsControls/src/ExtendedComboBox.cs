@@ -513,13 +513,14 @@ namespace Belnotor.Applications.Controls
       {
         if(SelectedValue != null)
         {
-          // Parsing uses the invariant culture, so "1.5" is read as 1.5 and "1,5" fails. A failure
-          // returns 0, which cannot be told apart from an entered 0.
+          // Parsing uses the invariant culture; typed text has the current culture's decimal
+          // separator turned into '.' first. A failure returns 0, which cannot be told apart from
+          // an entered 0.
           iRc = Convert.ToDouble(SelectedValue.ToString(),CultureInfo.InvariantCulture);
         }
         else
         {
-          iRc = Convert.ToDouble(Text,CultureInfo.InvariantCulture);
+          iRc = Convert.ToDouble(Text.Replace(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, "."),CultureInfo.InvariantCulture);
         }
       }
       catch
@@ -790,7 +791,7 @@ namespace Belnotor.Applications.Controls
               }
               else
               {
-                dValue = Convert.ToDouble(Text,CultureInfo.InvariantCulture);
+                dValue = Convert.ToDouble(Text.Replace(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, "."),CultureInfo.InvariantCulture);
               }
               // The zero check comes first. A 0 with AllowedNull false reports only the zero
               // message, and the range is not checked.

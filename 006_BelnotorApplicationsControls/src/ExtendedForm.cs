@@ -37,9 +37,10 @@ namespace Belnotor.Applications.Controls
                     Height = height;
                     Width = width;
 
-                    // The limit is monitor size times count on both axes. Past it, the form is
-                    // centred on one monitor, e.g. 1920 wide and width 800 gives 960 - 400 = 560.
-                    if ((left + width > monitorWidth * monitorCount) || (top + height > monitorHeight * monitorCount))
+                    // The monitors stand side by side: the limit is monitor width times count and
+                    // one monitor's height. Past it, the form is centred on one monitor, e.g. 1920
+                    // wide and width 800 gives 960 - 400 = 560.
+                    if ((left + width > monitorWidth * monitorCount) || (top + height > monitorHeight))
                         Location = new System.Drawing.Point(System.Convert.ToInt32(monitorWidth * 0.5 - (width * 0.5)), System.Convert.ToInt32(monitorHeight * 0.5 - (height * 0.5)));
                     else
                         Location = new System.Drawing.Point(left, top);
@@ -48,7 +49,7 @@ namespace Belnotor.Applications.Controls
                     Location = new System.Drawing.Point(left, top);
 
                 //проверка и немного исправления на всякий случай
-                if (Location.X > monitorWidth * monitorCount || Location.Y > monitorHeight * monitorCount)
+                if (Location.X > monitorWidth * monitorCount || Location.Y > monitorHeight)
                 {
                     // This second guard also covers forms that are not resizable, and it centres
                     // by the requested width and height rather than the current size.

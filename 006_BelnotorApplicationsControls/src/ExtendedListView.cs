@@ -271,8 +271,13 @@ public class ExtendedListView : ListView, IExtendedControl
 		{
 			if (ShowItemToolTips)
 			{
-				ToolTip tt = new ToolTip();
-				string ttText = tt.GetToolTip(this);
+				// The list view's own tooltip: the part after the pipe of its Tag's resource text.
+				string ttText = string.Empty;
+				string ttCaption = string.Empty;
+				if (this.Tag != null)
+				{
+					Common.GetRestValueByTag(this.Tag.ToString(), ref ttCaption, ref ttText);
+				}
 
 				// set tool tip text
 				lvItem.ToolTipText = ttText;
@@ -280,14 +285,14 @@ public class ExtendedListView : ListView, IExtendedControl
 				// if name is known for item
 				if (m_itemToolTipNamePosition == PositionType.Left)
 				{
-					// Adds the item's string form on the chosen side of the tooltip text. With
+					// Adds the item's text on the chosen side of the tooltip text. With
 					// None the tooltip text is used unchanged.
-					lvItem.ToolTipText = lvItem + " " + ttText;
+					lvItem.ToolTipText = lvItem.Text + " " + ttText;
 
 				}
 				else if(m_itemToolTipNamePosition == PositionType.Right)
 				{
-					lvItem.ToolTipText = ttText + " " + lvItem;
+					lvItem.ToolTipText = ttText + " " + lvItem.Text;
 				}
 			}
 		}

@@ -633,9 +633,9 @@ namespace Belnotor.Applications.Controls
 
                     try
                     {
-                        // Parsing uses the invariant culture, so the decimal point is '.'
-                        // regardless of the user's locale.
-                        dbValue = Convert.ToDouble(this.Text, CultureInfo.InvariantCulture);
+                        // Parsing uses the invariant culture once the current culture's decimal
+                        // separator, which the key filter accepts, is turned into '.'.
+                        dbValue = Convert.ToDouble(this.Text.Replace(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, "."), CultureInfo.InvariantCulture);
                         // The zero check comes first. A 0 with AllowedNull off reports only that,
                         // even if 0 is also out of range.
                         if (dbValue == 0 && !m_allowedNull)

@@ -525,8 +525,8 @@ namespace Belnotor.Applications.Controls
             }
         }
         /// <summary>
-        /// Parses with the invariant culture, so "1.5" reads as 1.5 while "1,5" is taken with ','
-        /// as a group separator and reads as 15.
+        /// Parses with the invariant culture after the current culture's decimal separator is
+        /// turned into '.', so "1.5" and, under a comma culture, "1,5" both read as 1.5.
         /// </summary>
         private double GetDoubleByText()
         {
@@ -535,7 +535,7 @@ namespace Belnotor.Applications.Controls
             {
                 if (this.Text != String.Empty)
                 {
-                    value = Convert.ToDouble(this.Text, System.Globalization.CultureInfo.InvariantCulture);
+                    value = Convert.ToDouble(this.Text.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, "."), System.Globalization.CultureInfo.InvariantCulture);
                 }
                 else
                 {
@@ -821,7 +821,7 @@ namespace Belnotor.Applications.Controls
                     try
                     {
 
-                        value = Convert.ToDouble(this.Text, System.Globalization.CultureInfo.InvariantCulture);
+                        value = Convert.ToDouble(this.Text.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, "."), System.Globalization.CultureInfo.InvariantCulture);
                         if ((value == 0) && (m_allowedNull == false))
                         {
                             System.Media.SystemSounds.Beep.Play();

@@ -63,7 +63,7 @@ Module basRessourcen
 
                 'Wenn die Form aus dem nutzbaren Bereich rausgelaufen ist
                 If basMain.CtlSetting.Formular.Links + basMain.CtlSetting.Formular.Breite > basMain.CtlSetting.MonitorWidth * basMain.CtlSetting.MonitorCount _
-                    Or basMain.CtlSetting.Formular.Oben + basMain.CtlSetting.Formular.Hoehe > basMain.CtlSetting.MonitorHeight * basMain.CtlSetting.MonitorCount Then
+                    Or basMain.CtlSetting.Formular.Oben + basMain.CtlSetting.Formular.Hoehe > basMain.CtlSetting.MonitorHeight Then
                     'Position auf 50% der Monitorgröße setzen
                     frmObj.Location = New Point(Convert.ToInt32(basMain.CtlSetting.MonitorWidth * 0.5 - basMain.CtlSetting.Formular.Breite * 0.5), Convert.ToInt32(basMain.CtlSetting.MonitorHeight * 0.5 - basMain.CtlSetting.Formular.Hoehe * 0.5))
                 Else
@@ -76,7 +76,7 @@ Module basRessourcen
             End If
 
             'Wenn die Form aus dem nutzbaren Bereich rausgelaufen ist
-            If frmObj.Location.X > basMain.CtlSetting.MonitorWidth * basMain.CtlSetting.MonitorCount Or frmObj.Location.Y > basMain.CtlSetting.MonitorHeight * basMain.CtlSetting.MonitorCount Then
+            If frmObj.Location.X > basMain.CtlSetting.MonitorWidth * basMain.CtlSetting.MonitorCount Or frmObj.Location.Y > basMain.CtlSetting.MonitorHeight Then
                 'Position auf 50% der Monitorgröße setzen
                 Dim intTop As Double = basMain.CtlSetting.MonitorWidth * 0.5 - frmObj.Width * 0.5
                 ' intTop holds the X value, derived from the monitor width. intLeft holds the Y

@@ -119,6 +119,45 @@ namespace Belnotor.Applications.Controls.Tests
         }
 
         [Fact]
+        public void FloatBoxes_CommaOfACommaCulture_IsTheDecimalSeparator()
+        {
+            System.Globalization.CultureInfo culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            try
+            {
+                ExtendedTextBox txt = Show(new ExtendedTextBox { InputType = ExtendedTextBox.ValueType.Float, Text = "1,5" });
+                ExtendedMaskedTextBox msk = Show(new ExtendedMaskedTextBox { InputType = ExtendedMaskedTextBox.ValueType.Float, Text = "2,5" });
+                ExtendedComboBox cbo = Show(new ExtendedComboBox { InputType = ExtendedComboBox.ValueType.Float, Text = "3,5" });
+                Assert.Equal(1.5, txt.DoubleValue);
+                Assert.True(m_form.ValidateChildren());
+                Assert.Equal(new[] { "1.5", "2.5", "3.5" }, new[] { txt.Text, msk.Text, cbo.Text });
+            }
+            finally
+            {
+                System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+            }
+        }
+
+        [Fact]
+        public void Form_StoredPositionBelowTwoMonitorsSideBySide_IsCentred()
+        {
+            using (ExtendedForm frm = new ExtendedForm { FormBorderStyle = FormBorderStyle.Sizable })
+            {
+                Assert.False(frm.SetFormSettings(400, 300, 100, 1100, 1280, 1024, 2));
+                Assert.Equal(new System.Drawing.Point(440, 362), frm.Location);
+            }
+        }
+
+        [Fact]
+        public void ListView_ItemToolTipIsItemTextAndTheListsToolTip()
+        {
+            ExtendedListView lvw = Show(new ExtendedListView { View = View.Details, ShowItemToolTips = true, Tag = "900", ItemToolTipNamePosition = ExtendedListView.PositionType.Left });
+            lvw.Items.Add("Plan A");
+            lvw.SetResValues(Res);
+            Assert.Equal("Plan A Änderungen speichern", lvw.Items[0].ToolTipText);
+        }
+
+        [Fact]
         public void ListView_SortsByColumnAndReversesOnSecondClick()
         {
             ExtendedListView lvw = Show(new ExtendedListView { View = View.Details });

@@ -155,4 +155,17 @@ Public Class StartTests
         Assert.Equal("PROJEKT", att.TagString)
         Assert.Equal("Projekt", att.PromptString)
     End Sub
+    <Fact>
+    Public Sub StoredFormBelowTwoMonitorsSideBySide_IsCentred()
+        Dim exists As Boolean
+        basMain.CtlSetting.SettingsDs = New Data.PMplusControlSettingsDs
+        basMain.CtlSetting.MonitorWidth = 1280 : basMain.CtlSetting.MonitorHeight = 1024 : basMain.CtlSetting.MonitorCount = 2
+        Assert.False(basMain.CtlSetting.AddFormulare("frmStored", exists))
+        basMain.CtlSetting.Formular.Links = 100 : basMain.CtlSetting.Formular.Oben = 1100
+        basMain.CtlSetting.Formular.Breite = 400 : basMain.CtlSetting.Formular.Hoehe = 300
+        Using frm As New Windows.Forms.Form With {.Name = "frmStored"}
+            basRessourcen.GetFormResStrings(frm, 0)
+            Assert.Equal(New Drawing.Point(440, 362), frm.Location)
+        End Using
+    End Sub
 End Class
