@@ -96,8 +96,8 @@ Public Class CAttribute
 		End Get
 	End Property
 
-	Public Property AttributeObj() As Autodesk.AutoCAD.Interop.Common.AcadText				' Lesen / Schreiben
-		Set(value As Autodesk.AutoCAD.Interop.Common.AcadText)
+	Public Property AttributeObj() As Autodesk.AutoCAD.Interop.Common.AcadAttribute				' Lesen / Schreiben
+		Set(value As Autodesk.AutoCAD.Interop.Common.AcadAttribute)
 			m_attribObj = value
 		End Set
 		Get

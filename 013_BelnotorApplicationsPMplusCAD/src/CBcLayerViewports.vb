@@ -161,15 +161,15 @@ Public Class CBcLayerViewports
                     Next
                     ' Layers in LayerItems are frozen in the overview viewports (flag False),
                     ' and those in LayerOvItems in the detail viewports (flag True). A layer
-                    ' is skipped when its upper-cased name is not in the drawing's layer list.
+                    ' is skipped when its name, in any letter case, is not in the drawing's layer list.
                     For Each sLay In m_layItems
-                        If layerList.Contains(sLay.ToUpper) = True Then
-                            AcadDoc.SendCommand("_VPLAYER" & vbCr & "_F" & vbCr & sLay & vbCr & "_S" & vbCr & sOverview & vbCr & vbCr & vbCr)
+                        If layerList.Contains(sLay, StringComparer.OrdinalIgnoreCase) = True Then
+                            AcadDoc.SendCommand("_VPLAYER" & vbCr & "_F" & vbCr & """" & sLay & """" & vbCr & "_S" & vbCr & sOverview & vbCr & vbCr & vbCr)
                         End If
                     Next
                     For Each sLay In m_layOvItems
-                        If layerList.Contains(sLay.ToUpper) = True Then
-                            AcadDoc.SendCommand("_VPLAYER" & vbCr & "_F" & vbCr & sLay & vbCr & "_S" & vbCr & sDetails & vbCr & vbCr & vbCr)
+                        If layerList.Contains(sLay, StringComparer.OrdinalIgnoreCase) = True Then
+                            AcadDoc.SendCommand("_VPLAYER" & vbCr & "_F" & vbCr & """" & sLay & """" & vbCr & "_S" & vbCr & sDetails & vbCr & vbCr & vbCr)
                         End If
                     Next
                 End If

@@ -325,8 +325,8 @@ Public Class CCadObject
         GetEntityPropertyValues = String.Empty
         Try
             m_propertyValues = New Dictionary(Of EntityPropertyType, Object)
-            ' Type and Handle are taken from the fields before GetProperties refreshes them, so
-            ' they reflect the previous read.
+            ' Read first, so Type and Handle are those of the current entity.
+            Dim readFailed As Boolean = GetProperties()
             m_propertyValues.Add(EntityPropertyType.CadObjType, m_entObjType)
             If IsNothing(ObjTypeDisplays) = False Then
                 If ObjTypeDisplays.ContainsKey(m_entObjType) = True Then
@@ -345,7 +345,7 @@ Public Class CCadObject
 
             ' Display settings are listed only when the read succeeds. The type-specific values
             ' below are collected either way.
-            If GetProperties() = False Then
+            If readFailed = False Then
 
                 If entPrp.Visible = True Then m_propertyValues.Add(EntityPropertyType.Visible, m_visible)
                 If entPrp.Layer = True And m_layer <> String.Empty Then m_propertyValues.Add(EntityPropertyType.Layer, m_layer)
@@ -400,7 +400,7 @@ Public Class CCadObject
                     If entPrp.Closed = True Then m_propertyValues.Add(EntityPropertyType.Closed, Polyline.Closed)
                 Case "AcDbMline"
                     Dim mLine As AcadMLine = m_entObj
-                    If entPrp.Linetype = True Then m_propertyValues.Add(EntityPropertyType.Linetype, mLine.StyleName)
+                    If entPrp.Linetype = True Then AddPropertyValue(EntityPropertyType.Linetype, mLine.StyleName)
                     If entPrp.Scale = True Then m_propertyValues.Add(EntityPropertyType.Scale, mLine.MLineScale)
                 Case "AcDbHatch"
                     Dim hatch As AcadHatch = m_entObj
@@ -465,7 +465,7 @@ Public Class CCadObject
             Select Case m_entObj.EntityName
                 Case "AcDbBlockReference"
 
-                Case "AcDb2dPolyline", "AcDbPolyline", "AcDb3DPolyline"
+                Case "AcDb2dPolyline", "AcDbPolyline"
                     Dim polyline As Object = m_entObj
                     If propertyValues.ContainsKey(EntityPropertyType.Scale) = True Then
                         polyline.ConstantWidth = propertyValues.Item(EntityPropertyType.Scale)
@@ -473,7 +473,11 @@ Public Class CCadObject
                         polyline.ConstantWidth = 0.0
                     End If
                     If propertyValues.ContainsKey(EntityPropertyType.Closed) = True Then polyline.Closed = CType(propertyValues.Item(EntityPropertyType.Closed), Boolean)
-                Case "AcDbMLine"
+                Case "AcDb3dPolyline"
+                    ' A 3D polyline has no width; its Scale is read as a fixed 0.0.
+                    Dim polyline As Acad3DPolyline = m_entObj
+                    If propertyValues.ContainsKey(EntityPropertyType.Closed) = True Then polyline.Closed = CType(propertyValues.Item(EntityPropertyType.Closed), Boolean)
+                Case "AcDbMline"
                     Dim mLine As AcadMLine = m_entObj
                     If propertyValues.ContainsKey(EntityPropertyType.Scale) = True Then
                         mLine.MLineScale = propertyValues.Item(EntityPropertyType.Scale)

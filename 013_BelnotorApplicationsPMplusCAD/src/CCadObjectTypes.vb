@@ -138,7 +138,7 @@ Public Class CCadObjectTypes
             m_entityTypeNames.Add(CadObjectType.Polyline2D, "AcDb2dPolyline")           ' 3 / 4 dimesional
             m_entityTypeNames.Add(CadObjectType.Polyline, "AcDbPolyline")       ' 2 dimesional
             m_entityTypeNames.Add(CadObjectType.Polyline3D, "AcDb3dPolyline")       ' 3 dimesional
-            m_entityTypeNames.Add(CadObjectType.Multiline, "AcDbMLine")
+            m_entityTypeNames.Add(CadObjectType.Multiline, "AcDbMline")
 
             ' Pattern entries for the abstract kinds; they have no counterpart in the reverse
             ' table, so only concrete class names round-trip.
@@ -176,7 +176,7 @@ Public Class CCadObjectTypes
     End Function
 
     ''' <summary>
-    ''' The match is exact and case-sensitive, so "AcDbMLine" matches but "AcDbMline" does not.
+    ''' The match is exact and case-sensitive, so "AcDbMline" matches but "AcDbMLine" does not.
     ''' Unknown names, including the patterns, give None. A name of Nothing throws, since
     ''' the dictionary does not accept a null key.
     ''' </summary>
@@ -211,7 +211,7 @@ Public Class CCadObjectTypes
             m_entityNameTypes.Add("AcDb2dPolyline", CadObjectType.Polyline2D)
             m_entityNameTypes.Add("AcDb3dPolyline", CadObjectType.Polyline3D)
 
-            m_entityNameTypes.Add("AcDbMLine", CadObjectType.Multiline)
+            m_entityNameTypes.Add("AcDbMline", CadObjectType.Multiline)
 
             m_entityNameTypes.Add("AcDbHatch", CadObjectType.Hatch)
 

@@ -3335,9 +3335,17 @@ errh:
             ' Refreshed again after ConfigName and StyleSheet were set so the device information
             ' matches them.
             plotconfig.RefreshPlotDeviceInfo()
+            ' The layout plots with the configuration's settings; its own settings are kept in a
+            ' second configuration and given back after plotting.
+            Dim plotLayout As AcadLayout = AcadDoc.ActiveLayout
+            Dim layoutConfig As AcadPlotConfiguration = plotConfigEnum.Add("PDF_Layout", plotLayout.ModelType)
+            layoutConfig.CopyFrom(plotLayout)
+            plotLayout.CopyFrom(plotconfig)
             If Not plot.PlotToFile(fileName, plotconfig.ConfigName) Then
                 errorcode = True
             End If
+            plotLayout.CopyFrom(layoutConfig)
+            layoutConfig.Delete()
 
             'delete configuration
             plotConfigEnum.Item("PDF").Delete()

@@ -91,7 +91,7 @@ namespace Autodesk.AutoCAD.Interop.Common
             for (string opt = Option(next("Enter an option [Freeze/Thaw]: ")); opt != ""; opt = Option(next("Enter an option [Freeze/Thaw]: ")))
             {
                 if (opt != "F" && opt != "T") throw AcadObjectClass.Fail("Invalid option: " + opt);
-                var layers = next("Layer(s): ").Split(',').Select(s => s.Trim()).Where(s => s != "").ToList();
+                var layers = next("Layer(s): ").Split(',').Select(s => s.Trim().Trim('"')).Where(s => s != "").ToList();
                 string how = Option(next("Viewports [All/Select/Current]: "));
                 var vps = how == "S" ? Pick(doc, next).OfType<AcadPViewportClass>()
                     : how == "A" ? doc.CurrentSpaceOfLayout.OfType<AcadPViewportClass>()

@@ -127,6 +127,8 @@ namespace Autodesk.AutoCAD.Interop.Common
 
         public void CopyFrom(AcadPlotConfiguration pPlotConfig)
         {
+            // All plot settings are taken over: one the source leaves at its default goes back to the default here too.
+            foreach (var k in P.Keys.Where(k => k != "Name" && k != "Block" && k != "TabOrder" && k != "ModelType").ToList()) P.Remove(k);
             foreach (var kv in ((AcadObjectClass)pPlotConfig).P)
                 if (kv.Key != "Name" && kv.Key != "Block" && kv.Key != "TabOrder" && kv.Key != "ModelType") P[kv.Key] = kv.Value;
         }

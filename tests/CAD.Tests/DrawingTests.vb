@@ -100,4 +100,27 @@ Public Class DrawingTests
         Assert.False(Cad().AddTextstyle("Schrift"))
         Assert.Contains("Schrift", Cad().TextStyleListe())
     End Sub
+
+    <Fact>
+    Public Sub CadObject_ValuesOfItsCurrentEntity_MultilineScaleWrittenBack()
+        Cad().SetActiveSpace(True)
+        Dim circle As AcadCircle = Doc().ModelSpace.AddCircle(New Double() {0, 0, 0}, 2)
+        Dim mline As AcadMLine = Doc().ModelSpace.AddMLine(New Double() {0, 0, 0, 10, 0, 0})
+        Dim key As String = Nothing
+        ' Made without reading, then given another entity: the key is always the current one's.
+        Dim obj As New CCadObject(circle, False)
+        Assert.Equal(0, ClickingMessageBoxes(Sub() key = obj.GetEntityPropertyValues(New EntityProperties())))
+        Assert.StartsWith("AcDbCircle|", key)
+        obj.EntObj = mline
+        ' A multiline's linetype (on by default) is its style.
+        Assert.Equal(0, ClickingMessageBoxes(Sub() key = obj.GetEntityPropertyValues(New EntityProperties())))
+        Assert.StartsWith("AcDbMline|", key)
+        Assert.Equal(EntityProperties.CadObjectType.Multiline, New CCadObjectTypes().GetEntityNameType(mline.ObjectName))
+        Assert.Equal(mline.Handle, obj.PropertyValues(EntityProperties.EntityPropertyType.CadObjHandle))
+        Assert.Equal("STANDARD", obj.PropertyValues(EntityProperties.EntityPropertyType.Linetype))
+
+        Dim values As New Dictionary(Of EntityProperties.EntityPropertyType, Object) From {{EntityProperties.EntityPropertyType.Scale, 2.5}}
+        Assert.False(obj.SetEntityPropertyValues(values))
+        Assert.Equal(2.5, mline.MLineScale)
+    End Sub
 End Class

@@ -92,6 +92,32 @@ Public Class LayoutTests
         Assert.Equal("", lay.LegendeRef)
     End Sub
 
+    <Fact>
+    Public Sub PlotPdf_PlotsWithThePdfSettings_LayoutKeepsItsOwn()
+        Dim layout As AcadLayout = Doc().Layouts.Add("Plan P")
+        Doc().ActiveLayout = layout
+        Dim pdf As String = Path.Combine(Folder, "Plan P.pdf")
+        Assert.False(Cad().Export(pdf, "pdf"))
+        Assert.Contains("Plan P" & vbTab & "DEVICE" & vbTab & "DWG To PDF.pc3", File.ReadAllLines(pdf)(1))
+        Assert.Contains(vbTab & "STYLESHEET" & vbTab & "Acad.ctb" & vbTab, File.ReadAllLines(pdf)(1))
+        Assert.Equal("", layout.StyleSheet)
+    End Sub
+
+    <Fact>
+    Public Sub FreezeLayerInOverviews_NameWithBlank_IsFrozenInTheOverview()
+        Dim lay As CLayout = NewPlan("Plan V")
+        Assert.False(Cad().AddLayer("Plan Text"))
+        Dim vpRef As String = lay.GetViewportRefByName("Plan")
+        Dim layers As New CBcLayerViewports(New List(Of String) From {"Plan Text"}, New List(Of String))
+        Assert.False(layers.AddVpIntoLayerViewports(Doc().Layouts.Item("Plan V").Handle, vpRef, False))
+        Assert.False(layers.VbSendCommandAFlayer(False))
+
+        ' The exported layout shows its viewport's frozen layers.
+        Dim file As String = Path.Combine(Folder, "Plan V")
+        Assert.False(Cad().Export(file, "dxf"))
+        Assert.Contains(IO.File.ReadAllLines(file & ".dxf"), Function(l) l.Contains(vbTab & "AcDbViewport" & vbTab) AndAlso l.EndsWith(vbTab & "FrozenLayers=s:Plan Text"))
+    End Sub
+
     Private Function ModelTexts() As List(Of String)
         Return Doc().ModelSpace.Cast(Of AcadEntity)().OfType(Of AcadText)().Select(Function(t) t.TextString).ToList()
     End Function
