@@ -352,6 +352,7 @@ ErrorHandler:
                     End If
 
                 Next
+                Application.RemoveMessageFilter(objMyFilter)
 				
                 ' The list is cleared so that a repeated call cannot insert the same texts again.
                 m_selectedObjs = Nothing
@@ -378,7 +379,9 @@ ErrorHandler:
 				
 			Catch ex As Exception
 				m_msgObj.MsgBox(Controls.ExtendedMessageBox.MessageType.Error, 6563)
-				Return True
+				' As after the symbols (6557): the locked dialog closes and the drawing is released below.
+				CreateCoordTextsByList = True
+				mfrmKoordinatenModel.Close()
 			End Try
 			
 		End If
@@ -531,6 +534,7 @@ ErrorHandler:
                     dblYTest = dblStartY
                     dblXTest = dblXTest + dblMaphDist
                 Loop
+                Application.RemoveMessageFilter(objMyFilter)
 
                 '*** Ergebnis anzeigen
                 If intCreated_South > 0 Or intCreated_East > 0 Then

@@ -123,9 +123,11 @@ Public Class frmLayoutDetails
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ' A viewport must be selected first. SelectedItems(0) throws when nothing is selected.
-        Dim sName As String = Me.lstViewports.SelectedItems(0).Name
-        AcadObj.Layout.SetViewportPlanPolylines(sName)
+        ' A viewport must be selected first; without one the click does nothing.
+        If Me.lstViewports.SelectedItems.Count > 0 Then
+            Dim sName As String = Me.lstViewports.SelectedItems(0).Name
+            AcadObj.Layout.SetViewportPlanPolylines(sName)
+        End If
     End Sub
 
     Private Sub txtAngle_Validated(sender As Object, e As EventArgs) Handles txtAngle.Validated

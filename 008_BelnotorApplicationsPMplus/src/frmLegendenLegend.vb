@@ -939,8 +939,8 @@ Public Property PrpData() As PropertyData
     End Function
 
     ''' <summary>
-    ''' xref True skips filling the object type list. Item names are "OBJ" plus the numeric
-    ''' type, e.g. a type with value 5 gives "OBJ5"; ReadCadByObjectTypes parses this back.
+    ''' xref True skips filling the object type list. Item names are the type's enum name, e.g.
+    ''' "Polyline", as ShowLegObjTypesForm names them; ReadCadByObjectTypes parses this back.
     ''' </summary>
     Private Function FillLegItemsData(xref As Boolean) As Boolean
         'xref = true:  nur die Daten der PropertyItems selbst
@@ -950,7 +950,7 @@ Public Property PrpData() As PropertyData
             If xref = False Then
                 For Each filter As PageDataGridViewFilters In m_dictDvFilter.Values
                     Dim objLvi As ListViewItem = CType(m_frmLegOTypes.lvObjectTypes.Items.Add(filter.Caption), ListViewItem)
-                    objLvi.Name = "OBJ" & CStr(CInt(filter.CadObjectType))
+                    objLvi.Name = filter.CadObjectType.ToString
                     objLvi.Checked = True
                 Next filter
 
@@ -2400,9 +2400,9 @@ Public Property PrpData() As PropertyData
     End Function
 
     ''' <summary>
-    ''' With a manual filter and object selection, the stored type names are matched
-    ''' case-insensitively against the CadObjectType names. Otherwise the current page's type is
-    ''' used.
+    ''' With a manual filter and object selection, the types whose names are not among the stored
+    ''' (excluded) type names are taken, matched case-insensitively. Otherwise the current page's
+    ''' type is used.
     ''' </summary>
     Private Function GetSelectedObjTypes() As List(Of EntityProperties.CadObjectType)
         Dim objTypes As New List(Of EntityProperties.CadObjectType)
@@ -2412,22 +2412,22 @@ Public Property PrpData() As PropertyData
                 'Selektion der aktuell selektierten ObjektTypen/Layer
                 Dim selObjTypes As List(Of String) = m_prpData.ReadPropertySources(m_contRow.ContextId, PropertyData.PropertySourceType.ObjectType)
                 If selObjTypes.Count > 0 Then
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.BlockRef.ToString, StringComparer.OrdinalIgnoreCase) Then
+                    If Not selObjTypes.Contains(EntityProperties.CadObjectType.BlockRef.ToString, StringComparer.OrdinalIgnoreCase) Then
                         objTypes.Add(EntityProperties.CadObjectType.BlockRef)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.Polyline.ToString, StringComparer.OrdinalIgnoreCase) Then
+                    If Not selObjTypes.Contains(EntityProperties.CadObjectType.Polyline.ToString, StringComparer.OrdinalIgnoreCase) Then
                         objTypes.Add(EntityProperties.CadObjectType.Polyline)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.Hatch.ToString, StringComparer.OrdinalIgnoreCase) Then
+                    If Not selObjTypes.Contains(EntityProperties.CadObjectType.Hatch.ToString, StringComparer.OrdinalIgnoreCase) Then
                         objTypes.Add(EntityProperties.CadObjectType.Hatch)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.MText.ToString, StringComparer.OrdinalIgnoreCase) Then
+                    If Not selObjTypes.Contains(EntityProperties.CadObjectType.MText.ToString, StringComparer.OrdinalIgnoreCase) Then
                         objTypes.Add(EntityProperties.CadObjectType.MText)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.GroupCircle.ToString, StringComparer.OrdinalIgnoreCase) Then
+                    If Not selObjTypes.Contains(EntityProperties.CadObjectType.GroupCircle.ToString, StringComparer.OrdinalIgnoreCase) Then
                         objTypes.Add(EntityProperties.CadObjectType.GroupCircle)
                     End If
-                    If selObjTypes.Contains(EntityProperties.CadObjectType.GroupBem.ToString, StringComparer.OrdinalIgnoreCase) Then
+                    If Not selObjTypes.Contains(EntityProperties.CadObjectType.GroupBem.ToString, StringComparer.OrdinalIgnoreCase) Then
                         objTypes.Add(EntityProperties.CadObjectType.GroupBem)
                     End If
                 End If
@@ -2435,7 +2435,7 @@ Public Property PrpData() As PropertyData
                 objTypes.Add(SelectedCadObjectType())
             End If
         End If
-        If m_contRow.ManuFilter Or objTypes.Count = 0 Then
+        If Not CBool(m_contRow.ManuFilter) Or objTypes.Count = 0 Then
             'Übernahme aller ObjektTypen, wenn alles unmanuell oder keine ObjektTypen zugeordnet wurden (Anpassung ö1501 - Import)
             objTypes.Add(EntityProperties.CadObjectType.BlockRef)
             objTypes.Add(EntityProperties.CadObjectType.Polyline)
@@ -2600,7 +2600,7 @@ Public Property PrpData() As PropertyData
     ''' <summary>
     ''' Both forms are closed before the drawing is read. The layer data is rebuilt even if the
     ''' layer dialog was never opened. selLayer stays Nothing when that fails. Item names must
-    ''' have the form "OBJ&lt;number&gt;", as FillLegItemsData creates them. Only the result of
+    ''' be the type's enum name, as ShowLegObjTypesForm creates them. Only the result of
     ''' the last type read is returned.
     ''' </summary>
     Public Function ReadCadByObjectTypes() As Boolean
@@ -2628,7 +2628,7 @@ Public Property PrpData() As PropertyData
         'ObjTyps = selektierte Objekttypen
         For Each lvi As ListViewItem In m_frmLegOTypes.lvObjectTypes.Items
             If lvi.Checked Then
-                Dim objTypeKey As EntityProperties.CadObjectType = CType(Convert.ToInt32(lvi.Name.Substring(3)), EntityProperties.CadObjectType) 'Filtern der selektierten Objekttype
+                Dim objTypeKey As EntityProperties.CadObjectType = CType([Enum].Parse(GetType(EntityProperties.CadObjectType), lvi.Name), EntityProperties.CadObjectType) 'Filtern der selektierten Objekttype
                 isError = GetLegItemsByCad(objTypeKey, selLayer)
             End If
         Next

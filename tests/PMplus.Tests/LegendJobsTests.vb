@@ -180,6 +180,58 @@ Public Class LegendJobsTests
     End Sub
 
     <Fact>
+    Public Sub LegendItems_ManualFilter_TypesLeftOutInTheObjectTypeDialogAreNotSelected()
+        Dim doc As AcadDocument = NewDrawing()
+        Dim circle As AcadEntity = doc.ModelSpace.AddCircle(New Double() {10, 10, 0}, 5)
+        doc.SummaryInfo.AddCustomInfo("PMplusDocId", m_doc1)
+        ' The drawing's context has a manual filter (as an imported one), and its object type dialog left out the lines.
+        Dim prp As PropertyData = Settings()
+        Dim own As Integer = -1
+        prp.AddPropertyContext("Eigen", m_doc1, "/x/a.dwg", own)
+        prp.GetPropertyContextRowById(own).ManuFilter = True.ToString
+        prp.SavePropertySources(own, PropertyData.PropertySourceType.ObjectType, New List(Of String) From {"Polyline"})
+        prp.WriteDefXml(basMain.Config.LegendSettingsFile)
+        Answer(Of frmLegendenOptionen)(Sub(f) f.cmdOK.PerformClick())
+        Answer(Of frmLegendenItems)(Sub(f) f.cmdAnalyzeSelect.PerformClick())
+        Answer(Of frmLegendenItems)(Sub(f)
+                                        f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+
+        Dim data As PropertyData = Nothing
+        m_addin.PM_LegendItems(data)
+
+        Assert.Equal({circle.Handle}, data.GetPropertyContextRowById(own).GetPropertyItemsRows().Select(Function(r) r.Reference))
+    End Sub
+
+    <Fact>
+    Public Sub LegendItems_ReadByTheTypesOfTheObjectTypeDialog_MakesItemsOfTheDrawing()
+        Dim doc As AcadDocument = NewDrawing()
+        Dim read As Boolean = True, failure As Exception = Nothing
+        Answer(Of frmLegendenOptionen)(Sub(f) f.cmdOK.PerformClick())
+        ' The object type dialog fills its list (it is closed unchanged), then the drawing is read by the checked types.
+        Answer(Of frmLegendenItems)(Sub(f)
+                                        f.cmdOTypes.PerformClick()
+                                        Try
+                                            read = f.m_cfrmLegenden.ReadCadByObjectTypes()
+                                        Catch ex As Exception
+                                            failure = ex
+                                        End Try
+                                    End Sub)
+        ' Reading closes the editor first: its open context is saved.
+        Answer(Of frmSaveQuestion)(Sub(f) f.cmdSave.PerformClick())
+
+        Dim data As PropertyData = Nothing
+        m_addin.PM_LegendItems(data)
+
+        Assert.Null(failure)
+        Assert.False(read)
+        Dim lines As String() = doc.ModelSpace.Cast(Of AcadEntity)().Select(Function(e) e.Handle).ToArray()
+        Dim ctx As PMplusPropertiesDs.PropertyContextsRow = Assert.Single(data.GetPropertyContextRowsByDocId(DocId(doc)))
+        Assert.Equal(lines, ctx.GetPropertyItemsRows().Select(Function(r) r.Reference).OrderBy(Function(h) Convert.ToInt32(h, 16)))
+    End Sub
+
+    <Fact>
     Public Sub LegendTable_PickedCorner_InsertsTheTableWithAnAddedColumn()
         Dim doc As AcadDocument = NewDrawing()
         Dim columns As Integer = 0
